@@ -131,7 +131,7 @@ Public Class Credentials
 
                             ' Each single quote is doubled so a name stays inside the SQL string
                             ' literal; a'b is sent as a''b.
-                            sSQLQuery = "INSERT INTO credentials VALUES(" + sEnvironmentID.ToString() + ",'" + Replace(CStr(newRowData(0)), "'", "''") + "')"
+                            sSQLQuery = "INSERT INTO credentials (ENVID,PropName) VALUES(" + sEnvironmentID.ToString() + ",'" + Replace(CStr(newRowData(0)), "'", "''") + "')"
 
                             ' Empty names are not written to the database.
                             If Not String.IsNullOrEmpty(sPropName) Then

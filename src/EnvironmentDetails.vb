@@ -120,7 +120,7 @@ Public Class EnvironmentDetails
                             ' Rows with an empty Name are dropped instead of saved.
                             If Not String.IsNullOrEmpty(row(0).ToString) Then
 
-                                    sQuery = "INSERT INTO environmentdetails VALUES(" + intEnvID.ToString + ",'" + row(0).ToString.Replace("'", "''") + "','" + row(1).ToString.Replace("'", "''") + "')"
+                                    sQuery = "INSERT INTO environmentdetails (ENVID,PropName,PropValue) VALUES(" + intEnvID.ToString + ",'" + row(0).ToString.Replace("'", "''") + "','" + row(1).ToString.Replace("'", "''") + "')"
                                     objUTAFDB.ExecuteSQLQuery(sQuery)
 
 

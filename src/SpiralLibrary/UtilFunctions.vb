@@ -1,0 +1,14 @@
+Public Class UtilFunctions
+    ''' <summary>Creates the folder when it is missing; a path that cannot be made is left alone.</summary>
+    Public Shared Sub CreateDirectory(ByVal sPath As String)
+        Try
+            If Not IO.Directory.Exists(sPath) Then IO.Directory.CreateDirectory(sPath)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Ends the process with the given id, such as a helper started during a run.</summary>
+    Public Shared Sub CloseApplication(ByVal sProcessID As String)
+        Diagnostics.Process.GetProcessById(CInt(sProcessID)).Kill()
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Public Enum WorkSheetMode
+    [ReadOnly]
+    ReadWrite
+End Enum
