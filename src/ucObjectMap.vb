@@ -216,9 +216,7 @@ Public Class ucObjectMap
         Try
             ' Clear the data table
             Dim i As Integer
-            For i = 0 To objResult.Tables(0).Rows.Count - 1
-                dgvObjectMapTable.Rows.RemoveAt(i)
-            Next
+            dgvObjectMapTable.Rows.Clear()
 
             For i = 0 To objResult.Tables(0).Rows.Count - 1
                 dgvObjectMapTable.Rows.Add()
