@@ -85,16 +85,19 @@ Public Class SpiralDatabase
         End Using
     End Sub
 
-    ''' <summary>Runs a query and returns one table whose columns carry the database's names.</summary>
-    Public Function Import(ByVal sSql As String) As DataSet
+    ''' <summary>
+    ''' Runs a query and returns one table whose columns carry the database's names. The values
+    ''' fill the parameters @p0, @p1, ... of the query.
+    ''' </summary>
+    Public Function Import(ByVal sSql As String, ByVal ParamArray aValues() As Object) As DataSet
         Dim dsResult As New DataSet()
-        dsResult.Tables.Add(Query(sSql))
+        dsResult.Tables.Add(Query(sSql, aValues))
         Return dsResult
     End Function
 
-    ''' <summary>Runs a statement; an error is thrown to the caller.</summary>
-    Public Sub ExecuteSQLQuery(ByVal sSql As String)
-        Execute(sSql)
+    ''' <summary>Runs a statement with the values of @p0, @p1, ...; an error is thrown to the caller.</summary>
+    Public Sub ExecuteSQLQuery(ByVal sSql As String, ByVal ParamArray aValues() As Object)
+        Execute(sSql, aValues)
     End Sub
 
     ' ---- Users and projects ----
