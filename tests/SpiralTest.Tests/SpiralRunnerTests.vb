@@ -1,0 +1,65 @@
+Imports SpiralRunner
+
+Public Class RunOptionFrmTests
+    ''' <summary>
+    ''' A project with a login page, its object map, a component that opens, types, selects, clicks
+    ''' and verifies (plus a commented step), a test data table and a script that runs it.
+    ''' </summary>
+    Private Shared Function NewLoginScript(ByVal sButtonXpath As String) As SpiralDatabase
+        Dim oDatabase = TestDatabase.NewProject()
+        Dim sPage As String = IO.Path.Combine(IO.Path.GetTempPath(), GlobalVariables.ProjectName & ".html")
+        IO.File.WriteAllText(sPage, "<html><body><input id='user'><select id='role'><option>Admin</option><option>Guest</option></select>" &
+            "<button id='go' onclick=""document.getElementById('out').textContent=document.getElementById('user').value+'/'+document.getElementById('role').value"">Go</button><div id='out'></div></body></html>")
+        Dim iProject As Integer = GlobalVariables.ProjectID
+        oDatabase.AddObjectMapPath("Web")
+        oDatabase.AddOjbectPage("Login", 3, oDatabase.getObjectPathID("Web"), 0)
+        oDatabase.ExecuteSQLQuery("INSERT INTO objectsinfo VALUES (1,@p0,@p1,'WebEdit::User','id','user',''),(2,@p0,@p1,'WebSelect::Role','css','#role','')," &
+            "(3,@p0,@p1,'WebButton::Go','xpath',@p2,''),(4,@p0,@p1,'XMLElement::Out','xpath','//div[@id=''out'']','')", oDatabase.getObjectPageID("Login", 3), iProject, sButtonXpath)
+        oDatabase.AddTestScriptComponentPath("Common")
+        oDatabase.AddTestScriptComponent("SignIn", oDatabase.getTestScriptComponentPathID("Common"))
+        oDatabase.ExecuteSQLQuery("INSERT INTO componentsteps VALUES (1,@p0,@p1,'','Browser','StartWebApplication',@p2,'','Open',''),(2,@p0,@p1,'Login','WebEdit::User','SetText','PV#UserName','','',''),(3,@p0,@p1,'Login','WebSelect::Role','SelectItemFromList','Guest','','','')," &
+            "(4,@p0,@p1,'Login','WebButton::Missing','Click','','','','YES'),(5,@p0,@p1,'Login','WebButton::Go','Click','','','',''),(6,@p0,@p1,'Login','XMLElement::Out','VerifyXMLValueByXPath','PV#Expected','Shown','','')",
+            oDatabase.getTestScriptComponentID("SignIn", oDatabase.getTestScriptComponentPathID("Common")), iProject, "file://" & sPage & ",chrome")
+        oDatabase.AddTestDataFolderPath("Data")
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdata (TestDataTableName,ProjectID,FolderPath) VALUES ('Users',@p0,@p1)", iProject, oDatabase.getTestDataPathID("Data"))
+        Dim iTable As Integer = oDatabase.getTestDataFileID("Users")
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatacolumns VALUES (1,'UserName',@p0,@p1)", iTable, iProject)
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatavalues VALUES (1,1,@p0,@p1,'Other'),(1,2,@p0,@p1,'bob'),(2,1,@p0,@p1,'LoginScript'),(2,2,@p0,@p1,'ann')", iTable, iProject)
+        oDatabase.AddTestScriptPath("Smoke")
+        oDatabase.AddTestScript("LoginScript", oDatabase.getTestScriptPathID("Smoke"))
+        oDatabase.ExecuteSQLQuery("INSERT INTO scriptsteps VALUES (1,@p0,@p1,'Common','SignIn','Users','Sign in','Expected:ann/Guest','')", oDatabase.getTestScriptID("LoginScript"), iProject)
+        Return oDatabase
+    End Function
+
+    Private Shared Function Results(ByVal oDatabase As SpiralDatabase, ByVal sSql As String) As String()
+        Return oDatabase.Import(sSql, GlobalVariables.ProjectID).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ARunOfAScriptPassesAtEveryLevelAndSkipsCommentedSteps()
+        Dim oDatabase = NewLoginScript("//button[@id='go']")
+        Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
+            frmRun.Run("Test Scripts", "LoginScript", "")
+        End Using
+        Assert.Equal({"PASS"}, Results(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
+        Assert.Equal({"PASS"}, Results(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
+        Assert.Equal({"PASS", "PASS", "PASS", "PASS", "PASS"}, Results(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
+        Assert.Equal("ann/Guest", GlobalVariables.objRuntimeTestData("Shown"))
+        Dim sTestSet As String = Results(oDatabase, "SELECT TestSetName FROM testresults WHERE ProjectID=@p0")(0)
+        Dim sLog As String = GlobalVariables.ProjectDirectory & "\Logs\" & MonthName(Now.Month) & "\" & Now.Day & "\" & sTestSet & ".xls"
+        Dim dtLog As DataTable = New SpiralExcel().Import(sLog).Tables(0)
+        Assert.Equal(5, dtLog.Rows.Count)
+        Assert.All(dtLog.Rows.Cast(Of DataRow), Sub(r) Assert.Equal("PASS", r("Result")))
+    End Sub
+
+    <Fact>
+    Public Sub AWrongLocatorFailsTheStepScriptAndBatch()
+        Dim oDatabase = NewLoginScript("//button[@id='nosuch']")
+        Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
+            frmRun.Run("Test Scripts", "LoginScript", "")
+        End Using
+        Assert.Equal({"FAIL"}, Results(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
+        Assert.Equal({"FAIL"}, Results(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
+        Assert.Equal({"PASS", "PASS", "PASS", "FAIL"}, Results(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
+    End Sub
+End Class
