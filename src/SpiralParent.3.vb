@@ -92,6 +92,10 @@ Partial Public Class SpiralParent
 
         End Try
     End Sub
+    Private Sub NewProjectToolStripMenu_Click(sender As Object, e As EventArgs) Handles NewProjectToolStripMenu.Click
+        Dim objNewProject As New NewProject
+        objNewProject.ShowDialog()
+    End Sub
     Private Sub NewTable_Click(sender As Object, e As EventArgs) Handles NewToolStripButton.Click, NewTableSC.Click
         Dim blnAlreadyOpen As Boolean = False
         ' Only one NewTable window is allowed at a time. If one is already open it gets focus

@@ -680,7 +680,7 @@ Partial Class SpiralParent
         '
         Me.ToolStrip.BackColor = System.Drawing.Color.White
         Me.ToolStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenProjectSC, Me.NewTableSC, Me.SaveTableSC, Me.RefreshSC, Me.StopSC, Me.PauseSC, Me.RunSC, Me.ObjectSpySC})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenProjectSC, Me.NewProjectToolStripMenu, Me.NewTableSC, Me.SaveTableSC, Me.RefreshSC, Me.StopSC, Me.PauseSC, Me.RunSC, Me.ObjectSpySC})
         Me.ToolStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
         Me.ToolStrip.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip.Name = "ToolStrip"
