@@ -16,4 +16,7 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
 fi
 cd src/bin/Debug/net48
+# Automation Project Sync reads its templates as "<working folder>\JavaTest.txt"; under Mono that
+# is a file of that literal name beside the working folder.
+for t in JavaTest.txt JavaTestComponent.txt; do cp "$t" "../net48\\$t"; done
 exec mono SpiralTest.exe

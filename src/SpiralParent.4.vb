@@ -401,6 +401,7 @@ Partial Public Class SpiralParent
 #End Region
 
     Private Sub RenameTable_Click(sender As System.Object, e As System.EventArgs) Handles RenameTable.Click
+        cmsPERename_Click(sender, e)
     End Sub
 
     Private Sub RefreshProjectToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles RefreshProjectToolStripMenuItem.Click

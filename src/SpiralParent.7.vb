@@ -426,10 +426,10 @@ Partial Public Class SpiralParent
             ' 0 is the page ID used in the query above.
             str = "package project.pageobjects;" + vbCrLf + " public class " + result.Tables.Item(0).Rows.Item(i).Item(1).ToString + " { " + vbCrLf
             For j As Integer = 0 To resultObject.Tables.Item(0).Rows.Count - 1
-                ' Column 2 becomes the field name, with "::" replaced by "_", and columns 3 and 4
+                ' Column 3 becomes the field name, with "::" replaced by "_", and columns 4 and 5
                 ' become the value. For example, "Login::User", "id", "user" gives: public static
                 ' String Login_User="id=user";
-                str = str + "public static String " + resultObject.Tables.Item(0).Rows.Item(j).Item(2).ToString.Replace("::", "_") + "=" + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(3).ToString + "=" + resultObject.Tables.Item(0).Rows.Item(j).Item(4).ToString + Chr(34) + ";" + vbCrLf
+                str = str + "public static String " + resultObject.Tables.Item(0).Rows.Item(j).Item(3).ToString.Replace("::", "_") + "=" + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(4).ToString + "=" + resultObject.Tables.Item(0).Rows.Item(j).Item(5).ToString + Chr(34) + ";" + vbCrLf
             Next
             str = str + "}"
             ' Each page's file is overwritten on every run.
@@ -457,20 +457,20 @@ Partial Public Class SpiralParent
             Dim TestCaseSteps As String = ""
             Dim TestDataSteps As String = ""
             For j As Integer = 0 To resultObject.Tables.Item(0).Rows.Count - 1
-                ' Columns 2 and 3 form a call, for example "LoginPage" and "enterUser" give
+                ' Columns 3 and 4 form a call, for example "LoginPage" and "enterUser" give
                 ' LoginPage.enterUser(dicTestData);
-                TestCaseSteps = TestCaseSteps + resultObject.Tables.Item(0).Rows.Item(j).Item(2).ToString + "." + resultObject.Tables.Item(0).Rows.Item(j).Item(3).ToString + "(dicTestData);" + vbCrLf
-                ' A blank column 4 means the step loads no Excel test data.
-                If Not resultObject.Tables.Item(0).Rows.Item(j).Item(4).ToString.Equals("") Then
+                TestCaseSteps = TestCaseSteps + resultObject.Tables.Item(0).Rows.Item(j).Item(3).ToString + "." + resultObject.Tables.Item(0).Rows.Item(j).Item(4).ToString + "(dicTestData);" + vbCrLf
+                ' A blank column 5 means the step loads no Excel test data.
+                If Not resultObject.Tables.Item(0).Rows.Item(j).Item(5).ToString.Equals("") Then
                     ' The "\\" inside the Java string literal becomes a single backslash in Java.
-                    TestDataSteps = TestDataSteps + "AppDataFileData = Excelutility.ReadExcelRowByIndexValue(ProjectConstant.TestData_File+" + Chr(34) + "\\" + GlobalVariables.ProjectName + "\\TestData\\" + resultObject.Tables.Item(0).Rows.Item(j).Item(4).ToString & ".xlsx" + Chr(34) + ", " + Chr(34) + "SIT" + Chr(34) + ", getClass().getSimpleName().toString());" + vbCrLf + " dicTestData.putAll(AppDataFileData);" + vbCrLf
+                    TestDataSteps = TestDataSteps + "AppDataFileData = Excelutility.ReadExcelRowByIndexValue(ProjectConstant.TestData_File+" + Chr(34) + "\\" + GlobalVariables.ProjectName + "\\TestData\\" + resultObject.Tables.Item(0).Rows.Item(j).Item(5).ToString & ".xlsx" + Chr(34) + ", " + Chr(34) + "SIT" + Chr(34) + ", getClass().getSimpleName().toString());" + vbCrLf + " dicTestData.putAll(AppDataFileData);" + vbCrLf
                 End If
-                If Not resultObject.Tables.Item(0).Rows.Item(j).Item(6).ToString.Equals("") Then
-                    ' Column 6 holds comma-separated key:value pairs. For example,
+                If Not resultObject.Tables.Item(0).Rows.Item(j).Item(7).ToString.Equals("") Then
+                    ' Column 7 holds comma-separated key:value pairs. For example,
                     ' "user:admin,role:qa" gives two put calls. A pair without a colon throws
                     ' IndexOutOfRangeException, and anything after a second colon is dropped.
-                    For k = 0 To resultObject.Tables.Item(0).Rows.Item(j).Item(6).ToString.Split(",").Count - 1
-                        TestDataSteps = TestDataSteps + "dicTestData.put(" + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(6).ToString.Split(",")(k).Split(":")(0) + Chr(34) + ", " + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(6).ToString.Split(",")(k).Split(":")(1) + Chr(34) + ");" + vbCrLf
+                    For k = 0 To resultObject.Tables.Item(0).Rows.Item(j).Item(7).ToString.Split(",").Count - 1
+                        TestDataSteps = TestDataSteps + "dicTestData.put(" + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(7).ToString.Split(",")(k).Split(":")(0) + Chr(34) + ", " + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(7).ToString.Split(",")(k).Split(":")(1) + Chr(34) + ");" + vbCrLf
                     Next
                 End If
             Next

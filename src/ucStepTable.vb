@@ -701,7 +701,7 @@ Public Class ucStepTable : Implements ISpiralGrids
 
             sheet.Cells(i + 2, 1).value = "Step " & i
 
-            cell = ""
+            cell = Convert.ToString(dgvStepTable.Rows(i).Cells(6).Value)
             If cell.Contains(":::") Then
                 sheet.Cells(i + 2, 2).value = cell.Split(":")(0)
                 sheet.Cells(i + 2, 3).value = cell.Split(":")(3)
