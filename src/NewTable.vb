@@ -170,7 +170,7 @@ Public Class NewTable
 
                     GlobalFunctions.RefreshProject()
 
-                    SpiralParent.OpenTable(strFolderName & "\" & txtTableName.Text, TableType.CycleDriverTables, "", False)
+                    SpiralParent.OpenTable(txtTableName.Text, TableType.CycleDriverTables, "", False)
 
                     Me.Close()
 

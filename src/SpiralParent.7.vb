@@ -145,10 +145,14 @@ Partial Public Class SpiralParent
                     ' separator. For example, "StepTab\Login\Main" opens "LoginMain". A step tab
                     ' name with only two parts would throw IndexOutOfRangeException here.
                     OpenTable(strTableNames(1) & strTableNames(2), TableType.StepTables, "", True)
-                Case "SuiteTab"
+                Case "ScriptComponent"
+                    OpenTable(strTableNames(1) & "\" & strTableNames(2), TableType.StepTables, "", True)
+                Case "SuiteTab", "ScriptTab"
                     OpenTable(strTableNames(1), TableType.SuiteTables, "", True)
-                Case "CycleTab"
+                Case "CycleTab", "BatchTab"
                     OpenTable(strTableNames(1), TableType.CycleDriverTables, "", True)
+                Case "ObjectMap"
+                    OpenTable(tableName.Substring(tableName.IndexOf("\") + 1), TableType.ObjectMap, GlobalVariables.TestingTool, True)
             End Select
         Else
             ' A tab name with no backslash is read as an object map and opened with the active

@@ -161,7 +161,7 @@ Partial Public Class SpiralParent
     End Sub
 
     Private Sub tabMain_ControlAdded(sender As Object, e As ControlEventArgs) Handles tabMain.ControlAdded
-        If CType(tabMain.SelectedTab.Text, String).Contains("ObjectMap") Then
+        If CType(e.Control.Text, String).Contains("ObjectMap") Then
             ObjectSpySC.Enabled = True
         Else
             ObjectSpySC.Enabled = False

@@ -151,7 +151,7 @@ Public Class ucSuiteTable : Implements ISpiralGrids
 
                 Dim rowNumber As Integer = i + 1
 
-                strSQLCMD = "INSERT INTO scriptsteps VALUES(" & rowNumber.ToString() & "," & iTestScriptID.ToString() & "," & SpiralLibrary.GlobalVariables.ProjectID.ToString() & ",'" & SqlText(dr(0)) & "','" & SqlText(dr(1)) & "','" & SqlText(dr(2)) & "','" & SqlText(dr(3)) & "','" & SqlText(dr(4)) & "','" & "')"
+                strSQLCMD = "INSERT INTO scriptsteps VALUES(" & rowNumber.ToString() & "," & iTestScriptID.ToString() & "," & SpiralLibrary.GlobalVariables.ProjectID.ToString() & ",'" & SqlText(dr(0)) & "','" & SqlText(dr(1)) & "','" & SqlText(dr(2)) & "','" & SqlText(dr(3)) & "','" & SqlText(dr(4)) & "','" & SqlText(dgvSuiteTable.Rows(i).Cells(dgvSuiteTable.Columns.Count - 1).Value) & "')"
                 objUTAF.ExecuteSQLQuery(strSQLCMD)
 
             Next
@@ -360,7 +360,7 @@ Public Class ucSuiteTable : Implements ISpiralGrids
     Private Sub ucSuiteTable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         dgvSuiteTable.Columns(0).Width = 150
-        dgvSuiteTable.Columns(1).Width = 150
+        dgvSuiteTable.Columns(1).Width = 250
         ' Columns 2 and 3 split the tab width left after 310 pixels. For example, a tab 1010
         ' pixels wide gives (1010-10-300)/2 = 350 each.
         dgvSuiteTable.Columns(2).Width = (SpiralParent.tabMain.Width - 10 - 300) / 2

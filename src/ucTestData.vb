@@ -293,8 +293,8 @@ Public Class ucTestData
                 testDataColumn.Width = colCount
             End If
             testDataColumn.SortMode = DataGridViewColumnSortMode.NotSortable
-            testDataColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Me.dgvTestData.Columns.Add(testDataColumn)
+            testDataColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Next
     End Sub
 
@@ -335,8 +335,8 @@ Public Class ucTestData
                 testDataColumn.Width = colCount
             End If
             testDataColumn.SortMode = DataGridViewColumnSortMode.NotSortable
-            testDataColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Me.dgvTestData.Columns.Add(testDataColumn)
+            testDataColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Next
     End Sub
 
