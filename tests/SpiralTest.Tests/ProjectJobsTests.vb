@@ -61,4 +61,20 @@ Public Class ProjectJobsTests
         Assert.Contains("dicTestData.put(""User"", ""ann"");", sTest)
         Assert.Contains("Common.SignIn(dicTestData);", sTest)
     End Sub
+
+    <Fact>
+    Public Sub ExportTestStepDescriptionWritesTheStepsToAReadableWorkbook()
+        Dim oDatabase = TestDatabase.NewProject()
+        AddLoginComponent(oDatabase)
+        oDatabase.ExecuteSQLQuery("UPDATE componentsteps SET Steps='Open the site:::Site shows' WHERE SrNo=1 AND ProjectID=@p0", GlobalVariables.ProjectID)
+        Dim frmMain As SpiralParent = SpiralTest.My.MyProject.Forms.SpiralParent
+        frmMain.Show()
+        frmMain.OpenTable("Common\SignIn", TableType.StepTables, "", True)
+        frmMain.ExportTestStepDescriptionToolStripMenuItem.PerformClick()
+        frmMain.Close()
+        Dim dtExported As DataTable = New SpiralExcel().Import("C:\Users\fenverel\Desktop\TestCasesForALM\Exported_TestCases.xls").Tables(0)
+        Assert.Equal({"Step Name", "Description", "Expected"}, dtExported.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal({"Step 0", "Open the site", "Site shows"}, dtExported.Rows(0).ItemArray.Select(Function(v) v.ToString).ToArray())
+        Assert.Equal(3, dtExported.Rows.Count)
+    End Sub
 End Class
