@@ -8,24 +8,16 @@ Imports ALM
 Public Class ALMUpload
     Private ReadOnly sItemName As String
     Private ReadOnly sItemType As String
-    Private ReadOnly frmOwner As Form
     Private ReadOnly objUTAF As New SpiralDatabase
 
     Public Sub New(ByVal strItemName As String, ByVal strItemType As String, ByVal frmParent As Form)
         InitializeComponent()
         sItemName = strItemName
         sItemType = strItemType
-        frmOwner = frmParent
+        Me.Owner = frmParent
         txtProject.Text = GlobalVariables.ALMProjectName
         txtTestPlanPath.Text = GlobalVariables.ALMTestPlanPath
         lblItem.Text = If(sItemType = "", "Scripts marked for sync", sItemName)
-    End Sub
-
-    Private Sub DisplayMessage(ByVal sMessage As String)
-        If frmOwner Is Nothing Then Exit Sub
-        For Each rtbMessage As RichTextBox In frmOwner.Controls.Find("rtbMessage", True)
-            rtbMessage.AppendText(Environment.NewLine & " - " & sMessage)
-        Next
     End Sub
 
     ''' <summary>The names of the scripts to upload.</summary>
@@ -48,7 +40,7 @@ Public Class ALMUpload
         Try
             Dim oConnection As New AlmConnection(txtServerUrl.Text)
             If Not oConnection.Login(txtUser.Text, txtPassword.Text, txtDomain.Text, txtProject.Text) Then
-                DisplayMessage("ALM login failed for " & txtUser.Text & "; nothing was uploaded.")
+                UtilFunctions.ShowMessage("ALM login failed for " & txtUser.Text & "; nothing was uploaded.")
                 Exit Sub
             End If
             For Each sScript As String In ScriptsToUpload()
@@ -63,11 +55,11 @@ Public Class ALMUpload
                 Next
                 oConnection.AddTest(oTest)
                 objUTAF.ExecuteSQLQuery("UPDATE testscripts SET Sync=0 WHERE ID=@p0", drScript("ID"))
-                DisplayMessage("Uploaded " & sScript & " to ALM")
+                UtilFunctions.ShowMessage("Uploaded " & sScript & " to ALM")
             Next
             Me.Close()
         Catch ex As Exception
-            DisplayMessage("ALM upload failed: " & ex.Message)
+            UtilFunctions.ShowMessage("ALM upload failed: " & ex.Message)
         End Try
     End Sub
 

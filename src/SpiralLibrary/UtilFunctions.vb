@@ -7,6 +7,16 @@ Public Class UtilFunctions
         End Try
     End Sub
 
+    ''' <summary>Appends a line to the main window's message pane (its RichTextBox rtbMessage).</summary>
+    Public Shared Sub ShowMessage(ByVal sMessage As String)
+        For Each frmOpen As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+            For Each rtbMessage As System.Windows.Forms.RichTextBox In frmOpen.Controls.Find("rtbMessage", True)
+                rtbMessage.AppendText(Environment.NewLine & " - " & sMessage)
+                rtbMessage.ScrollToCaret()
+            Next
+        Next
+    End Sub
+
     ''' <summary>Ends the process with the given id, such as a helper started during a run.</summary>
     Public Shared Sub CloseApplication(ByVal sProcessID As String)
         Diagnostics.Process.GetProcessById(CInt(sProcessID)).Kill()

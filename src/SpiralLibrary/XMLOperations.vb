@@ -41,7 +41,7 @@ Public Class XMLOperations
                 End Select
                 If sOperation = "" Then
                     lstSkipped.Add(sCommand)
-                    ShowMessage("Selenium IDE command '" & sCommand & "' in " & sComponent & " has no operation and was not imported")
+                    UtilFunctions.ShowMessage("Selenium IDE command '" & sCommand & "' in " & sComponent & " has no operation and was not imported")
                     Continue For
                 End If
                 Dim sPageName As String = "", sObjectName As String = "Browser", sData As String = sValue
@@ -75,13 +75,4 @@ Public Class XMLOperations
         End If
         Return sObjectName
     End Function
-
-    ''' <summary>Appends a line to the main window's message pane.</summary>
-    Private Shared Sub ShowMessage(ByVal sMessage As String)
-        For Each frmOpen As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
-            For Each rtbMessage As System.Windows.Forms.RichTextBox In frmOpen.Controls.Find("rtbMessage", True)
-                rtbMessage.AppendText(Environment.NewLine & " - " & sMessage)
-            Next
-        Next
-    End Sub
 End Class

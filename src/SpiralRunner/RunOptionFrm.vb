@@ -57,14 +57,6 @@ Public Class RunOptionFrm
         Me.Close()
     End Sub
 
-    Private Sub DisplayMessage(ByVal sMessage As String)
-        If frmOwner Is Nothing Then Exit Sub
-        For Each rtbMessage As RichTextBox In frmOwner.Controls.Find("rtbMessage", True)
-            rtbMessage.AppendText(Environment.NewLine & " - " & sMessage)
-            rtbMessage.ScrollToCaret()
-        Next
-    End Sub
-
     Private Sub ShowRunButtons(ByVal bVisible As Boolean)
         If frmOwner Is Nothing Then Exit Sub
         Dim oOwner As Object = frmOwner
@@ -94,7 +86,7 @@ Public Class RunOptionFrm
             For Each sColumn As String In {"Batch Script", "Test Script", "Component", "Step", "Action", "Actual Result", "Result", "Execution Time"}
                 dtLog.Columns.Add(sColumn)
             Next
-            DisplayMessage("Running " & sItemName)
+            UtilFunctions.ShowMessage("Running " & sItemName)
             If sItemType = "Batch Scripts" Then
                 Dim lstScripts As New List(Of String)
                 For Each drStep As DataRow In objUTAF.Import("SELECT * FROM batchscriptsteps WHERE ScriptID=@p0 AND ProjectID=@p1", objUTAF.getBatchScriptID(sItemName), GlobalVariables.ProjectID).Tables(0).Rows
@@ -108,9 +100,9 @@ Public Class RunOptionFrm
             dsLog.Tables.Add(dtLog)
             Dim oExcel As New SpiralExcel
             oExcel.Export(dsLog, GlobalVariables.ProjectDirectory & "\Logs\" & MonthName(DateTime.Now.Month) & "\" & DateTime.Now.Day & "\" & sTestSetName & ".xls")
-            DisplayMessage("Run " & sTestSetName & If(bStopped, " stopped", " finished"))
+            UtilFunctions.ShowMessage("Run " & sTestSetName & If(bStopped, " stopped", " finished"))
         Catch ex As Exception
-            DisplayMessage("Run failed: " & ex.Message)
+            UtilFunctions.ShowMessage("Run failed: " & ex.Message)
         Finally
             If oDriver IsNot Nothing Then oDriver.Quit()
             oDriver = Nothing
@@ -138,8 +130,8 @@ Public Class RunOptionFrm
         objUTAF.ExecuteSQLQuery("INSERT INTO testscriptresults (TestSetID, BatchID, TestScriptName, Description, Result, ExecutionTime, ProjectID) VALUES (@p0,@p1,@p2,@p3,'','',@p4)", iTestSetID, iBatchID, sScript, If(dtScript.Rows.Count = 0, "", dtScript.Rows(0)(0).ToString), GlobalVariables.ProjectID)
         Dim iResultID As Integer = LastID("testscriptresults")
         Dim bPass As Boolean = dtScript.Rows.Count > 0
-        If Not bPass Then DisplayMessage("Test script " & sScript & " not found")
-        DisplayMessage("Test script " & sScript)
+        If Not bPass Then UtilFunctions.ShowMessage("Test script " & sScript & " not found")
+        UtilFunctions.ShowMessage("Test script " & sScript)
         For Each drStep As DataRow In objUTAF.Import("SELECT * FROM scriptsteps WHERE ScriptID=@p0 AND ProjectID=@p1 ORDER BY ID", iScriptID, GlobalVariables.ProjectID).Tables(0).Rows
             If bStopped OrElse Not bPass Then Exit For
             If drStep("IsCommented").ToString = "YES" Then Continue For
@@ -176,7 +168,7 @@ Public Class RunOptionFrm
             objUTAF.ExecuteSQLQuery("INSERT INTO testscriptcomponentresults (TestScriptID, ComponentName, ProjectID, Step, ActualResult, Result, ExecutionDateTime, StepExecutionTime) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7)",
                                     iResultID, sComponent, GlobalVariables.ProjectID, sStep, sActual, sResult, dtStart.ToString("dd/MM/yyyy HH:mm:ss"), sTime)
             dtLog.Rows.Add(sBatchName, sScript, sComponent, sStep, drStep("Action").ToString, sActual, sResult, sTime)
-            DisplayMessage(sComponent & ": " & sStep & " - " & sResult)
+            UtilFunctions.ShowMessage(sComponent & ": " & sStep & " - " & sResult)
             If sResult = "FAIL" Then Return False
         Next
         Return True
