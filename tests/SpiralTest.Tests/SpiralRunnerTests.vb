@@ -62,4 +62,24 @@ Public Class RunOptionFrmTests
         Assert.Equal({"FAIL"}, Results(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
         Assert.Equal({"PASS", "PASS", "PASS", "FAIL"}, Results(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
     End Sub
+
+    <Fact>
+    Public Sub ABreakpointHoldsTheRunAndStopEndsItThere()
+        Dim oDatabase = NewLoginScript("//button[@id='go']")
+        oDatabase.ExecuteSQLQuery("UPDATE componentsteps SET IsCommented='PAUSE' WHERE SrNo=3 AND ProjectID=@p0", GlobalVariables.ProjectID)
+        ' Stop is pressed once the run holds at the breakpoint.
+        Dim tmrStop As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler tmrStop.Tick, Sub()
+                                     If GlobalVariables.TestExecutionStatus = "Pause" Then
+                                         GlobalVariables.TestExecutionStatus = "Stop"
+                                         tmrStop.Stop()
+                                     End If
+                                 End Sub
+        tmrStop.Start()
+        Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
+            frmRun.Run("Test Scripts", "LoginScript", "")
+        End Using
+        Assert.Equal({"PASS", "PASS"}, Results(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
+        Assert.Equal("", GlobalVariables.TestExecutionStatus)
+    End Sub
 End Class
