@@ -130,8 +130,7 @@ Public Class RunOptionFrm
         objUTAF.ExecuteSQLQuery("INSERT INTO testscriptresults (TestSetID, BatchID, TestScriptName, Description, Result, ExecutionTime, ProjectID) VALUES (@p0,@p1,@p2,@p3,'','',@p4)", iTestSetID, iBatchID, sScript, If(dtScript.Rows.Count = 0, "", dtScript.Rows(0)(0).ToString), GlobalVariables.ProjectID)
         Dim iResultID As Integer = LastID("testscriptresults")
         Dim bPass As Boolean = dtScript.Rows.Count > 0
-        If Not bPass Then UtilFunctions.ShowMessage("Test script " & sScript & " not found")
-        UtilFunctions.ShowMessage("Test script " & sScript)
+        UtilFunctions.ShowMessage("Test script " & sScript & If(bPass, "", " not found"))
         For Each drStep As DataRow In objUTAF.Import("SELECT * FROM scriptsteps WHERE ScriptID=@p0 AND ProjectID=@p1 ORDER BY ID", iScriptID, GlobalVariables.ProjectID).Tables(0).Rows
             If bStopped OrElse Not bPass Then Exit For
             If drStep("IsCommented").ToString = "YES" Then Continue For
