@@ -5,7 +5,7 @@ Public Class ExternalProjectComponentFrm
         ' The tree runs Projects > project > Test Script Components > folder > component, so three
         ' parents up is the project, e.g. "Billing.Checkout.Pay".
         sSelectedComponentName = tvWExternalProject.SelectedNode.Parent.Parent.Parent.Text + "." + tvWExternalProject.SelectedNode.Parent.Text + "." + tvWExternalProject.SelectedNode.Text
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
 

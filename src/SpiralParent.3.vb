@@ -110,6 +110,7 @@ Partial Public Class SpiralParent
         If Not blnAlreadyOpen Then
             Dim nt As New NewTable(GlobalVariables.ProjectDirectory)
             nt.ShowDialog()
+            nt.Dispose()
         End If
     End Sub
 

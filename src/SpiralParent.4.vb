@@ -42,10 +42,10 @@ Partial Public Class SpiralParent
                 ' An empty source still leaves the new header row in place, because the loop then
                 ' runs zero times.
                 For rowcnt = 0 To (objds.Tables(0).Rows.Count - 1)
-                    ' Object rows are renumbered from 1 for the new page, and columns 2 to 5 are
+                    ' Object rows are renumbered from 1 for the new page, and columns 2 to 6 are
                     ' copied as text. Single quotes are doubled, so O'Brien is written as
                     ' 'O''Brien'.
-                    strQuery = "INSERT INTO objectsinfo VALUES(" + (rowcnt + 1).ToString + "," + newpagenum.ToString + ",'" + objds.Tables(0).Rows(rowcnt)(2).ToString.Replace("'", "''") + "','" + objds.Tables(0).Rows(rowcnt)(3).ToString.Replace("'", "''") + "','" + objds.Tables(0).Rows(rowcnt)(4).ToString.Replace("'", "''") + "','" + objds.Tables(0).Rows(rowcnt)(5).ToString.Replace("'", "''") + "'," & toolnum & ")"
+                    strQuery = "INSERT INTO objectsinfo VALUES(" + (rowcnt + 1).ToString + "," + newpagenum.ToString + ",'" + objds.Tables(0).Rows(rowcnt)(2).ToString.Replace("'", "''") + "','" + objds.Tables(0).Rows(rowcnt)(3).ToString.Replace("'", "''") + "','" + objds.Tables(0).Rows(rowcnt)(4).ToString.Replace("'", "''") + "','" + objds.Tables(0).Rows(rowcnt)(5).ToString.Replace("'", "''") + "','" + objds.Tables(0).Rows(rowcnt)(6).ToString.Replace("'", "''") + "')"
                     objUTAF.ExecuteSQLQuery(strQuery)
                 Next
             ElseIf copiedNode.Parent.Parent.Text = "Test Data" Then
@@ -234,7 +234,7 @@ Partial Public Class SpiralParent
                 End If
             End If
             If bCanDelete = True Then
-                tvwProjectExplorer.Nodes.Remove(tvwProjectExplorer.SelectedNode)
+                tvwProjectExplorer.SelectedNode.Remove()
                 DisplayMessage("Done", MessageType.None)
                 RefreshProject()
             End If
@@ -390,7 +390,7 @@ Partial Public Class SpiralParent
             ' The node leaves the tree only after the user confirmed and the database statements
             ' ran without throwing.
             If bCanDelete = True Then
-                tvwProjectExplorer.Nodes.Remove(tvwProjectExplorer.SelectedNode)
+                tvwProjectExplorer.SelectedNode.Remove()
                 DisplayMessage("Done", MessageType.None)
             End If
 

@@ -395,7 +395,7 @@ Partial Public Class SpiralParent
                     ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Scripts" Then
                         strTabViewText = "ScriptTab\" & strRenamingFilename
                     ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Batch Scripts" Then
-                        strTabViewText = "CycleTab\" & strRenamingFilename
+                        strTabViewText = "BatchTab\" & strRenamingFilename
                     ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Data" Then
                         strTabViewText = "TestData\" & strRenamingFilename
                     End If
@@ -466,6 +466,7 @@ Partial Public Class SpiralParent
         Next
         Dim addTable As New NewTable(GlobalVariables.ProjectDirectory)
         addTable.ShowDialog()
+        addTable.Dispose()
     End Sub
 
     Private Sub cmsPEAddNewFolder_Click(sender As Object, e As EventArgs) Handles cmsPEAddNewFolder.Click

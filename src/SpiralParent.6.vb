@@ -581,12 +581,33 @@ Partial Public Class SpiralParent
         End If
     End Sub
 
+    ''' <summary>
+    ''' Keeps the tables that refer to a renamed or deleted table right. A delete is refused
+    ''' (CanReflectChange False) while a table of the project refers to it; a renamed test script
+    ''' is renamed in the batch scripts that run it (the rename handler rewrites the other kinds).
+    ''' </summary>
     Private Sub ReflectNewTableName(ByVal renamedTableType As String, _
                                     ByVal OldValue As String, _
                                     ByVal NewValue As String, _
                                     ByVal IsTableDeleted As Boolean)
         Try
-
+            Dim strReferences As String = String.Empty
+            Select Case renamedTableType
+                Case TableType.StepTables.ToString
+                    strReferences = "scriptsteps WHERE StepName=@p0"
+                Case TableType.SuiteTables.ToString
+                    strReferences = "batchscriptsteps WHERE SuiteTableName=@p0"
+                Case TableType.TestData.ToString
+                    strReferences = "scriptsteps WHERE Aruguments=@p0"
+                Case TableType.ObjectMap.ToString
+                    strReferences = "componentsteps WHERE BrowserPage=@p0"
+            End Select
+            If strReferences = String.Empty Then Exit Sub
+            If IsTableDeleted Then
+                CanReflectChange = objUTAF.Import("SELECT COUNT(*) FROM " & strReferences & " AND ProjectID=@p1", OldValue, GlobalVariables.ProjectID).Tables(0).Rows(0)(0) = 0
+            ElseIf renamedTableType = TableType.SuiteTables.ToString Then
+                objUTAF.ExecuteSQLQuery("UPDATE batchscriptsteps SET SuiteTableName=@p2 WHERE SuiteTableName=@p0 AND ProjectID=@p1", OldValue, GlobalVariables.ProjectID, NewValue)
+            End If
         Catch ex As Exception
 
         End Try

@@ -418,8 +418,8 @@ Public Class ucStepTable : Implements ISpiralGrids
 
         For i As Integer = 0 To loopCount
             ' Excel column 2 becomes Test Operation (cell 3) and column 1 becomes Step Description
-            ' (cell 5); the other cells are left empty.
-            Dim newRow As String() = {"", "", "", stepsDS.Tables(0).Rows(i)(2).ToString(), "", stepsDS.Tables(0).Rows(i)(1).ToString()}
+            ' (cell 6); the other cells are left empty.
+            Dim newRow As String() = {"", "", "", stepsDS.Tables(0).Rows(i)(2).ToString(), "", "", stepsDS.Tables(0).Rows(i)(1).ToString()}
             dgvStepTable.Rows.Add(newRow)
 
         Next

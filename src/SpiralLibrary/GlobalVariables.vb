@@ -6,7 +6,7 @@ Public Module GlobalVariables
     Public ProjectDirectory As String = ""
     Public ProjectName As String = ""
     Public ProjectPath As String = ""
-    Public InstallationPath As String = ""
+    Public InstallationPath As String = AppDomain.CurrentDomain.BaseDirectory
     Public TestingTool As String = ""
     Public TestingToolId As Integer
     Public TestExecutionStatus As String = ""

@@ -23,6 +23,7 @@ Public Class SpiralDatabase
                 oBuilder.Password = sPassword
             End If
             oBuilder.SslMode = MySqlSslMode.None
+            oBuilder.NoBackslashEscapes = True
             oBuilder.ConnectionTimeout = 5
             Using oConnection As New MySqlConnection(oBuilder.ConnectionString)
                 oConnection.Open()

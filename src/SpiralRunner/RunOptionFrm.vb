@@ -150,7 +150,7 @@ Public Class RunOptionFrm
             If drStep("IsCommented").ToString = "YES" Then Continue For
             If drStep("IsCommented").ToString = "PAUSE" Then GlobalVariables.TestExecutionStatus = "Pause"
             WaitWhilePaused()
-            If bStopped Then Return True
+            If bStopped Then Return False
             Dim dtStart As DateTime = DateTime.Now
             Dim sStep As String = drStep("Steps").ToString
             If sStep = "" Then sStep = drStep("Action").ToString & " " & drStep("ObjectName").ToString
