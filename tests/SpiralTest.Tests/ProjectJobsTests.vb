@@ -1,7 +1,7 @@
 Imports SpiralTest
 
 Public Class ProjectJobsTests
-    Private Shared Sub AddLoginComponent(ByVal oDatabase As SpiralDatabase)
+    Friend Shared Sub AddLoginComponent(ByVal oDatabase As SpiralDatabase)
         oDatabase.AddObjectMapPath("Web")
         oDatabase.AddOjbectPage("Login", 3, oDatabase.getObjectPathID("Web"), 0)
         oDatabase.ExecuteSQLQuery("INSERT INTO objectsinfo VALUES (1,@p0,@p1,'WebEdit::User','xpath','//input[@id=''user'']',''),(2,@p0,@p1,'WebButton::Go','xpath','//button','')", oDatabase.getObjectPageID("Login", 3), GlobalVariables.ProjectID)
@@ -76,5 +76,58 @@ Public Class ProjectJobsTests
         Assert.Equal({"Step Name", "Description", "Expected"}, dtExported.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
         Assert.Equal({"Step 0", "Open the site", "Site shows"}, dtExported.Rows(0).ItemArray.Select(Function(v) v.ToString).ToArray())
         Assert.Equal(3, dtExported.Rows.Count)
+    End Sub
+
+    ''' <summary>Writes an .xls whose first row holds the column names, and gives its path.</summary>
+    Private Shared Function Workbook(ByVal asColumns As String(), ByVal ParamArray aRows()() As String) As String
+        Dim dtSheet As New DataTable("Sheet1")
+        For Each sColumn As String In asColumns
+            dtSheet.Columns.Add(sColumn)
+        Next
+        For Each asRow As String() In aRows
+            dtSheet.Rows.Add(asRow)
+        Next
+        Dim dsBook As New DataSet()
+        dsBook.Tables.Add(dtSheet)
+        Dim sPath As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+        Dim oExcel As New SpiralExcel()
+        oExcel.Export(dsBook, sPath)
+        Return sPath
+    End Function
+
+    ''' <summary>Selects the tab, opens the Project menu (which enables its imports) and answers the file dialog of the item.</summary>
+    Private Shared Sub Import(ByVal frmMain As SpiralParent, ByVal iTab As Integer, ByVal mnuImport As Windows.Forms.ToolStripMenuItem, ByVal sWorkbook As String)
+        frmMain.tabMain.SelectedIndex = iTab
+        frmMain.ProjectToolStripMenuItem.PerformClick()
+        Modal.OpenFile(sWorkbook)
+        mnuImport.PerformClick()
+        Modal.Done()
+        frmMain.SaveTable()
+    End Sub
+
+    <Fact>
+    Public Sub ImportsFillStepDescriptionsTestDataAndTestScriptsAndExportWritesTheTestData()
+        Dim oDatabase = TestDatabase.NewProject()
+        AddLoginComponent(oDatabase)
+        oDatabase.AddTestDataFolderPath("Data")
+        ' New Table with no columns gives a test data table with one unnamed column.
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdata (TestDataTableName,ProjectID,FolderPath) VALUES ('Users',@p0,@p1)", GlobalVariables.ProjectID, oDatabase.getTestDataPathID("Data"))
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatacolumns VALUES (1,'',@p1,@p0)", GlobalVariables.ProjectID, oDatabase.getTestDataFileID("Users"))
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.OpenTable("Common\SignIn", TableType.StepTables, "", True)
+        frmMain.OpenTable("Users", TableType.TestData, "", True)
+        Import(frmMain, 0, frmMain.ImportStepDescription, Workbook({"Step Name", "Description", "Expected"}, {"Step 1", "Close the site", "CloseBrowser"}))
+        Assert.Equal({"CloseBrowser||Close the site"}, TestDatabase.Column(oDatabase, "SELECT CONCAT_WS('|',Action,ReUsableOutputData,Steps) FROM componentsteps WHERE ProjectID=@p0 AND SrNo=4"))
+        Import(frmMain, 1, frmMain.ImportTestData, Workbook({"TestCaseName", "UserName", "Password"}, {"LoginScript", "ann", "a\b"}))
+        Assert.Equal({"UserName", "Password"}, oDatabase.getTestDataColumnList(oDatabase.getTestDataFileID("Users")).ToArray())
+        Modal.OpenFile(Workbook({"Name", "ALM Path", "Folder", "Description", "Status", "Type", "Source"}, {"Imported", "Subject\Smoke", "Smoke", "Signs in", "Ready", "Manual", "xls"}))
+        frmMain.ImportTestScriptsToolStripMenuItem.PerformClick()
+        Modal.Done()
+        Assert.Equal({"Imported|Subject\Smoke|Signs in|Ready|Manual|xls"}, TestDatabase.Column(oDatabase, "SELECT CONCAT_WS('|',TestScriptName,ALMPath,Description,TestStatus,TestType,TestSource) FROM testscripts WHERE ProjectID=@p0 AND FolderPath=@p1", oDatabase.getTestScriptPathID("Smoke")))
+        frmMain.ExportTestDataToolStripMenuItem.PerformClick()
+        frmMain.Close()
+        Dim dsExported As New DataSet()
+        dsExported.ReadXml("F:\\Resources\\TestData\\" & GlobalVariables.ProjectName & "\\Users.xml")
+        Assert.Equal({"LoginScript", "ann", "a\b"}, dsExported.Tables("TestData").Rows(0).ItemArray.Select(Function(v) v.ToString).ToArray())
     End Sub
 End Class

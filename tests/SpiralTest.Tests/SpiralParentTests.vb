@@ -1,4 +1,5 @@
 Imports SpiralTest
+Imports System.Windows.Forms
 
 Public Class SpiralParentTests
     <Fact>
@@ -17,6 +18,101 @@ Public Class SpiralParentTests
         Dim ndProject As Windows.Forms.TreeNode = frmMain.tvwProjectExplorer.Nodes(0).Nodes(0)
         Assert.Equal("FirstProject", ndProject.Text)
         Assert.Equal({"Object Map", "Test Data", "Test Script Components", "Test Scripts", "Batch Scripts"}, ndProject.Nodes.Cast(Of Windows.Forms.TreeNode).Select(Function(n) n.Text).ToArray())
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NewProjectCreatesTheProjectForItsUserAndOpenProjectListsIt()
+        TestDatabase.NewProject()
+        Dim frmMain As SpiralParent = SpiralTest.My.MyProject.Forms.SpiralParent
+        frmMain.Show()
+        Dim sName As String = "New" & Guid.NewGuid().ToString("N")
+        Using frmNew As New NewProject
+            frmNew.Show()
+            frmNew.txtDatabaseServer.Text = "dbserver.example\SQLEXPRESS"
+            frmNew.txtProjectName.Text = sName
+            frmNew.txtPassword.Text = "SELENIUM"
+            frmNew.btnCreateProject.PerformClick()
+        End Using
+        Dim oDatabase As New SpiralDatabase
+        Assert.Equal(oDatabase.getProjecctID(sName), GlobalVariables.ProjectID)
+        Assert.Contains(sName, oDatabase.getProjecctsList())
+        Assert.Equal(sName, frmMain.tvwProjectExplorer.Nodes(0).Nodes(0).Text)
+        Dim frmOpen As frmOpenProject = SpiralTest.My.MyProject.Forms.frmOpenProject
+        frmOpen.Show()
+        Assert.Contains(sName, frmOpen.cmbProjects.Items.Cast(Of String))
+        frmOpen.Close()
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RefreshShowsAFolderAddedElsewhereAndCloseProjectEmptiesTheTree()
+        Dim oDatabase = TestDatabase.NewProject()
+        Dim frmMain As SpiralParent = SpiralTest.My.MyProject.Forms.SpiralParent
+        frmMain.Show()
+        frmMain.EnableProjectSpecificSettings()
+        GlobalFunctions.RefreshProject()
+        oDatabase.AddTestScriptPath("Elsewhere")
+        frmMain.RefreshProjectToolStripMenuItem.PerformClick()
+        Assert.Equal("Elsewhere", frmMain.tvwProjectExplorer.Nodes(0).Nodes(0).Nodes(3).Nodes(0).Text)
+        frmMain.CloseProjectToolStripMenuItem.PerformClick()
+        Assert.Empty(frmMain.tvwProjectExplorer.Nodes)
+        Assert.False(frmMain.ProjectToolStripMenuItem.Enabled)
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RunTimeVariablesShowsTheVariablesAndProjectPropertiesKeepABackslash()
+        TestDatabase.NewProject()
+        GlobalVariables.GolbalTestDataAddUpdate("Shown", "ann")
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        Dim asVariables As String() = Nothing
+        Modal.Answer(Nothing, Sub(frm)
+                                  asVariables = Modal.Controls(Of DataGridView)(frm).First().Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value) & "=" & CStr(r.Cells(1).Value)).ToArray()
+                                  frm.Close()
+                              End Sub)
+        frmMain.ProjectSettings.PerformClick()
+        Modal.Answer("Save", Sub(frm) CType(frm, ProjectProperties).txtALMTestPlanPath.Text = "Subject\A\Plan")
+        frmMain.MandatoryProperties.PerformClick()
+        Dim sShown As String = Nothing
+        Modal.Answer("Cancel", Sub(frm) sShown = CType(frm, ProjectProperties).txtALMTestPlanPath.Text)
+        frmMain.MandatoryProperties.PerformClick()
+        Modal.Done()
+        Assert.Contains("Shown=ann", asVariables)
+        Assert.Equal("Subject\A\Plan", sShown)
+        frmMain.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Opens an environment dialog of the Project menu, selects environment QA, reads its first row,
+    ''' adds the row given, and closes the dialog answering Yes to its save prompt.
+    ''' </summary>
+    Private Shared Function ShowEnvironment(ByVal mnuItem As ToolStripMenuItem, ByVal ParamArray asNewRow() As Object) As String()
+        Dim asShown As String() = Nothing
+        Modal.Answer(Nothing, Sub(frm)
+                                  Dim tvwTree As TreeView = Modal.Controls(Of TreeView)(frm).First()
+                                  tvwTree.SelectedNode = tvwTree.Nodes(0).Nodes(0)
+                                  Dim dgvRows As DataGridView = Modal.Controls(Of DataGridView)(frm).First()
+                                  asShown = {CStr(dgvRows.Rows(0).Cells(0).Value), CStr(dgvRows.Rows(0).Cells(1).Value)}
+                                  If asNewRow.Length > 0 Then dgvRows.Rows.Add(asNewRow)
+                                  dgvRows.CurrentCell = dgvRows.Rows(0).Cells(1)
+                                  frm.Close()
+                              End Sub)
+        Modal.Answer("Yes")
+        mnuItem.PerformClick()
+        Modal.Done()
+        Return asShown
+    End Function
+
+    <Fact>
+    Public Sub EnvironmentAndCredentialsRowsAreSavedAndShownOnReopen()
+        Dim oDatabase = TestDatabase.NewProject()
+        oDatabase.ExecuteSQLQuery("INSERT INTO environment (EnvironmentName,ProjectID) VALUES ('QA',@p0)", GlobalVariables.ProjectID)
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        For Each mnuItem As ToolStripMenuItem In {frmMain.EnvironmentToolStripMenuItem, frmMain.CredentialsToolStripMenuItem}
+            ShowEnvironment(mnuItem, "URL", "http://qa.test/a\b")
+            Assert.Equal({"URL", "http://qa.test/a\b"}, ShowEnvironment(mnuItem))
+        Next
         frmMain.Close()
     End Sub
 End Class

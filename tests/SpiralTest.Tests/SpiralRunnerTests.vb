@@ -1,4 +1,5 @@
 Imports SpiralRunner
+Imports System.Windows.Forms
 
 Public Class RunOptionFrmTests
     ''' <summary>
@@ -31,21 +32,17 @@ Public Class RunOptionFrmTests
         Return oDatabase
     End Function
 
-    Private Shared Function Results(ByVal oDatabase As SpiralDatabase, ByVal sSql As String) As String()
-        Return oDatabase.Import(sSql, GlobalVariables.ProjectID).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray()
-    End Function
-
     <Fact>
     Public Sub ARunOfAScriptPassesAtEveryLevelAndSkipsCommentedSteps()
         Dim oDatabase = NewLoginScript("//button[@id='go']")
         Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
             frmRun.Run("Test Scripts", "LoginScript", "")
         End Using
-        Assert.Equal({"PASS"}, Results(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
-        Assert.Equal({"PASS"}, Results(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
-        Assert.Equal({"PASS", "PASS", "PASS", "PASS", "PASS"}, Results(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
+        Assert.Equal({"PASS"}, TestDatabase.Column(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
+        Assert.Equal({"PASS"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
+        Assert.Equal({"PASS", "PASS", "PASS", "PASS", "PASS"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
         Assert.Equal("ann/Guest", GlobalVariables.objRuntimeTestData("Shown"))
-        Dim sTestSet As String = Results(oDatabase, "SELECT TestSetName FROM testresults WHERE ProjectID=@p0")(0)
+        Dim sTestSet As String = TestDatabase.Column(oDatabase, "SELECT TestSetName FROM testresults WHERE ProjectID=@p0")(0)
         Dim sLog As String = GlobalVariables.ProjectDirectory & "\Logs\" & MonthName(Now.Month) & "\" & Now.Day & "\" & sTestSet & ".xls"
         Dim dtLog As DataTable = New SpiralExcel().Import(sLog).Tables(0)
         Assert.Equal(5, dtLog.Rows.Count)
@@ -58,9 +55,9 @@ Public Class RunOptionFrmTests
         Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
             frmRun.Run("Test Scripts", "LoginScript", "")
         End Using
-        Assert.Equal({"FAIL"}, Results(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
-        Assert.Equal({"FAIL"}, Results(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
-        Assert.Equal({"PASS", "PASS", "PASS", "FAIL"}, Results(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
+        Assert.Equal({"FAIL"}, TestDatabase.Column(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
+        Assert.Equal({"FAIL"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
+        Assert.Equal({"PASS", "PASS", "PASS", "FAIL"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
     End Sub
 
     <Fact>
@@ -79,7 +76,35 @@ Public Class RunOptionFrmTests
         Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
             frmRun.Run("Test Scripts", "LoginScript", "")
         End Using
-        Assert.Equal({"PASS", "PASS"}, Results(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
+        Assert.Equal({"PASS", "PASS"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
+        Assert.Equal({"FAIL", "FAIL"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0 UNION ALL SELECT Result FROM batchresults WHERE ProjectID=@p0"))
         Assert.Equal("", GlobalVariables.TestExecutionStatus)
+    End Sub
+
+    ''' <summary>Double-clicks a node of the Logs tree and gives the grid of the tab it opens.</summary>
+    Private Shared Function OpenLog(ByVal frmMain As SpiralTest.SpiralParent, ByVal ndLog As TreeNode) As DataGridView
+        frmMain.tvwLogExplorer.SelectedNode = ndLog
+        GetType(TreeView).GetMethod("OnNodeMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmMain.tvwLogExplorer, {New TreeNodeMouseClickEventArgs(ndLog, MouseButtons.Left, 2, 0, 0)})
+        Return Modal.Controls(Of DataGridView)(frmMain.tabMain.TabPages(frmMain.tabMain.TabPages.Count - 1)).First()
+    End Function
+
+    <Fact>
+    Public Sub TheLogsTreeOpensTheRunItsBatchAndItsScriptWithTheirResults()
+        Dim oDatabase = NewLoginScript("//button[@id='go']")
+        Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
+            frmRun.Run("Test Scripts", "LoginScript", "")
+        End Using
+        Dim frmMain As SpiralTest.SpiralParent = MainWindow.Open()
+        frmMain.RefreshProjectToolStripMenuItem.PerformClick()
+        Dim ndTestSet As TreeNode = frmMain.tvwLogExplorer.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+        Assert.Equal({Now.Year.ToString, MonthName(Now.Month), Now.Day.ToString, TestDatabase.Column(oDatabase, "SELECT TestSetName FROM testresults WHERE ProjectID=@p0")(0)},
+                     {ndTestSet.Parent.Parent.Parent.Text, ndTestSet.Parent.Parent.Text, ndTestSet.Parent.Text, ndTestSet.Text})
+        Dim dgvLog As DataGridView = OpenLog(frmMain, ndTestSet)
+        Assert.Equal({"LoginScript", "PASS"}, {dgvLog.Rows(0).Cells(1).Value, dgvLog.Rows(0).Cells(3).Value})
+        dgvLog = OpenLog(frmMain, ndTestSet.Nodes(0))
+        Assert.Equal({"LoginScript", "PASS"}, {dgvLog.Rows(0).Cells(1).Value, dgvLog.Rows(0).Cells(3).Value})
+        dgvLog = OpenLog(frmMain, ndTestSet.Nodes(0).Nodes(0))
+        Assert.Equal({"PASS", "PASS", "PASS", "PASS", "PASS"}, dgvLog.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(3).Value).ToArray())
+        frmMain.Close()
     End Sub
 End Class

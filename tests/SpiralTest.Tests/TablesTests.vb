@@ -48,4 +48,222 @@ Public Class TablesTests
         Assert.Equal({"UserName"}, oDatabase.getTestDataColumnList(oDatabase.getTestDataFileID("Table1")).ToArray())
         frmMain.Close()
     End Sub
+
+    ''' <summary>
+    ''' The login component (ProjectJobsTests) and an unused one with a step in folder Common, a test
+    ''' script Smoke\LoginTest that uses the login component, and a batch Runs\Nightly that runs it.
+    ''' </summary>
+    Private Shared Function AddScriptAndBatch() As SpiralDatabase
+        Dim oDatabase = TestDatabase.NewProject()
+        ProjectJobsTests.AddLoginComponent(oDatabase)
+        oDatabase.AddTestScriptComponent("Spare", oDatabase.getTestScriptComponentPathID("Common"))
+        oDatabase.ExecuteSQLQuery("INSERT INTO componentsteps VALUES (1,@p0,@p1,'','Browser','CloseBrowser','','','','')", oDatabase.getTestScriptComponentID("Spare", oDatabase.getTestScriptComponentPathID("Common")), GlobalVariables.ProjectID)
+        oDatabase.AddTestScriptPath("Smoke")
+        oDatabase.AddTestScript("LoginTest", oDatabase.getTestScriptPathID("Smoke"))
+        oDatabase.ExecuteSQLQuery("INSERT INTO scriptsteps VALUES (1,@p0,@p1,'Common','SignIn','','Sign in','','')", oDatabase.getTestScriptID("LoginTest"), GlobalVariables.ProjectID)
+        oDatabase.AddBatchScriptFolderPath("Runs")
+        oDatabase.AddBatchScript("Nightly", oDatabase.getBatchScriptPathID("Runs"))
+        oDatabase.ExecuteSQLQuery("INSERT INTO batchscriptsteps VALUES (@p0,@p1,'LoginTest','True','','')", oDatabase.getBatchScriptID("Nightly"), GlobalVariables.ProjectID)
+        Return oDatabase
+    End Function
+
+    <Fact>
+    Public Sub DeleteFolderRemovesAnEmptyFolderAndRefusesOneThatHoldsATable()
+        Dim oDatabase = AddScriptAndBatch()
+        oDatabase.AddTestScriptComponentPath("Empty")
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Common")
+        Modal.Answer("OK")
+        frmMain.cmsPEDeleteFolder.PerformClick()
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Empty")
+        Modal.Answer("Yes")
+        frmMain.cmsPEDeleteFolder.PerformClick()
+        Modal.Done()
+        Assert.Equal({"Common"}, oDatabase.getFoldersList("ScriptComponent").ToArray())
+        Assert.Equal({"Common"}, MainWindow.Texts(MainWindow.Node(frmMain, "Test Script Components")))
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PastingACopiedObjectMapPageCopiesItsObjectsWithTheirXml()
+        Dim oDatabase = AddScriptAndBatch()
+        oDatabase.ExecuteSQLQuery("UPDATE objectsinfo SET ObjectPropertyXML=CONCAT('<object name=""',ObjectName,'""/>') WHERE ProjectID=@p0", GlobalVariables.ProjectID)
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Object Map", "Web", "Login")
+        frmMain.cmsPECopy.PerformClick()
+        frmMain.cmsPEPaste.PerformClick()
+        Assert.Equal({"Login", "Copy of Login"}, MainWindow.Texts(MainWindow.Node(frmMain, "Object Map", "Web")))
+        Dim sObjects As String = "SELECT CONCAT_WS('|',SrNo,ObjectName,ObjectProperty,ObjectPropertyValue,ObjectPropertyXML) FROM objectsinfo WHERE ProjectID=@p0 AND PageID=@p1 ORDER BY SrNo"
+        Dim asCopied As String() = TestDatabase.Column(oDatabase, sObjects, oDatabase.getObjectPageID("Copy of Login", 3))
+        Assert.Equal(TestDatabase.Column(oDatabase, sObjects, oDatabase.getObjectPageID("Login", 3)), asCopied)
+        Assert.Equal("2|WebButton::Go|xpath|//button|<object name=""WebButton::Go""/>", asCopied(1))
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRefusesAComponentThatAScriptUsesAndRemovesAnUnusedOne()
+        Dim oDatabase = AddScriptAndBatch()
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Common", "SignIn")
+        Modal.Answer("OK")
+        frmMain.cmsPEDelete.PerformClick()
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Common", "Spare")
+        Modal.Answer("Yes")
+        frmMain.cmsPEDelete.PerformClick()
+        Modal.Done()
+        Assert.Equal({"SignIn"}, MainWindow.Texts(MainWindow.Node(frmMain, "Test Script Components", "Common")))
+        Assert.Equal({"SignIn"}, TestDatabase.Column(oDatabase, "SELECT ComponentName FROM testscriptcomponents WHERE ProjectID=@p0"))
+        Assert.Equal({"StartWebApplication", "SetText", "SetText"}, TestDatabase.Column(oDatabase, "SELECT Action FROM componentsteps WHERE ProjectID=@p0 ORDER BY SrNo"))
+        frmMain.Close()
+    End Sub
+
+    ''' <summary>Renames a table as the user does: Rename on the tree's menu, a new label, Enter.</summary>
+    Private Shared Sub Rename(ByVal frmMain As SpiralParent, ByVal ndTable As TreeNode, ByVal sNewName As String)
+        frmMain.tvwProjectExplorer.SelectedNode = ndTable
+        frmMain.cmsPERename.PerformClick()
+        Modal.Controls(Of TextBox)(frmMain.tvwProjectExplorer).First().Text = sNewName
+        ndTable.EndEdit(False)
+    End Sub
+
+    <Fact>
+    Public Sub RenamingATestScriptReachesItsBatchAndAnOpenBatchKeepsItsTab()
+        Dim oDatabase = AddScriptAndBatch()
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        Rename(frmMain, MainWindow.Node(frmMain, "Test Scripts", "Smoke", "LoginTest"), "SignInTest")
+        Assert.Equal({"SignInTest"}, TestDatabase.Column(oDatabase, "SELECT SuiteTableName FROM batchscriptsteps WHERE ProjectID=@p0"))
+        frmMain.OpenTable("Nightly", TableType.CycleDriverTables, "", True)
+        Rename(frmMain, MainWindow.Node(frmMain, "Batch Scripts", "Runs", "Nightly"), "Weekly")
+        Assert.Equal({"BatchTab\Weekly"}, MainWindow.Tabs(frmMain))
+        frmMain.SaveTable()
+        Assert.Equal({"SignInTest"}, TestDatabase.Column(oDatabase, "SELECT SuiteTableName FROM batchscriptsteps WHERE ProjectID=@p0 AND ScriptID=@p1", oDatabase.getBatchScriptID("Weekly")))
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DraggingATestScriptOntoAnotherFolderMovesIt()
+        Dim oDatabase = AddScriptAndBatch()
+        oDatabase.AddTestScriptPath("Regression")
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        Dim tvwProject As TreeView = frmMain.tvwProjectExplorer
+        tvwProject.ExpandAll()
+        tvwProject.SelectedNode = MainWindow.Node(frmMain, "Test Scripts", "Smoke", "LoginTest")
+        Dim ndTarget As TreeNode = MainWindow.Node(frmMain, "Test Scripts", "Regression")
+        DragNode(tvwProject, "DragDrop", tvwProject.SelectedNode, tvwProject.PointToScreen(New Drawing.Point(ndTarget.Bounds.X + 2, ndTarget.Bounds.Y + 2)))
+        Assert.Equal({"LoginTest"}, MainWindow.Texts(ndTarget))
+        Assert.Empty(MainWindow.Node(frmMain, "Test Scripts", "Smoke").Nodes)
+        Assert.Equal({oDatabase.getTestScriptPathID("Regression").ToString}, TestDatabase.Column(oDatabase, "SELECT FolderPath FROM testscripts WHERE ProjectID=@p0"))
+        frmMain.Close()
+    End Sub
+
+    Private Shared Sub SelectRow(ByVal dgvGrid As DataGridView, ByVal iRow As Integer)
+        dgvGrid.CurrentCell = dgvGrid.Rows(iRow).Cells(1)
+        dgvGrid.ClearSelection()
+        dgvGrid.Rows(iRow).Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub RowEditsOfAComponentAreSavedInTheirOrderWithCommentsAndBreakpoints()
+        Dim oDatabase = AddScriptAndBatch()
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.OpenTable("Common\SignIn", TableType.StepTables, "", True)
+        Dim dgvSteps As DataGridView = CType(frmMain.tabMain.TabPages(0).Controls(0), ucStepTable).dgvStepTable
+        SelectRow(dgvSteps, 0)
+        frmMain.cmsAboveSelectedRow.PerformClick()
+        dgvSteps.Rows(0).Cells(2).Value = "Browser"
+        dgvSteps.Rows(0).Cells(3).Value = "CloseBrowser"
+        SelectRow(dgvSteps, 1)
+        frmMain.cmsCopyRows.PerformClick()
+        SelectRow(dgvSteps, 3)
+        frmMain.cmsPasteRows.PerformClick()
+        SelectRow(dgvSteps, 2)
+        frmMain.cmsCommentRows.PerformClick()
+        SelectRow(dgvSteps, 3)
+        frmMain.cmsInsertBreakpoint.PerformClick()
+        SelectRow(dgvSteps, 4)
+        frmMain.cmsDeleteRows.PerformClick()
+        frmMain.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal({"1 CloseBrowser ", "2 StartWebApplication ", "3 SetText YES", "4 StartWebApplication PAUSE"},
+                     TestDatabase.Column(oDatabase, "SELECT CONCAT_WS(' ',SrNo,Action,IsCommented) FROM componentsteps WHERE ProjectID=@p0 AND TestScriptComponentID=@p1 ORDER BY SrNo",
+                                         oDatabase.getTestScriptComponentID("SignIn", oDatabase.getTestScriptComponentPathID("Common"))))
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CloseAllButThisKeepsTheSelectedTabAndCloseAllClosesTheRest()
+        AddScriptAndBatch()
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.OpenTable("Common\SignIn", TableType.StepTables, "", True)
+        frmMain.OpenTable("LoginTest", TableType.SuiteTables, "", True)
+        frmMain.OpenTable("Nightly", TableType.CycleDriverTables, "", True)
+        frmMain.tabMain.SelectedIndex = 1
+        frmMain.cmsMainTabCloseAllButThis.PerformClick()
+        Assert.Equal({"ScriptTab\LoginTest"}, MainWindow.Tabs(frmMain))
+        frmMain.cmsMainTabCloseAll.PerformClick()
+        Assert.Empty(frmMain.tabMain.TabPages)
+        frmMain.Close()
+    End Sub
+
+    ''' <summary>Raises a drag event of the control with a tree node as its data, as a drag from the project tree does.</summary>
+    Private Shared Sub DragNode(ByVal oTarget As Control, ByVal sEvent As String, ByVal ndDragged As TreeNode, ByVal ptScreen As Drawing.Point)
+        Dim eDrag As New DragEventArgs(New DataObject(ndDragged), 0, ptScreen.X, ptScreen.Y, DragDropEffects.Move, DragDropEffects.Move)
+        GetType(Control).GetMethod("On" & sEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oTarget, {eDrag})
+    End Sub
+
+    <Fact>
+    Public Sub DraggingAnObjectMapPageOntoAComponentAddsAStepPerObject()
+        AddScriptAndBatch()
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.OpenTable("Common\Spare", TableType.StepTables, "", True)
+        Dim dgvSteps As DataGridView = CType(frmMain.tabMain.TabPages(0).Controls(0), ucStepTable).dgvStepTable
+        DragNode(dgvSteps, "DragEnter", MainWindow.Node(frmMain, "Object Map", "Web", "Login"), Drawing.Point.Empty)
+        Assert.Equal({"|Browser|CloseBrowser|", "Login|WebEdit::User|SetText|PV#User", "Login|WebButton::Go|Click|PV#Go"},
+                     dgvSteps.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", Enumerable.Range(1, 4).Select(Function(i) CStr(r.Cells(i).Value)))).ToArray())
+        Modal.Answer("No")
+        frmMain.Close()
+        Modal.Done()
+    End Sub
+
+    <Fact>
+    Public Sub AddRemoveColumnsKeepsTheDataOfTheKeptColumns()
+        Dim oDatabase = TestDatabase.NewProject()
+        oDatabase.AddTestDataFolderPath("Data")
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdata (TestDataTableName,ProjectID,FolderPath) VALUES ('Users',@p0,@p1)", GlobalVariables.ProjectID, oDatabase.getTestDataPathID("Data"))
+        Dim iTable As Integer = oDatabase.getTestDataFileID("Users")
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatacolumns VALUES (1,'UserName',@p1,@p0),(2,'Role',@p1,@p0)", GlobalVariables.ProjectID, iTable)
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatavalues VALUES (1,1,@p1,@p0,'LoginScript'),(1,2,@p1,@p0,'ann'),(1,3,@p1,@p0,'Admin')", GlobalVariables.ProjectID, iTable)
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.OpenTable("Users", TableType.TestData, "", True)
+        frmMain.AddRemoveColumns.PerformClick()
+        Using frmColumns As AddColumnsToExistingTable = Application.OpenForms.OfType(Of AddColumnsToExistingTable).Single()
+            frmColumns.listColumns.SelectedItem = "Role"
+            frmColumns.btnRemove.PerformClick()
+            frmColumns.txtColumnName.Text = "Password"
+            frmColumns.btnAdd.PerformClick()
+            frmColumns.btnOK.PerformClick()
+        End Using
+        frmMain.SaveTable()
+        Assert.Equal({"UserName", "Password"}, oDatabase.getTestDataColumnList(iTable).ToArray())
+        Assert.Equal({"LoginScript", "ann", ""}, TestDatabase.Column(oDatabase, "SELECT Value FROM testdatavalues WHERE ProjectID=@p0 AND TableID=@p1 ORDER BY RowID, ColID", iTable))
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheExternalComponentPickerWritesProjectGroupAndComponentIntoTheStep()
+        AddScriptAndBatch()
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.OpenTable("LoginTest", TableType.SuiteTables, "", True)
+        Dim dgvScript As DataGridView = CType(frmMain.tabMain.TabPages(0).Controls(0), ucSuiteTable).dgvSuiteTable
+        dgvScript.Rows(0).Cells(1).Value = "ExternalProjectComponent"
+        dgvScript.CurrentCell = dgvScript.Rows(0).Cells(2)
+        Modal.Answer("Select", Sub(frm)
+                                   Dim tvwProjects As TreeView = CType(frm, ExternalProjectComponentFrm).tvWExternalProject
+                                   tvwProjects.SelectedNode = tvwProjects.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = GlobalVariables.ProjectName).Nodes(0).Nodes(0).Nodes(0)
+                               End Sub)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgvScript, {New DataGridViewCellEventArgs(2, 0)})
+        Modal.Done()
+        Assert.Equal(GlobalVariables.ProjectName & ".Common.SignIn", dgvScript.Rows(0).Cells(2).Value)
+        Modal.Answer("No")
+        frmMain.Close()
+        Modal.Done()
+    End Sub
 End Class
