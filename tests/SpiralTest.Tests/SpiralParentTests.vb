@@ -48,10 +48,7 @@ Public Class SpiralParentTests
     <Fact>
     Public Sub RefreshShowsAFolderAddedElsewhereAndCloseProjectEmptiesTheTree()
         Dim oDatabase = TestDatabase.NewProject()
-        Dim frmMain As SpiralParent = SpiralTest.My.MyProject.Forms.SpiralParent
-        frmMain.Show()
-        frmMain.EnableProjectSpecificSettings()
-        GlobalFunctions.RefreshProject()
+        Dim frmMain As SpiralParent = MainWindow.Open()
         oDatabase.AddTestScriptPath("Elsewhere")
         frmMain.RefreshProjectToolStripMenuItem.PerformClick()
         Assert.Equal("Elsewhere", frmMain.tvwProjectExplorer.Nodes(0).Nodes(0).Nodes(3).Nodes(0).Text)

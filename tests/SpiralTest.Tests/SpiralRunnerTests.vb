@@ -32,12 +32,18 @@ Public Class RunOptionFrmTests
         Return oDatabase
     End Function
 
-    <Fact>
-    Public Sub ARunOfAScriptPassesAtEveryLevelAndSkipsCommentedSteps()
-        Dim oDatabase = NewLoginScript("//button[@id='go']")
+    ''' <summary>The login script of NewLoginScript, run.</summary>
+    Private Shared Function RunLoginScript(ByVal sButtonXpath As String) As SpiralDatabase
+        Dim oDatabase = NewLoginScript(sButtonXpath)
         Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
             frmRun.Run("Test Scripts", "LoginScript", "")
         End Using
+        Return oDatabase
+    End Function
+
+    <Fact>
+    Public Sub ARunOfAScriptPassesAtEveryLevelAndSkipsCommentedSteps()
+        Dim oDatabase = RunLoginScript("//button[@id='go']")
         Assert.Equal({"PASS"}, TestDatabase.Column(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
         Assert.Equal({"PASS"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
         Assert.Equal({"PASS", "PASS", "PASS", "PASS", "PASS"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
@@ -51,10 +57,7 @@ Public Class RunOptionFrmTests
 
     <Fact>
     Public Sub AWrongLocatorFailsTheStepScriptAndBatch()
-        Dim oDatabase = NewLoginScript("//button[@id='nosuch']")
-        Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
-            frmRun.Run("Test Scripts", "LoginScript", "")
-        End Using
+        Dim oDatabase = RunLoginScript("//button[@id='nosuch']")
         Assert.Equal({"FAIL"}, TestDatabase.Column(oDatabase, "SELECT Result FROM batchresults WHERE ProjectID=@p0"))
         Assert.Equal({"FAIL"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptresults WHERE ProjectID=@p0"))
         Assert.Equal({"PASS", "PASS", "PASS", "FAIL"}, TestDatabase.Column(oDatabase, "SELECT Result FROM testscriptcomponentresults WHERE ProjectID=@p0 ORDER BY ID"))
@@ -90,10 +93,7 @@ Public Class RunOptionFrmTests
 
     <Fact>
     Public Sub TheLogsTreeOpensTheRunItsBatchAndItsScriptWithTheirResults()
-        Dim oDatabase = NewLoginScript("//button[@id='go']")
-        Using frmRun As New RunOptionFrm("", "", "Test Scripts", "LoginScript", Nothing)
-            frmRun.Run("Test Scripts", "LoginScript", "")
-        End Using
+        Dim oDatabase = RunLoginScript("//button[@id='go']")
         Dim frmMain As SpiralTest.SpiralParent = MainWindow.Open()
         frmMain.RefreshProjectToolStripMenuItem.PerformClick()
         Dim ndTestSet As TreeNode = frmMain.tvwLogExplorer.Nodes(0).Nodes(0).Nodes(0).Nodes(0)

@@ -9,10 +9,7 @@ Public Class TablesTests
     <Fact>
     Public Sub NewTablesOpenSaveAndRefreshForEveryKind()
         Dim oDatabase = TestDatabase.NewProject()
-        Dim frmMain As SpiralParent = SpiralTest.My.MyProject.Forms.SpiralParent
-        frmMain.Show()
-        frmMain.EnableProjectSpecificSettings()
-        GlobalFunctions.RefreshProject()
+        Dim frmMain As SpiralParent = MainWindow.Open()
         For iKind As Integer = 0 To 4
             Dim ndCategory As TreeNode = frmMain.tvwProjectExplorer.Nodes(0).Nodes(0).Nodes(iKind)
             frmMain.tvwProjectExplorer.SelectedNode = ndCategory
