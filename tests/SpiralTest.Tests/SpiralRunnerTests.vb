@@ -87,7 +87,7 @@ Public Class RunOptionFrmTests
     ''' <summary>Double-clicks a node of the Logs tree and gives the grid of the tab it opens.</summary>
     Private Shared Function OpenLog(ByVal frmMain As SpiralTest.SpiralParent, ByVal ndLog As TreeNode) As DataGridView
         frmMain.tvwLogExplorer.SelectedNode = ndLog
-        GetType(TreeView).GetMethod("OnNodeMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmMain.tvwLogExplorer, {New TreeNodeMouseClickEventArgs(ndLog, MouseButtons.Left, 2, 0, 0)})
+        MainWindow.Raise(frmMain.tvwLogExplorer, "NodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(ndLog, MouseButtons.Left, 2, 0, 0))
         Return Modal.Controls(Of DataGridView)(frmMain.tabMain.TabPages(frmMain.tabMain.TabPages.Count - 1)).First()
     End Function
 

@@ -202,8 +202,7 @@ Public Class TablesTests
 
     ''' <summary>Raises a drag event of the control with a tree node as its data, as a drag from the project tree does.</summary>
     Private Shared Sub DragNode(ByVal oTarget As Control, ByVal sEvent As String, ByVal ndDragged As TreeNode, ByVal ptScreen As Drawing.Point)
-        Dim eDrag As New DragEventArgs(New DataObject(ndDragged), 0, ptScreen.X, ptScreen.Y, DragDropEffects.Move, DragDropEffects.Move)
-        GetType(Control).GetMethod("On" & sEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oTarget, {eDrag})
+        MainWindow.Raise(oTarget, sEvent, New DragEventArgs(New DataObject(ndDragged), 0, ptScreen.X, ptScreen.Y, DragDropEffects.Move, DragDropEffects.Move))
     End Sub
 
     <Fact>
@@ -256,7 +255,7 @@ Public Class TablesTests
                                    Dim tvwProjects As TreeView = CType(frm, ExternalProjectComponentFrm).tvWExternalProject
                                    tvwProjects.SelectedNode = tvwProjects.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = GlobalVariables.ProjectName).Nodes(0).Nodes(0).Nodes(0)
                                End Sub)
-        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgvScript, {New DataGridViewCellEventArgs(2, 0)})
+        MainWindow.Raise(dgvScript, "CellClick", New DataGridViewCellEventArgs(2, 0))
         Modal.Done()
         Assert.Equal(GlobalVariables.ProjectName & ".Common.SignIn", dgvScript.Rows(0).Cells(2).Value)
         Modal.Answer("No")

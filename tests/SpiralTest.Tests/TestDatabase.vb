@@ -37,6 +37,11 @@ Public Module MainWindow
         Return ndCurrent
     End Function
 
+    ''' <summary>Raises an event of a control through its own On... method, as the mouse does.</summary>
+    Public Sub Raise(ByVal oControl As Windows.Forms.Control, ByVal sEvent As String, ByVal eArgs As EventArgs)
+        oControl.GetType().GetMethod("On" & sEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {eArgs})
+    End Sub
+
     Public Function Tabs(ByVal frmMain As SpiralTest.SpiralParent) As String()
         Return frmMain.tabMain.TabPages.Cast(Of Windows.Forms.TabPage).Select(Function(p) p.Text).ToArray()
     End Function
