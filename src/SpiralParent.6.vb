@@ -594,7 +594,7 @@ Partial Public Class SpiralParent
             Dim strReferences As String = String.Empty
             Select Case renamedTableType
                 Case TableType.StepTables.ToString
-                    strReferences = "scriptsteps WHERE StepName=@p0"
+                    strReferences = "scriptsteps WHERE StepName=@p0 AND ComponentGroupName=@p2"
                 Case TableType.SuiteTables.ToString
                     strReferences = "batchscriptsteps WHERE SuiteTableName=@p0"
                 Case TableType.TestData.ToString
@@ -604,7 +604,7 @@ Partial Public Class SpiralParent
             End Select
             If strReferences = String.Empty Then Exit Sub
             If IsTableDeleted Then
-                CanReflectChange = objUTAF.Import("SELECT COUNT(*) FROM " & strReferences & " AND ProjectID=@p1", OldValue, GlobalVariables.ProjectID).Tables(0).Rows(0)(0) = 0
+                CanReflectChange = objUTAF.Import("SELECT COUNT(*) FROM " & strReferences & " AND ProjectID=@p1", OldValue, GlobalVariables.ProjectID, tvwProjectExplorer.SelectedNode.Parent.Text).Tables(0).Rows(0)(0) = 0
             ElseIf renamedTableType = TableType.SuiteTables.ToString Then
                 objUTAF.ExecuteSQLQuery("UPDATE batchscriptsteps SET SuiteTableName=@p2 WHERE SuiteTableName=@p0 AND ProjectID=@p1", OldValue, GlobalVariables.ProjectID, NewValue)
             End If

@@ -250,12 +250,15 @@ Partial Public Class SpiralParent
                     Case "SuiteLog"
                 End Select
             End If
-            Me.tabMain.TabPages.Remove(Me.tabMain.SelectedTab)
-            ' After removal the tab to the left is selected. When the first tab is closed, the
-            ' TabControl picks the new selection itself.
+            ' The tab to the left is selected before the closing tab is removed; when the first
+            ' tab closes, the next one is. Mono shows no page for a selection it makes itself.
+            Dim tpClosing As TabPage = Me.tabMain.SelectedTab
             If nIndex > 0 Then
                 Me.tabMain.SelectedTab = Me.tabMain.TabPages(nIndex - 1)
+            ElseIf Me.tabMain.TabPages.Count > 1 Then
+                Me.tabMain.SelectedIndex = 1
             End If
+            Me.tabMain.TabPages.Remove(tpClosing)
         End If
     End Sub
 

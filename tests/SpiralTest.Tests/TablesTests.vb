@@ -98,19 +98,22 @@ Public Class TablesTests
     End Sub
 
     <Fact>
-    Public Sub DeleteRefusesAComponentThatAScriptUsesAndRemovesAnUnusedOne()
+    Public Sub DeleteRefusesAComponentThatAScriptUsesAndRemovesOneOfTheSameNameInAnotherFolder()
         Dim oDatabase = AddScriptAndBatch()
+        oDatabase.AddTestScriptComponentPath("Shared")
+        oDatabase.AddTestScriptComponent("SignIn", oDatabase.getTestScriptComponentPathID("Shared"))
         Dim frmMain As SpiralParent = MainWindow.Open()
         frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Common", "SignIn")
         Modal.Answer("OK")
         frmMain.cmsPEDelete.PerformClick()
-        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Common", "Spare")
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Shared", "SignIn")
         Modal.Answer("Yes")
         frmMain.cmsPEDelete.PerformClick()
         Modal.Done()
-        Assert.Equal({"SignIn"}, MainWindow.Texts(MainWindow.Node(frmMain, "Test Script Components", "Common")))
-        Assert.Equal({"SignIn"}, TestDatabase.Column(oDatabase, "SELECT ComponentName FROM testscriptcomponents WHERE ProjectID=@p0"))
-        Assert.Equal({"StartWebApplication", "SetText", "SetText"}, TestDatabase.Column(oDatabase, "SELECT Action FROM componentsteps WHERE ProjectID=@p0 ORDER BY SrNo"))
+        Assert.Empty(MainWindow.Node(frmMain, "Test Script Components", "Shared").Nodes)
+        Assert.Equal({"SignIn", "Spare"}, MainWindow.Texts(MainWindow.Node(frmMain, "Test Script Components", "Common")))
+        Assert.Equal({"SignIn", "Spare"}, TestDatabase.Column(oDatabase, "SELECT ComponentName FROM testscriptcomponents WHERE ProjectID=@p0 ORDER BY ID"))
+        Assert.Equal({"StartWebApplication", "SetText", "SetText", "CloseBrowser"}, TestDatabase.Column(oDatabase, "SELECT Action FROM componentsteps WHERE ProjectID=@p0 ORDER BY TestScriptComponentID, SrNo"))
         frmMain.Close()
     End Sub
 
@@ -186,7 +189,7 @@ Public Class TablesTests
     End Sub
 
     <Fact>
-    Public Sub CloseAllButThisKeepsTheSelectedTabAndCloseAllClosesTheRest()
+    Public Sub CloseAllButThisKeepsTheSelectedTabShownAndCloseAllClosesTheRest()
         AddScriptAndBatch()
         Dim frmMain As SpiralParent = MainWindow.Open()
         frmMain.OpenTable("Common\SignIn", TableType.StepTables, "", True)
@@ -195,6 +198,7 @@ Public Class TablesTests
         frmMain.tabMain.SelectedIndex = 1
         frmMain.cmsMainTabCloseAllButThis.PerformClick()
         Assert.Equal({"ScriptTab\LoginTest"}, MainWindow.Tabs(frmMain))
+        Assert.True(frmMain.tabMain.SelectedTab.Visible)
         frmMain.cmsMainTabCloseAll.PerformClick()
         Assert.Empty(frmMain.tabMain.TabPages)
         frmMain.Close()
