@@ -319,6 +319,12 @@ Partial Public Class SpiralParent
                                 ' "Pages\Login" matches node "Login". With no backslash, IndexOf
                                 ' gives -1 and Substring(0) compares the whole title.
                                 If strTabPagePath.Substring(strTabPagePath.IndexOf("\") + 1) = tvwProjectExplorer.SelectedNode.Text Then
+                                    ' A selected tab first hands the selection to its left neighbour,
+                                    ' or to the next tab when it is the first, as CloseTable does.
+                                    ' Mono shows no page for a selection it makes itself.
+                                    If tabMain.SelectedIndex = nTabMainTabPageCount Then
+                                        tabMain.SelectedIndex = If(nTabMainTabPageCount > 0, nTabMainTabPageCount - 1, Math.Min(1, tabMain.TabPages.Count - 1))
+                                    End If
                                     tabMain.TabPages.RemoveAt(nTabMainTabPageCount)
                                     Exit Do
                                 End If
@@ -371,11 +377,15 @@ Partial Public Class SpiralParent
                         Do Until nTabMainTabPageCount > tabMain.TabPages.Count - 1
                             If tabMain.TabPages.Count > 0 Then      'delete respective tabpage of node which is being deleted
                                 Dim strTabPath As String = tabMain.TabPages(nTabMainTabPageCount).Text
-                                ' Takes only the last backslash segment, so "Scripts\Smoke\Login"
-                                ' gives "Login". The object map loop above would give
-                                ' "Smoke\Login" for the same title.
+                                ' Compares the last backslash segment, so "ScriptTab\Login" gives
+                                ' "Login". A component's title, "ScriptComponent\Comps\Login", also
+                                ' holds its folder, which must be the node's folder.
                                 Dim strNode As String = strTabPath.Split("\"c)(strTabPath.Split("\"c).Count - 1)
-                                If strNode = tvwProjectExplorer.SelectedNode.Text Then
+                                If strNode = tvwProjectExplorer.SelectedNode.Text AndAlso (strTabPath.Split("\"c).Count < 3 OrElse strTabPath.Split("\"c)(1) = tvwProjectExplorer.SelectedNode.Parent.Text) Then
+                                    ' The selection moves first, as in the object map loop above.
+                                    If tabMain.SelectedIndex = nTabMainTabPageCount Then
+                                        tabMain.SelectedIndex = If(nTabMainTabPageCount > 0, nTabMainTabPageCount - 1, Math.Min(1, tabMain.TabPages.Count - 1))
+                                    End If
                                     tabMain.TabPages.RemoveAt(nTabMainTabPageCount)
                                     Exit Do
                                 End If
