@@ -319,13 +319,7 @@ Partial Public Class SpiralParent
                                 ' "Pages\Login" matches node "Login". With no backslash, IndexOf
                                 ' gives -1 and Substring(0) compares the whole title.
                                 If strTabPagePath.Substring(strTabPagePath.IndexOf("\") + 1) = tvwProjectExplorer.SelectedNode.Text Then
-                                    ' A selected tab first hands the selection to its left neighbour,
-                                    ' or to the next tab when it is the first, as CloseTable does.
-                                    ' Mono shows no page for a selection it makes itself.
-                                    If tabMain.SelectedIndex = nTabMainTabPageCount Then
-                                        tabMain.SelectedIndex = If(nTabMainTabPageCount > 0, nTabMainTabPageCount - 1, Math.Min(1, tabMain.TabPages.Count - 1))
-                                    End If
-                                    tabMain.TabPages.RemoveAt(nTabMainTabPageCount)
+                                    RemoveTab(nTabMainTabPageCount)
                                     Exit Do
                                 End If
                             End If
@@ -382,11 +376,7 @@ Partial Public Class SpiralParent
                                 ' holds its folder, which must be the node's folder.
                                 Dim strNode As String = strTabPath.Split("\"c)(strTabPath.Split("\"c).Count - 1)
                                 If strNode = tvwProjectExplorer.SelectedNode.Text AndAlso (strTabPath.Split("\"c).Count < 3 OrElse strTabPath.Split("\"c)(1) = tvwProjectExplorer.SelectedNode.Parent.Text) Then
-                                    ' The selection moves first, as in the object map loop above.
-                                    If tabMain.SelectedIndex = nTabMainTabPageCount Then
-                                        tabMain.SelectedIndex = If(nTabMainTabPageCount > 0, nTabMainTabPageCount - 1, Math.Min(1, tabMain.TabPages.Count - 1))
-                                    End If
-                                    tabMain.TabPages.RemoveAt(nTabMainTabPageCount)
+                                    RemoveTab(nTabMainTabPageCount)
                                     Exit Do
                                 End If
                             End If

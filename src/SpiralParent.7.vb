@@ -250,16 +250,17 @@ Partial Public Class SpiralParent
                     Case "SuiteLog"
                 End Select
             End If
-            ' The tab to the left is selected before the closing tab is removed; when the first
-            ' tab closes, the next one is. Mono shows no page for a selection it makes itself.
-            Dim tpClosing As TabPage = Me.tabMain.SelectedTab
-            If nIndex > 0 Then
-                Me.tabMain.SelectedTab = Me.tabMain.TabPages(nIndex - 1)
-            ElseIf Me.tabMain.TabPages.Count > 1 Then
-                Me.tabMain.SelectedIndex = 1
-            End If
-            Me.tabMain.TabPages.Remove(tpClosing)
+            RemoveTab(nIndex)
         End If
+    End Sub
+
+    ''' <summary>Removes a tab. When it is the selected one, the tab to its left is selected first,
+    ''' or the next one when it is the first tab: Mono shows no page for a selection it makes itself.</summary>
+    Private Sub RemoveTab(ByVal nIndex As Integer)
+        If Me.tabMain.SelectedIndex = nIndex Then
+            Me.tabMain.SelectedIndex = If(nIndex > 0, nIndex - 1, Math.Min(1, Me.tabMain.TabPages.Count - 1))
+        End If
+        Me.tabMain.TabPages.RemoveAt(nIndex)
     End Sub
 
     Private Function HasChanged() As Boolean
