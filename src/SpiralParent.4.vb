@@ -315,10 +315,9 @@ Partial Public Class SpiralParent
                             If tabMain.TabPages.Count > 0 Then                                          'delete respective tabpage of node which is being deleted
                                 Dim strTabPagePath As String
                                 strTabPagePath = tabMain.TabPages(nTabMainTabPageCount).Text
-                                ' Compares everything after the first backslash, so a tab titled
-                                ' "Pages\Login" matches node "Login". With no backslash, IndexOf
-                                ' gives -1 and Substring(0) compares the whole title.
-                                If strTabPagePath.Substring(strTabPagePath.IndexOf("\") + 1) = tvwProjectExplorer.SelectedNode.Text Then
+                                ' Compares the whole title: the tree opens a page as "ObjectMap\<name>",
+                                ' New Table as "ObjectMap\<folder>\<name>".
+                                If strTabPagePath = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Text OrElse strTabPagePath = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & tvwProjectExplorer.SelectedNode.Text Then
                                     RemoveTab(nTabMainTabPageCount)
                                     Exit Do
                                 End If
@@ -368,14 +367,13 @@ Partial Public Class SpiralParent
                             objUTAF.ExecuteSQLQuery(strQuery)
                         End If
                         Dim nTabMainTabPageCount As Integer = 0
+                        ' Compares the whole title the program gives the deleted table's tab, e.g.
+                        ' "ScriptTab\Login" or, with the component's folder, "ScriptComponent\Comps\Login".
+                        Dim strTabTitle As String = If(strTableType = "Test Script Components", "ScriptComponent\" & tvwProjectExplorer.SelectedNode.Parent.Text, If(strTableType = "Test Scripts", "ScriptTab", If(strTableType = "Batch Scripts", "BatchTab", "TestData"))) & "\" & tvwProjectExplorer.SelectedNode.Text
                         Do Until nTabMainTabPageCount > tabMain.TabPages.Count - 1
                             If tabMain.TabPages.Count > 0 Then      'delete respective tabpage of node which is being deleted
                                 Dim strTabPath As String = tabMain.TabPages(nTabMainTabPageCount).Text
-                                ' Compares the last backslash segment, so "ScriptTab\Login" gives
-                                ' "Login". A component's title, "ScriptComponent\Comps\Login", also
-                                ' holds its folder, which must be the node's folder.
-                                Dim strNode As String = strTabPath.Split("\"c)(strTabPath.Split("\"c).Count - 1)
-                                If strNode = tvwProjectExplorer.SelectedNode.Text AndAlso (strTabPath.Split("\"c).Count < 3 OrElse strTabPath.Split("\"c)(1) = tvwProjectExplorer.SelectedNode.Parent.Text) Then
+                                If strTabPath = strTabTitle Then
                                     RemoveTab(nTabMainTabPageCount)
                                     Exit Do
                                 End If

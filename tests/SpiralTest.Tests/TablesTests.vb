@@ -97,16 +97,24 @@ Public Class TablesTests
         frmMain.Close()
     End Sub
 
+    ''' <summary>
+    ''' Deleting a table closes its own tab only, not that of a table of the same name in another
+    ''' folder or of another kind (a test script and an object map page named SignIn).
+    ''' </summary>
     <Fact>
     Public Sub DeleteRefusesAComponentThatAScriptUsesAndRemovesOneOfTheSameNameInAnotherFolder()
         Dim oDatabase = AddScriptAndBatch()
         oDatabase.AddTestScriptComponentPath("Shared")
         oDatabase.AddTestScriptComponent("SignIn", oDatabase.getTestScriptComponentPathID("Shared"))
+        oDatabase.AddTestScript("SignIn", oDatabase.getTestScriptPathID("Smoke"))
+        oDatabase.AddOjbectPage("SignIn", 3, oDatabase.getObjectPathID("Web"), 0)
         Dim frmMain As SpiralParent = MainWindow.Open()
         frmMain.OpenTable("Common\SignIn", TableType.StepTables, "", True)
+        frmMain.OpenTable("SignIn", TableType.SuiteTables, "", True)
         frmMain.OpenTable("Shared\SignIn", TableType.StepTables, "", True)
+        frmMain.OpenTable("Web\SignIn", TableType.ObjectMap, "", False)
         frmMain.OpenTable("LoginTest", TableType.SuiteTables, "", True)
-        frmMain.tabMain.SelectedIndex = 1
+        frmMain.tabMain.SelectedIndex = 2
         frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Common", "SignIn")
         Modal.Answer("OK")
         frmMain.cmsPEDelete.PerformClick()
@@ -115,8 +123,13 @@ Public Class TablesTests
         frmMain.cmsPEDelete.PerformClick()
         Modal.Done()
         Assert.Empty(MainWindow.Node(frmMain, "Test Script Components", "Shared").Nodes)
-        Assert.Equal({"ScriptComponent\Common\SignIn", "ScriptTab\LoginTest"}, MainWindow.Tabs(frmMain))
+        Assert.Equal({"ScriptComponent\Common\SignIn", "ScriptTab\SignIn", "ObjectMap\Web\SignIn", "ScriptTab\LoginTest"}, MainWindow.Tabs(frmMain))
         Assert.True(frmMain.tabMain.SelectedTab.Visible)
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Object Map", "Web", "SignIn")
+        Modal.Answer("Yes")
+        frmMain.cmsPEDelete.PerformClick()
+        Modal.Done()
+        Assert.Equal({"ScriptComponent\Common\SignIn", "ScriptTab\SignIn", "ScriptTab\LoginTest"}, MainWindow.Tabs(frmMain))
         Assert.Equal({"SignIn", "Spare"}, MainWindow.Texts(MainWindow.Node(frmMain, "Test Script Components", "Common")))
         Assert.Equal({"SignIn", "Spare"}, TestDatabase.Column(oDatabase, "SELECT ComponentName FROM testscriptcomponents WHERE ProjectID=@p0 ORDER BY ID"))
         Assert.Equal({"StartWebApplication", "SetText", "SetText", "CloseBrowser"}, TestDatabase.Column(oDatabase, "SELECT Action FROM componentsteps WHERE ProjectID=@p0 ORDER BY TestScriptComponentID, SrNo"))
