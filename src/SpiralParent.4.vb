@@ -317,7 +317,7 @@ Partial Public Class SpiralParent
                                 strTabPagePath = tabMain.TabPages(nTabMainTabPageCount).Text
                                 ' Compares the whole title: the tree opens a page as "ObjectMap\<name>",
                                 ' New Table as "ObjectMap\<folder>\<name>".
-                                If strTabPagePath = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Text OrElse strTabPagePath = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & tvwProjectExplorer.SelectedNode.Text Then
+                                If strTabPagePath = SelectedTableTabTitle(tvwProjectExplorer.SelectedNode.Text) OrElse strTabPagePath = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & tvwProjectExplorer.SelectedNode.Text Then
                                     RemoveTab(nTabMainTabPageCount)
                                     Exit Do
                                 End If
@@ -367,9 +367,8 @@ Partial Public Class SpiralParent
                             objUTAF.ExecuteSQLQuery(strQuery)
                         End If
                         Dim nTabMainTabPageCount As Integer = 0
-                        ' Compares the whole title the program gives the deleted table's tab, e.g.
-                        ' "ScriptTab\Login" or, with the component's folder, "ScriptComponent\Comps\Login".
-                        Dim strTabTitle As String = If(strTableType = "Test Script Components", "ScriptComponent\" & tvwProjectExplorer.SelectedNode.Parent.Text, If(strTableType = "Test Scripts", "ScriptTab", If(strTableType = "Batch Scripts", "BatchTab", "TestData"))) & "\" & tvwProjectExplorer.SelectedNode.Text
+                        ' Compares the whole title the program gives the deleted table's tab.
+                        Dim strTabTitle As String = SelectedTableTabTitle(tvwProjectExplorer.SelectedNode.Text)
                         Do Until nTabMainTabPageCount > tabMain.TabPages.Count - 1
                             If tabMain.TabPages.Count > 0 Then      'delete respective tabpage of node which is being deleted
                                 Dim strTabPath As String = tabMain.TabPages(nTabMainTabPageCount).Text

@@ -383,22 +383,9 @@ Partial Public Class SpiralParent
                 End If
 
                 If Not Cancelled Then
-                    ' Tab captions use a per-type prefix, e.g. a script named Login opens as
-                    ' "ScriptTab\Login". Component captions also carry the group folder, e.g.
-                    ' "ScriptComponent\Group1\Login". A tab still open under the old caption is
-                    ' closed and reopened under the new name.
-                    Dim strTabViewText As String = strRenamingFilename
-                    If tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" Then
-                        strTabViewText = "ObjectMap\" & strRenamingFilename
-                    ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Script Components" Then
-                        strTabViewText = "ScriptComponent\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & strRenamingFilename
-                    ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Scripts" Then
-                        strTabViewText = "ScriptTab\" & strRenamingFilename
-                    ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Batch Scripts" Then
-                        strTabViewText = "BatchTab\" & strRenamingFilename
-                    ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Data" Then
-                        strTabViewText = "TestData\" & strRenamingFilename
-                    End If
+                    ' A tab still open under the old caption is closed and reopened under the new
+                    ' name.
+                    Dim strTabViewText As String = SelectedTableTabTitle(strRenamingFilename)
                     ' The loop exits right after RemoveAt, so the index shift caused by the
                     ' removal never reaches a later iteration.
                     For i As Integer = 0 To tabMain.TabPages.Count - 1
@@ -431,6 +418,27 @@ Partial Public Class SpiralParent
             GlobalFunctions.DisplayMessage("Exception occured while renaming table:" & ex.StackTrace, MessageType.ErrorMessage)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The caption of the selected table node's tab under the given name. Tab captions use a
+    ''' per-type prefix, e.g. a script named Login opens as "ScriptTab\Login". Component captions
+    ''' also carry the group folder, e.g. "ScriptComponent\Group1\Login".
+    ''' </summary>
+    Private Function SelectedTableTabTitle(ByVal strTableName As String) As String
+        Dim strTabViewText As String = strTableName
+        If tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" Then
+            strTabViewText = "ObjectMap\" & strTableName
+        ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Script Components" Then
+            strTabViewText = "ScriptComponent\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & strTableName
+        ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Scripts" Then
+            strTabViewText = "ScriptTab\" & strTableName
+        ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Batch Scripts" Then
+            strTabViewText = "BatchTab\" & strTableName
+        ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Data" Then
+            strTabViewText = "TestData\" & strTableName
+        End If
+        Return strTabViewText
+    End Function
 
     Private Sub cmsPECopy_Click(sender As Object, e As EventArgs) Handles cmsPECopy.Click
         copySelectedTable()
