@@ -390,7 +390,8 @@ Partial Public Class SpiralParent
                     ' removal never reaches a later iteration.
                     For i As Integer = 0 To tabMain.TabPages.Count - 1
                         If tabMain.TabPages.Count > 0 Then
-                            If tabMain.TabPages(i).Text = strTabViewText Then
+                            ' A page made with New Table has the caption ObjectMap\<folder>\<name>.
+                            If tabMain.TabPages(i).Text = strTabViewText OrElse (tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" AndAlso tabMain.TabPages(i).Text = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & strRenamingFilename) Then
                                 tabMain.TabPages.RemoveAt(i)
                                 If tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" Then
                                     ' Object Map tables are reopened with their folder passed as

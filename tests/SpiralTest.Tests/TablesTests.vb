@@ -155,6 +155,11 @@ Public Class TablesTests
         Assert.Equal({"BatchTab\Weekly"}, MainWindow.Tabs(frmMain))
         frmMain.SaveTable()
         Assert.Equal({"SignInTest"}, TestDatabase.Column(oDatabase, "SELECT SuiteTableName FROM batchscriptsteps WHERE ProjectID=@p0 AND ScriptID=@p1", oDatabase.getBatchScriptID("Weekly")))
+        frmMain.OpenTable("Web\Login", TableType.ObjectMap, "", False)
+        Modal.Answer("Yes")
+        Rename(frmMain, MainWindow.Node(frmMain, "Object Map", "Web", "Login"), "HelpPage")
+        Modal.Done()
+        Assert.Equal({"BatchTab\Weekly", "ObjectMap\HelpPage"}, MainWindow.Tabs(frmMain))
         frmMain.Close()
     End Sub
 
