@@ -317,7 +317,7 @@ Partial Public Class SpiralParent
                                 strTabPagePath = tabMain.TabPages(nTabMainTabPageCount).Text
                                 ' Compares the whole title: the tree opens a page as "ObjectMap\<name>",
                                 ' New Table as "ObjectMap\<folder>\<name>".
-                                If strTabPagePath = SelectedTableTabTitle(tvwProjectExplorer.SelectedNode.Text) OrElse strTabPagePath = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & tvwProjectExplorer.SelectedNode.Text Then
+                                If IsSelectedTableTab(strTabPagePath, tvwProjectExplorer.SelectedNode.Text) Then
                                     RemoveTab(nTabMainTabPageCount)
                                     Exit Do
                                 End If

@@ -385,13 +385,11 @@ Partial Public Class SpiralParent
                 If Not Cancelled Then
                     ' A tab still open under the old caption is closed and reopened under the new
                     ' name.
-                    Dim strTabViewText As String = SelectedTableTabTitle(strRenamingFilename)
                     ' The loop exits right after RemoveAt, so the index shift caused by the
                     ' removal never reaches a later iteration.
                     For i As Integer = 0 To tabMain.TabPages.Count - 1
                         If tabMain.TabPages.Count > 0 Then
-                            ' A page made with New Table has the caption ObjectMap\<folder>\<name>.
-                            If tabMain.TabPages(i).Text = strTabViewText OrElse (tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" AndAlso tabMain.TabPages(i).Text = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & strRenamingFilename) Then
+                            If IsSelectedTableTab(tabMain.TabPages(i).Text, strRenamingFilename) Then
                                 tabMain.TabPages.RemoveAt(i)
                                 If tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" Then
                                     ' Object Map tables are reopened with their folder passed as
@@ -439,6 +437,14 @@ Partial Public Class SpiralParent
             strTabViewText = "TestData\" & strTableName
         End If
         Return strTabViewText
+    End Function
+
+    ''' <summary>
+    ''' Whether a tab caption belongs to the selected table node under the given name: its
+    ''' SelectedTableTabTitle, or for a page made with New Table "ObjectMap\<folder>\<name>".
+    ''' </summary>
+    Private Function IsSelectedTableTab(ByVal strTabText As String, ByVal strTableName As String) As Boolean
+        Return strTabText = SelectedTableTabTitle(strTableName) OrElse (tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" AndAlso strTabText = "ObjectMap\" & tvwProjectExplorer.SelectedNode.Parent.Text & "\" & strTableName)
     End Function
 
     Private Sub cmsPECopy_Click(sender As Object, e As EventArgs) Handles cmsPECopy.Click
