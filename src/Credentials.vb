@@ -68,7 +68,7 @@ Public Class Credentials
         tvwCredentials.SelectedNode = e.Node
         ' The root node has no parent, so Parent.Text throws for it; the empty Catch ignores that.
         Try
-            If tvwCredentials.SelectedNode.Parent.Text = "Environments" Then
+            If tvwCredentials.SelectedNode.Parent.Text = "Credentials" Then
                 nodeCurrent.BackColor = Color.White
                 tvwCredentials.SelectedNode.BackColor = Color.AliceBlue
             End If
@@ -81,7 +81,8 @@ Public Class Credentials
 
     ''' <summary>
     ''' Saves only when an environment node (a child of the root) is selected, a change is flagged
-    ''' and the user answers Yes. Any exception is swallowed, so a failed save shows nothing.
+    ''' and the user answers Yes. A failure after the delete takes it back and is shown; with the
+    ''' root selected nothing is saved or shown.
     ''' </summary>
     Public Function SaveTable()
 
@@ -110,8 +111,9 @@ Public Class Credentials
                         objXMLDoc.Load(sCredentialFile)
 
                         ' All of the environment's database rows are deleted and then reinserted
-                        ' from the grid, so the grid order becomes the stored list. Rows removed
-                        ' from the grid leave their XML element in the file.
+                        ' from the grid in one transaction, so the grid order becomes the stored
+                        ' list. Rows removed from the grid leave their XML element in the file.
+                        objUTAFDB.BeginTransaction()
                         Dim sSQLQuery = "DELETE FROM credentials where ENVID=" & sEnvironmentID.ToString
                         objUTAFDB.ExecuteSQLQuery(sSQLQuery)
 
@@ -133,11 +135,9 @@ Public Class Credentials
                             ' literal; a'b is sent as a''b.
                             sSQLQuery = "INSERT INTO credentials (ENVID,PropName) VALUES(" + sEnvironmentID.ToString() + ",'" + Replace(CStr(newRowData(0)), "'", "''") + "')"
 
-                            ' Empty names are not written to the database.
-                            If Not String.IsNullOrEmpty(sPropName) Then
-                                objUTAFDB.ExecuteSQLQuery(sSQLQuery)
-
-                            End If
+                            ' Empty names are not written to the database or the file.
+                            If String.IsNullOrEmpty(sPropName) Then Continue For
+                            objUTAFDB.ExecuteSQLQuery(sSQLQuery)
 
                             Dim nodePropName As XmlNode = objXMLDoc.SelectSingleNode("/Credentials/" & SpiralLibrary.GlobalVariables.ProjectName & "/" & sEnv & "/" & sPropName)
 
@@ -153,9 +153,10 @@ Public Class Credentials
                                 nodePropName.InnerText = sPropValue
                             End If
                         Next
-                        ' The file is written once, after all rows; an earlier exception leaves
-                        ' the database changed and the file not.
+                        ' The file is written once, after all rows; an earlier exception takes
+                        ' the database changes back and leaves the file as it was.
                         objXMLDoc.Save(sCredentialFile)
+                        objUTAFDB.CommitTransaction()
 
 
                         '________________________________________________________________________________________________________________________________________
@@ -167,7 +168,7 @@ Public Class Credentials
             End If
 
         Catch ex As Exception
-
+            If objUTAFDB.RollbackTransaction() Then MessageBox.Show(ex.Message)
         End Try
 
 
@@ -231,7 +232,7 @@ Public Class Credentials
 
                 If nodePropName Is Nothing Then
 
-                    nodePropName = objXMLDoc.SelectSingleNode("/Credentials/" + SpiralLibrary.GlobalVariables.ProjectName + "/" + sPreviousNode)
+                    nodePropName = objXMLDoc.SelectSingleNode("/Credentials/" + SpiralLibrary.GlobalVariables.ProjectName + "/" + sEnvironmentName)
                     Dim eleNode As XmlElement = objXMLDoc.CreateElement(dsEnvPropBindMethods.Tables(0).Rows(i)(2).ToString)
                     eleNode.InnerText = ""
                     nodePropName.AppendChild(eleNode)
@@ -363,6 +364,7 @@ Public Class Credentials
 
                 Dim objXMLDoc As New XmlDocument
                 Dim xmlDeclairation As XmlDeclaration = objXMLDoc.CreateXmlDeclaration("1.0", "ISO-8859-1", "yes")
+                objXMLDoc.AppendChild(xmlDeclairation)
 
                 Dim nodeCredentials As XmlElement = objXMLDoc.CreateElement("Credentials")
                 objXMLDoc.AppendChild(nodeCredentials)

@@ -99,6 +99,9 @@ Public Class EnvironmentDetails
                     If MessageBox.Show("Confirm update?", "Do  you want to save chnages?", MessageBoxButtons.YesNo).Equals(Windows.Forms.DialogResult.Yes) Then
                         Dim intEnvID = objUTAFDB.getEnvironmentID(selNodeName)
 
+                        ' The delete and the inserts run in one transaction; a failure takes them
+                        ' back and is shown.
+                        objUTAFDB.BeginTransaction()
                         Dim sQuery As String = "DELETE FROM environmentdetails where ENVID=" + intEnvID.ToString
                         objUTAFDB.ExecuteSQLQuery(sQuery)
 
@@ -128,13 +131,14 @@ Public Class EnvironmentDetails
 
 
                         Next
+                        objUTAFDB.CommitTransaction()
 
 
                     End If
                 End If
             End If
         Catch ex As Exception
-
+            If objUTAFDB.RollbackTransaction() Then MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -213,8 +217,7 @@ Public Class EnvironmentDetails
     Private Sub cmsDeleteRows_Click(sender As Object, e As EventArgs) Handles cmsDeleteRows.Click
 
         For Each row As DataGridViewRow In dgvEnvTable.SelectedRows
-            Dim rowToDelete As Integer = dgvEnvTable.CurrentRow.Index
-            dgvEnvTable.Rows.RemoveAt(rowToDelete)
+            If Not row.IsNewRow Then dgvEnvTable.Rows.Remove(row)
         Next
     End Sub
 

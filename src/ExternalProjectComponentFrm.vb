@@ -83,8 +83,8 @@ Public Class ExternalProjectComponentFrm
     Private Sub tvWExternalProject_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles tvWExternalProject.AfterSelect
         Try
             ' Only component nodes have the group node as grandparent, while folder nodes have the
-            ' project.
-            If (tvWExternalProject.SelectedNode.Parent.Parent.Text = "Test Script Components") Then
+            ' project and the project and root nodes none.
+            If (tvWExternalProject.SelectedNode.Parent?.Parent?.Text = "Test Script Components") Then
                 btnSelect.Enabled = True
             Else : btnSelect.Enabled = False
             End If

@@ -418,7 +418,7 @@ Public Class GlobalFunctions
             ' With no resolver, external DTDs and entities are not fetched while the file loads.
             xmldoc.XmlResolver = Nothing
             xmldoc.Load(strXMLFileName)
-            xmlnode = xmldoc.GetElementsByTagName("qtpRep: Objects")
+            xmlnode = xmldoc.GetElementsByTagName("qtpRep:Objects")
             If xmlnode.Count > 0 Then
                 strTestTool = GlobalFunctions.UFT
             End If

@@ -22,7 +22,7 @@ Public Class NewObjectRepository
     Private Sub btnObjectMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnObjectMap.Click
         Dim dlgNewRepository As OpenFileDialog = New OpenFileDialog()
         dlgNewRepository.Title = "Keyword Driven Framework - New Object Repository"
-        dlgNewRepository.InitialDirectory = SpiralLibrary.GlobalVariables.InstallationPath.Remove(0, 3)
+        dlgNewRepository.InitialDirectory = SpiralLibrary.GlobalVariables.InstallationPath
         dlgNewRepository.Filter = "XML(*.xml)|*.xml"
         dlgNewRepository.FilterIndex = 2
         dlgNewRepository.RestoreDirectory = True

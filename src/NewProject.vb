@@ -120,9 +120,7 @@ Public Class NewProject
     Private Sub btnObjectMap_Click(sender As Object, e As EventArgs)
         Dim ofdOpenProejct As New OpenFileDialog
         ofdOpenProejct.Title = "Keyword Driven Framework - New Project"
-        ' Drops the first three characters, such as a drive root: "C:\Tools" becomes "Tools". A
-        ' path shorter than three characters throws.
-        ofdOpenProejct.InitialDirectory = GlobalVariables.InstallationPath.Remove(0, 3)
+        ofdOpenProejct.InitialDirectory = GlobalVariables.InstallationPath
         ofdOpenProejct.Filter = "XML(*.xml)|*.xml"
         ofdOpenProejct.FilterIndex = 2
         ofdOpenProejct.RestoreDirectory = True

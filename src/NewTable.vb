@@ -100,14 +100,15 @@ Public Class NewTable
 
     ''' <summary>
     ''' Each branch acts only when the selected tree node's parent text matches the category
-    ''' exactly, case included. Otherwise the click does nothing and the dialog stays open.
+    ''' exactly, case included. Otherwise, or with no node selected, the click does nothing and the
+    ''' dialog stays open.
     ''' </summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         If String.IsNullOrEmpty(txtTableName.Text) Or listMenu.SelectedItems.Count = 0 Then
             MessageBox.Show("Please Slelect a table template and enter a table name")
         Else
             If listMenu.SelectedItems(0).Text.ToUpper() = "TEST DATA" Then
-                If SpiralParent.tvwProjectExplorer.SelectedNode.Parent.Text = "Test Data" Then
+                If SpiralParent.tvwProjectExplorer.SelectedNode?.Parent?.Text = "Test Data" Then
                     Dim iTestComponentPathID As Integer = Convert.ToInt32(objUTAFDatabase.getPathID(SpiralParent.tvwProjectExplorer.SelectedNode.Text, "TestData"))
 
                     strNewFileName = txtTableName.Text
@@ -127,7 +128,7 @@ Public Class NewTable
 
                 End If
             ElseIf listMenu.SelectedItems(0).Text.ToUpper() = "TEST SCRIPT COMPONENT" Then
-                If SpiralParent.tvwProjectExplorer.SelectedNode.Parent.Text = "Test Script Components" Then
+                If SpiralParent.tvwProjectExplorer.SelectedNode?.Parent?.Text = "Test Script Components" Then
                     Dim iTestComponentPathID As Integer = Convert.ToInt32(objUTAFDatabase.getPathID(SpiralParent.tvwProjectExplorer.SelectedNode.Text, "ScriptComponent"))
                     objUTAFDatabase.AddTestScriptComponent(txtTableName.Text, iTestComponentPathID)
 
@@ -147,7 +148,7 @@ Public Class NewTable
 
                 End If
             ElseIf listMenu.SelectedItems(0).Text.ToUpper() = "TEST SCRIPT" Then
-                If SpiralParent.tvwProjectExplorer.SelectedNode.Parent.Text = "Test Scripts" Then
+                If SpiralParent.tvwProjectExplorer.SelectedNode?.Parent?.Text = "Test Scripts" Then
                     Dim iTestComponentPathID As Integer = Convert.ToInt32(objUTAFDatabase.getPathID(SpiralParent.tvwProjectExplorer.SelectedNode.Text, "Script"))
                     objUTAFDatabase.AddTestScript(txtTableName.Text, iTestComponentPathID)
 
@@ -164,7 +165,7 @@ Public Class NewTable
                 End If
 
             ElseIf listMenu.SelectedItems(0).Text.ToUpper() = "BATCH SCRIPT" Then
-                If SpiralParent.tvwProjectExplorer.SelectedNode.Parent.Text = "Batch Scripts" Then
+                If SpiralParent.tvwProjectExplorer.SelectedNode?.Parent?.Text = "Batch Scripts" Then
                     Dim iTestComponentPathID As Integer = Convert.ToInt32(objUTAFDatabase.getPathID(SpiralParent.tvwProjectExplorer.SelectedNode.Text, "Batch"))
                     objUTAFDatabase.AddBatchScript(txtTableName.Text, iTestComponentPathID)
 
@@ -180,7 +181,7 @@ Public Class NewTable
                     SpiralParent.tvwProjectExplorer.SelectedNode = aTreeNodes(0)
                 End If
             ElseIf listMenu.SelectedItems(0).Text.ToUpper() = "OBJECTS PAGE" Then
-                If SpiralParent.tvwProjectExplorer.SelectedNode.Parent.Text = "Object Map" Then
+                If SpiralParent.tvwProjectExplorer.SelectedNode?.Parent?.Text = "Object Map" Then
                     ' The same 3 is passed to the lookup and to AddOjbectPage, so the duplicate
                     ' check covers the kind being added. The two values must stay in step.
                     If (objUTAFDatabase.getObjectPageID(txtTableName.Text, 3) > 0) Then

@@ -36,11 +36,10 @@ Partial Public Class SpiralParent
         If sInstallationPath.Contains("SpiralProject\SpiralProject\") Then
             GlobalVariables.InstallationPath = sInstallationPath.Substring(0, sInstallationPath.IndexOf("SpiralProject\SpiralProject\")) & "Universal Test Automation Framework\"
         ElseIf sInstallationPath.Contains("\Bin\") Then
-            ' Replace removes every "\Bin" in the path, not only the last one. "D:\App\Bin\"
-            ' becomes "D:\App\".
-            GlobalVariables.InstallationPath = sInstallationPath.Replace("\Bin", "")
+            ' Only the last "\Bin" folder is taken out. "D:\App\Bin\" becomes "D:\App\".
+            GlobalVariables.InstallationPath = sInstallationPath.Remove(sInstallationPath.LastIndexOf("\Bin\"), 4)
         ElseIf sInstallationPath.Contains("\bin\") Then
-            GlobalVariables.InstallationPath = sInstallationPath.Replace("\bin", "")
+            GlobalVariables.InstallationPath = sInstallationPath.Remove(sInstallationPath.LastIndexOf("\bin\"), 4)
         End If
 
         'Set sikuli environment variable

@@ -12,7 +12,7 @@ Partial Public Class SpiralParent
     ''' </summary>
     Private Sub pasteSelectedTable()
         Try
-            Dim pasteToTable As String = ""
+            Dim pasteToTable As String = copiedNode.Parent.Parent.Text
             Dim pasteToFieldName As String = ""
             Dim newNodeName As String = copiedNode.Text
             Dim strQuery As String
@@ -281,19 +281,18 @@ Partial Public Class SpiralParent
                 MessageBox.Show("Cannot delete as it is referred by one or more tables.")
                 bCanDelete = False
             Else
-                ' A node directly under "Object Map" is a folder. This branch deletes every object
-                ' and page of the project for the current testing tool, not just the ones in this
-                ' folder.
+                ' A node directly under "Object Map" is a folder. This branch deletes the folder with
+                ' its pages and their objects.
                 If tvwProjectExplorer.SelectedNode.Parent.Text = "Object Map" Then
                     '----parent is dropped object of root node.
                     If MessageBox.Show("Are you sure you want to delete this Object Map?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                         ' Child rows go before the row they point to, so a failure part-way leaves
                         ' no rows pointing at a missing parent. The same order is kept in each
                         ' branch below.
-                        Dim strQuery As Object = "DELETE FROM objectsinfo where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And ToolID=" & GlobalVariables.TestingToolId & ")"
-                        objUTAF.ExecuteSQLQuery(strQuery)
-                        strQuery = "DELETE FROM objectpages where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And ToolID=" & GlobalVariables.TestingToolId & ")"
-                        objUTAF.ExecuteSQLQuery(strQuery)
+                        Dim iFolderID As Integer = objUTAF.getObjectPathID(tvwProjectExplorer.SelectedNode.Text)
+                        objUTAF.ExecuteSQLQuery("DELETE FROM objectsinfo WHERE ProjectID=@p0 AND PageID IN (SELECT ID FROM objectpages WHERE ProjectID=@p0 AND FolderPath=@p1)", GlobalVariables.ProjectID, iFolderID)
+                        objUTAF.ExecuteSQLQuery("DELETE FROM objectpages WHERE ProjectID=@p0 AND FolderPath=@p1", GlobalVariables.ProjectID, iFolderID)
+                        objUTAF.ExecuteSQLQuery("DELETE FROM objectmappath WHERE ProjectID=@p0 AND ID=@p1", GlobalVariables.ProjectID, iFolderID)
                     Else
                         bCanDelete = False
                     End If

@@ -13,10 +13,7 @@ Partial Public Class SpiralParent
         Try
             Dim openDialog As FileDialog = New OpenFileDialog
             openDialog.Title = "Keyword Driven Framework - Select Test Case"
-            ' Remove(0, 3) drops the first three characters, e.g. "C:\Spiral" becomes "Spiral".
-            ' The path must be at least three characters long or Remove throws, and the Catch
-            ' below reports that.
-            openDialog.InitialDirectory = GlobalVariables.InstallationPath.Remove(0, 3)
+            openDialog.InitialDirectory = GlobalVariables.InstallationPath
             openDialog.Filter = "Spiral files (*.xls)|*.xls|xls files (*.xls)|*.xls"
             ' FilterIndex is 1-based, so 2 selects the second entry. Both entries match *.xls.
             openDialog.FilterIndex = 2
@@ -107,6 +104,9 @@ Partial Public Class SpiralParent
         If e.Button = MouseButtons.Right And tvwProjectExplorer.SelectedNode IsNot Nothing Then
             tvwProjectExplorer.SelectedNode = e.Node
             If tvwProjectExplorer.SelectedNode.Level > 1 Then
+                ' Run and ALM Sync show only where a branch below turns them on.
+                cmsRun.Visible = False
+                cmsALMSync.Visible = False
                 ' A category node only offers Add New Folder.
                 If tvwProjectExplorer.SelectedNode.Text = "Object Map" Or tvwProjectExplorer.SelectedNode.Text = "Test Script Components" Or tvwProjectExplorer.SelectedNode.Text = "Test Scripts" Or tvwProjectExplorer.SelectedNode.Text = "Batch Scripts" Or tvwProjectExplorer.SelectedNode.Text = "Test Data" Then
                     cmsPEAddNewTable.Visible = False
@@ -163,8 +163,7 @@ Partial Public Class SpiralParent
 
     ''' <summary>
     ''' Component tables are opened as "group\name" because component names are only unique within a
-    ''' group. The other types open by name alone. Any exception here is swallowed, so a failed open
-    ''' shows nothing.
+    ''' group. The other types open by name alone. A failed open shows its error.
     ''' </summary>
     Private Sub tvwProjectExporer_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles tvwProjectExplorer.NodeMouseDoubleClick
         Try
@@ -183,7 +182,8 @@ Partial Public Class SpiralParent
                     End If
                 End If
             End If
-        Catch
+        Catch ex As Exception
+            GlobalFunctions.DisplayMessage(ex.Message, MessageType.ErrorMessage)
         End Try
     End Sub
 

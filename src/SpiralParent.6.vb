@@ -65,7 +65,7 @@ Partial Public Class SpiralParent
     End Sub
     Private Sub cmsMainTab_Opening(sender As Object, e As CancelEventArgs) Handles cmsMainTab.Opening
         'Show paste only if the same type of row is copied
-        If Not String.IsNullOrEmpty(rowCollectionType) Then
+        If Not String.IsNullOrEmpty(rowCollectionType) AndAlso tabMain.TabPages.Count > 0 Then
             Dim objControl As Type
             objControl = tabMain.TabPages(tabMain.SelectedIndex).Controls(0).GetType
             If rowCollectionType = objControl.Name Then
@@ -269,7 +269,7 @@ Partial Public Class SpiralParent
                         'Close all open projects and tabs
                         CloseProjectToolStripMenuItem_Click(sender, e)
                         If tabMain.TabPages.Count = 0 Then
-                            Process.Start("SpiralTestUpdater.exe")
+                            Process.Start(DestinationPath)
                             Thread.Yield()
                             Thread.Sleep(100)
 
@@ -286,8 +286,9 @@ Partial Public Class SpiralParent
     'SPIRALTEST-335 - Disabling delete for folders in log explorer for Root node
     Private Sub cmsLogExplorer_Opening(sender As Object, e As CancelEventArgs) Handles cmsLogExplorer.Opening
         Try
-            If tvwLogExplorer.SelectedNode.Index = 0 Then
+            If tvwLogExplorer.SelectedNode Is Nothing OrElse tvwLogExplorer.SelectedNode.Level = 0 Then
                 cmsLogExplorer.Visible = False
+                e.Cancel = True
             Else
                 cmsLogExplorer.Visible = True
             End If

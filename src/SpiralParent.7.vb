@@ -352,13 +352,18 @@ Partial Public Class SpiralParent
         GlobalVariables.ObjectRepositoyPath = GlobalVariables.ProjectDirectory & "\Object Map\" & GlobalVariables.TestingTool.ToString & "\ObjectMap.xls"
     End Sub
 
-    Private Sub SpiralParent_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub SpiralParent_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim intPage As Integer
         ' Tabs are closed from last to first so removing one doesn't shift the indexes still to be
-        ' visited. Each tab is selected first because CloseTable works on the selected tab.
+        ' visited. Each tab is selected first because CloseTable works on the selected tab. Cancel
+        ' at a save prompt leaves that tab, and the window, open.
         For intPage = tabMain.TabPages.Count - 1 To 0 Step -1
             Me.tabMain.SelectedTab = Me.tabMain.TabPages(intPage)
             Me.CloseTable()
+            If tabMain.TabPages.Count > intPage Then
+                e.Cancel = True
+                Exit Sub
+            End If
         Next
         ' Errors here are ignored so shutdown continues even if no process ID was stored.
         Try

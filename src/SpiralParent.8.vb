@@ -97,7 +97,7 @@ Partial Public Class SpiralParent
                     Case "Select"
                         SAutoTestScript = SAutoTestScript + "ObjectOp.select(""" + sObjectMapElementName.Replace("::", "_") + """," + sObjectPageName + "." + sObjectMapElementName.Replace("::", "_") + ",dicTestData.get(""" + sValue + """));" + vbCrLf
                     Case "GetCellData"
-                        SAutoTestScript = SAutoTestScript + "ObjectOp.getTableCellData(""" + sObjectMapElementName.Replace("::", "_") + """," + sObjectPageName + "." + sObjectMapElementName.Replace("::", "_") + ",""" + sObjectMapElementName.Split(New Char() {":"})(1) + ",dicTestData.get(""" + sValue + """));" + vbCrLf
+                        SAutoTestScript = SAutoTestScript + "ObjectOp.getTableCellData(""" + sObjectMapElementName.Replace("::", "_") + """," + sObjectPageName + "." + sObjectMapElementName.Replace("::", "_") + ",""" + sObjectMapElementName.Split(New Char() {":"})(2) + """,dicTestData.get(""" + sValue + """));" + vbCrLf
                     ' Operations not listed here add no Java line; the step is silently dropped
                     ' from the method.
                     Case Else
@@ -213,7 +213,7 @@ Partial Public Class SpiralParent
                         Dim dtRow2 As DataRow = dsTable.NewRow
                         ' For a locator kind other than xpath this row is still added, with both
                         ' cells left empty.
-                        If (objGrid.Rows(i).Cells(1).Value.ToString().ToUpper = "XPATH") Then
+                        If (Convert.ToString(objGrid.Rows(i).Cells(1).Value).ToUpper = "XPATH") Then
                             dtRow2(0) = "RefXpath"
                             dtRow2(1) = Convert.ToString(objGrid.Rows(i).Cells(2).Value)
                         End If
@@ -340,9 +340,9 @@ Partial Public Class SpiralParent
 
     Private Sub cmsRun_Click(sender As Object, e As EventArgs) Handles cmsRun.Click
         Try
-            ' A node whose parent is "Batch Scripts" runs as a batch; any other selected node runs
+            ' A node in a folder of "Batch Scripts" runs as a batch; any other selected node runs
             ' as a test script.
-            If tvwProjectExplorer.SelectedNode.Parent.Text = "Batch Scripts" Then
+            If tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Batch Scripts" Then
                 Dim objRunOption As New RunOptionFrm(UserName, Password, "Batch Scripts", tvwProjectExplorer.SelectedNode.Text, Me)
                 objRunOption.ShowDialog()
             Else
@@ -443,8 +443,8 @@ Partial Public Class SpiralParent
             Dim pt As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
 
             Dim sDTarget As TreeNode
-            ' Dropping on empty space gives no node here; the exception on the next line is
-            ' swallowed by the empty Catch, so nothing happens.
+            ' Dropping on empty space gives no node here; the exception on the next line ends in
+            ' the Catch, which shows it.
             sDTarget = tree.GetNodeAt(pt)
 
             Dim sTargetType As String
@@ -460,7 +460,7 @@ Partial Public Class SpiralParent
                 If tree.SelectedNode.Parent.Parent Is sDTarget.Parent Then
 
                     'Dropping current batch onto itself.
-                    If tree.SelectedNode.Parent Is sDTarget.Parent Then Exit Sub
+                    If tree.SelectedNode.Parent Is sDTarget Then Exit Sub
 
                     If tree.SelectedNode.Parent.Parent.Text.ToString.Equals("Test Data") Then
 
@@ -573,7 +573,8 @@ Partial Public Class SpiralParent
                 End If
             End If
 
-        Catch
+        Catch ex As Exception
+            GlobalFunctions.DisplayMessage(ex.Message, MessageType.ErrorMessage)
         End Try
     End Sub
 

@@ -571,8 +571,8 @@ Partial Class SpiralParent
         'ImportTestData
         '
         Me.ImportTestData.Name = "ImportTestData"
-        Me.ImportTestData.ShortcutKeyDisplayString = "Alt+I"
-        Me.ImportTestData.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.I), System.Windows.Forms.Keys)
+        Me.ImportTestData.ShortcutKeyDisplayString = "Alt+D"
+        Me.ImportTestData.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.D), System.Windows.Forms.Keys)
         Me.ImportTestData.Size = New System.Drawing.Size(288, 24)
         Me.ImportTestData.Text = "&Import Test Data"
         '

@@ -90,12 +90,13 @@ Public Class dlgObjectSpywindow
 
         End If
 
-        ' A frame element is not shown. Its document becomes frame_html so hovers inside the frame
-        ' reach frame_html_MouseOver, and its name and id fill the frame columns.
+        ' A frame element is not shown. The document of the frame window of that name becomes
+        ' frame_html so hovers inside the frame reach frame_html_MouseOver, and its name and id fill
+        ' the frame columns.
         If Me.curElement.TagName.ToUpper.Equals("FRAME") Then
-            Me.frame_html = Me.curElement.Document
             frameName = getElementName(Me.curElement)
             frameId = Me.curElement.Id
+            setFrameByName(frameName)
         Else
             setValues()
         End If
@@ -138,7 +139,7 @@ Public Class dlgObjectSpywindow
 
     Private Sub WebBrowser1_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles WebBrowser1.NewWindow
 
-        Me.wbrowser = WebBrowser1
+        Me.wbrowser = CType(WebBrowser1.ActiveXInstance, SHDocVw.WebBrowser_V1)
     End Sub
 
     Private Sub setValues()
@@ -230,14 +231,24 @@ Public Class dlgObjectSpywindow
         If Not String.IsNullOrEmpty(getElementName(element)) Then
             ' Priority is name, then id, then text. For example, <input name="q"> gives
             ' //INPUT[@name='q']. If all three are empty, the result is an empty string.
-            sXpath = "//" & element.TagName & "[@name='" & getElementName(element) & "']"
+            sXpath = "//" & element.TagName & "[@name=" & XPathLiteral(getElementName(element)) & "]"
         ElseIf Not String.IsNullOrEmpty(element.Id) Then
-            sXpath = "//" & element.TagName & "[@id='" & element.Id & "']"
+            sXpath = "//" & element.TagName & "[@id=" & XPathLiteral(element.Id) & "]"
         ElseIf Not String.IsNullOrEmpty(element.InnerText) Then
-            sXpath = "//" & element.TagName & "[contains(text(),'" & element.InnerText & "')]"
+            sXpath = "//" & element.TagName & "[contains(text()," & XPathLiteral(element.InnerText) & ")]"
         End If
 
         Return sXpath
+    End Function
+
+    ''' <summary>
+    ''' The value as an XPath string: in '...', in "..." when it holds an apostrophe, or joined by
+    ''' concat() when it holds both quotes.
+    ''' </summary>
+    Private Function XPathLiteral(ByVal sValue As String) As String
+        If Not sValue.Contains("'") Then Return "'" & sValue & "'"
+        If Not sValue.Contains("""") Then Return """" & sValue & """"
+        Return "concat('" & sValue.Replace("'", "',""'"",'") & "')"
     End Function
 
 
@@ -260,11 +271,11 @@ Public Class dlgObjectSpywindow
             'get ID first. Else get @name.
 
             If Not String.IsNullOrEmpty(node.Id) Then
-                objName = objName & "[@id='" & node.Id & "']"
+                objName = objName & "[@id=" & XPathLiteral(node.Id) & "]"
                 mergedSearch = False
 
             ElseIf Not String.IsNullOrEmpty(nameAttr) Then
-                objName = objName + "[@name='" + nameAttr + "']"
+                objName = objName + "[@name=" + XPathLiteral(nameAttr) + "]"
                 mergedSearch = False
 
             End If
@@ -339,18 +350,18 @@ Public Class dlgObjectSpywindow
                 If Not String.IsNullOrEmpty(Me.curElement.Id) Then
                     ' Only letters, digits, hyphen and slash are kept in the name. For example,
                     ' "user.name_1" becomes "username1".
-                    objName = getObjectType() & "::" & Regex.Replace(Me.curElement.Id.ToString(), "[^A-Za-z0-9\-/]", "")
+                    objName = getObjectType(Me.curElement) & "::" & Regex.Replace(Me.curElement.Id.ToString(), "[^A-Za-z0-9\-/]", "")
                     objectType = "xpath"
                     objectValue = getXpathRelative(Me.curElement)
                     objectMap.AddObjectRow(objName, objectType, objectValue)
                 ElseIf Not String.IsNullOrEmpty(Me.curElement.InnerText) Then
-                    objName = getObjectType() & "::" & Regex.Replace(Me.curElement.InnerText.ToString(), "[^A-Za-z0-9\-/]", "")
+                    objName = getObjectType(Me.curElement) & "::" & Regex.Replace(Me.curElement.InnerText.ToString(), "[^A-Za-z0-9\-/]", "")
                     objectType = "xpath"
                     objectValue = getXpathRelative(Me.curElement)
                     objectMap.AddObjectRow(objName, objectType, objectValue)
                 End If
             Else
-                objName = getObjectType() & "::" & Regex.Replace(getElementName(Me.curElement).ToString(), "[^A-Za-z0-9\-/]", "")
+                objName = getObjectType(Me.curElement) & "::" & Regex.Replace(getElementName(Me.curElement).ToString(), "[^A-Za-z0-9\-/]", "")
                 objectType = "xpath"
                 objectValue = getXpathRelative(Me.curElement)
                 objectMap.AddObjectRow(objName, objectType, objectValue)
@@ -381,13 +392,13 @@ Public Class dlgObjectSpywindow
             Dim objName As String = ""
             If String.IsNullOrEmpty(getElementName(elemento)) Then
                 If Not String.IsNullOrEmpty(elemento.Id) Then
-                    objName = getObjectType() & "::" & elemento.Id
+                    objName = getObjectType(elemento) & "::" & elemento.Id
                     Dim objectType As String = "xpath"
                     Dim objectValue As String = getXpath(elemento)
                     objectMap.AddObjectRow(objName, objectType, objectValue)
                 End If
             Else
-                objName = getObjectType() & "::" & getElementName(elemento)
+                objName = getObjectType(elemento) & "::" & getElementName(elemento)
                 Dim objectType As String = "xpath"
                 Dim objectValue As String = getXpath(elemento)
                 objectMap.AddObjectRow(objName, objectType, objectValue)
@@ -397,30 +408,30 @@ Public Class dlgObjectSpywindow
     End Sub
 
     ''' <summary>
-    ''' Maps the hovered element's tag, and the type of an input, to the prefix used in object
-    ''' names. Anything unmatched becomes WebInput or WebElement.
+    ''' Maps the element's tag, and the type of an input, to the prefix used in object names.
+    ''' Anything unmatched becomes WebInput or WebElement.
     ''' </summary>
-    Private Function getObjectType()
-        If Me.curElement.TagName.ToUpper.Equals("INPUT") Then
-            If Me.curElement.GetAttribute("type").ToUpper.Equals("TEXT") Then
+    Private Function getObjectType(ByVal element As HtmlElement)
+        If element.TagName.ToUpper.Equals("INPUT") Then
+            If element.GetAttribute("type").ToUpper.Equals("TEXT") Then
                 Return "WebEdit"
-            ElseIf Me.curElement.GetAttribute("type").ToUpper.Equals("RADIO") Then
+            ElseIf element.GetAttribute("type").ToUpper.Equals("RADIO") Then
                 Return "WebRadio"
-            ElseIf Me.curElement.GetAttribute("type").ToUpper.Equals("PASSWORD") Then
+            ElseIf element.GetAttribute("type").ToUpper.Equals("PASSWORD") Then
                 Return "WebPassword"
             Else
                 Return "WebInput"
             End If
         Else
-            If Me.curElement.TagName.ToUpper.Equals("A") Then
+            If element.TagName.ToUpper.Equals("A") Then
                 Return "WebLink"
-            ElseIf Me.curElement.TagName.ToUpper.Equals("SELECT") Then
+            ElseIf element.TagName.ToUpper.Equals("SELECT") Then
                 Return "WebSelect"
-            ElseIf Me.curElement.TagName.ToUpper.Equals("IMG") Then
+            ElseIf element.TagName.ToUpper.Equals("IMG") Then
                 Return "WebImage"
-            ElseIf Me.curElement.TagName.Equals("TABLE") Then
+            ElseIf element.TagName.Equals("TABLE") Then
                 Return "WebTable"
-            ElseIf Me.curElement.TagName.Equals("UL") Then
+            ElseIf element.TagName.Equals("UL") Then
                 Return "WebList"
             Else
                 Return "WebElement"
@@ -439,13 +450,13 @@ Public Class dlgObjectSpywindow
                 If Not String.IsNullOrEmpty(elemento.Id) Then
                     ' Elements with neither name nor id are skipped. Each one added is stored with
                     ' its absolute XPath.
-                    objName = getObjectType() & "::" & elemento.Id
+                    objName = getObjectType(elemento) & "::" & elemento.Id
                     Dim objectType As String = "xpath"
                     Dim objectValue As String = getXpath(elemento)
                     objectMap.AddObjectRow(objName, objectType, objectValue)
                 End If
             Else
-                objName = getObjectType() & "::" & getElementName(elemento)
+                objName = getObjectType(elemento) & "::" & getElementName(elemento)
                 Dim objectType As String = "xpath"
                 Dim objectValue As String = getXpath(elemento)
                 objectMap.AddObjectRow(objName, objectType, objectValue)

@@ -35,6 +35,7 @@ Public Class frmOpenProject
         Try
             ButtonClickSimulation()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

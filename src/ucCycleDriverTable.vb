@@ -82,9 +82,9 @@ Public Class ucCycleDriverTable
             Dim intScriptID As Integer = objUTAF.getBatchScriptID(strFileName)
             Dim dr As DataRow
 
-            ' All stored steps for this script are deleted before any insert. If an insert throws
-            ' part-way, only the rows inserted so far remain, and the catch just shows the
-            ' message.
+            ' All stored steps for this script are deleted before any insert, in one transaction:
+            ' if an insert throws part-way, the catch takes the delete back and shows the message.
+            objUTAF.BeginTransaction()
             strSQL = "DELETE FROM batchscriptsteps where (ScriptID=" & intScriptID.ToString & " and ProjectID=" & SpiralLibrary.GlobalVariables.ProjectID.ToString & ")"
             objUTAF.ExecuteSQLQuery(strSQL)
 
@@ -111,10 +111,12 @@ Public Class ucCycleDriverTable
 
 
             Next
+            objUTAF.CommitTransaction()
             ' Reached only when every insert succeeded.
             HasValueChanged = False
             DisplayMessage("Done", MessageType.None)
         Catch ex As Exception
+            objUTAF.RollbackTransaction()
             DisplayMessage(ex.Message, MessageType.ErrorMessage)
 
         End Try

@@ -169,8 +169,9 @@ Public Class ucGraph
         grGraphics = Graphics.FromImage(objImage)
         grGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
 
-        ' total number of results
+        ' total number of results; with none, every sweep is 0 and the chart stays empty
         Dim resultsTotal As Single = Passed + Failed + NotRun
+        If resultsTotal = 0 Then resultsTotal = 1
 
         ' sweep angle of each result group
         Dim PassedPercentage As Single = (Passed / resultsTotal) * 360
@@ -195,6 +196,9 @@ Public Class ucGraph
         grGraphics.FillPie(redBrush, rect, PassedPercentage, FailedPercentage)
         grGraphics.DrawPie(redPen, rect, FailedPercentage + PassedPercentage, NotRunPercentage)
         grGraphics.FillPie(yellowBrush, rect, FailedPercentage + PassedPercentage, NotRunPercentage)
+        For Each oDrawing As IDisposable In {grGraphics, g, redPen, redBrush, greenBrush, yellowBrush}
+            oDrawing.Dispose()
+        Next
 
         If strType = "Total" Then
             pbTotal.Image = objImage

@@ -87,10 +87,8 @@ Public Class ucObjectMap
             Dim intPageId As Integer = objUTAF.getObjectPageID(SheetName, iObjectType)
             Dim intPageType As Integer = objUTAF.getObjectPageType(strSheetName, iObjectType)
 
-            ' Every row of the page is deleted and then written again. Rows are inserted only when
-            ' the page type is 0.
-            strQuery = "DELETE FROM objectsinfo where (PageID=" & intPageId.ToString & " and ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
-            objUTAF.ExecuteSQLQuery(strQuery)
+            ' When the page type is 0, every row of the page is deleted and then written again, in
+            ' one transaction; the stored rows of other page types are left as they are.
             Dim DATA_SET As New DataSet
             Dim DTD As New DataTable
             DTD.TableName = SheetName
@@ -101,6 +99,9 @@ Public Class ucObjectMap
             DTD.Columns.Add(New DataColumn("ObjectPropertyXML"))
 
             If (intPageType = 0) Then
+                objUTAF.BeginTransaction()
+                strQuery = "DELETE FROM objectsinfo where (PageID=" & intPageId.ToString & " and ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
+                objUTAF.ExecuteSQLQuery(strQuery)
                 ' Count - 2 skips the trailing new row, which has not been committed yet.
                 For intRowCount As Integer = 0 To dgvObjectMapTable.Rows.Count - 2
                     Dim objDR As DataRow = DTD.NewRow
@@ -121,11 +122,13 @@ Public Class ucObjectMap
                     strQuery = "INSERT INTO objectsinfo VALUES(" + objDR(0) + "," + intPageId.ToString + "," + GlobalVariables.ProjectID.ToString() + ",'" + Replace(objDR(1), "'", "''") + "','" + Replace(objDR(2), "'", "''") + "','" + Replace(objDR(3), "'", "''") + "','" + Replace(objDR(4), "'", "''") + "')"
                     objUTAF.ExecuteSQLQuery(strQuery)
                 Next
+                objUTAF.CommitTransaction()
                 DATA_SET.Tables.Add(DTD)
             End If
             HasValueChanged = False
             DisplayMessage("Done", MessageType.None)
         Catch ex As Exception
+            objUTAF.RollbackTransaction()
             DisplayMessage(ex.Message, MessageType.ErrorMessage)
         End Try
     End Sub

@@ -50,8 +50,9 @@ Public Class ucStepLog
         objdata = objUTAF.Import(strSQLTestComponents)
         ' With no rows the grid is left untouched.
         If objdata.Tables(0).Rows.Count = 0 Then Exit Sub
+        ' The grid shows this run's steps alone, so Rows(i) is the row just added.
+        Me.dgvStepLogs.Rows.Clear()
         For i As Integer = 0 To objdata.Tables(0).Rows.Count - 1
-            ' Rows(i) is the row just added only if the grid was empty before this call.
             Me.dgvStepLogs.Rows.Add()
             ' Numbers steps from 1: row i = 0 shows 1.
             dgvStepLogs.Rows(i).Cells(0).Value = i + 1.ToString

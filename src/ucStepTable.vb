@@ -101,7 +101,8 @@ Public Class ucStepTable : Implements ISpiralGrids
 
     ''' <summary>
     ''' Replaces every stored step of this component: all rows are deleted first and then
-    ''' re-inserted from the grid, numbered by their current position.
+    ''' re-inserted from the grid, numbered by their current position, in one transaction. A row
+    ''' with no value at all is not stored.
     ''' </summary>
     Public Sub SaveTable(ByVal strTableName As String)
 
@@ -132,6 +133,7 @@ Public Class ucStepTable : Implements ISpiralGrids
             Dim iPathID As Integer = objUTAF.getTestScriptComponentPathID(folder)
             Dim strTestScriptID As Integer = objUTAF.getTestScriptComponentID(scriptFileName, iPathID)
 
+            objUTAF.BeginTransaction()
             Dim query As Object = "DELETE FROM componentsteps where (TestScriptComponentID=" + strTestScriptID.ToString() + " and ProjectID=" + GlobalVariables.ProjectID.ToString() + ")"
             objUTAF.ExecuteSQLQuery(query)
 
@@ -152,7 +154,8 @@ Public Class ucStepTable : Implements ISpiralGrids
                         row(j + 3) = dgvStepTable.Rows(i).Cells(j + 1).EditedFormattedValue.ToString()
 
                         ' The key columns are filled only inside the branch for non-empty cells,
-                        ' so a row gets them once any of its cells holds a value.
+                        ' so a row gets them once any of its cells holds a value; a row without
+                        ' them is blank and is left out below.
                         row(0) = (i + 1).ToString()
                         row(1) = strTestScriptID
                         row(2) = GlobalVariables.ProjectID
@@ -161,6 +164,7 @@ Public Class ucStepTable : Implements ISpiralGrids
 
                 Next
                 dt.Rows.Add(row)
+                If IsDBNull(row(0)) Then Continue For
 
                 ' Single quotes are doubled because every text value is embedded as a SQL string
                 ' literal.
@@ -168,6 +172,7 @@ Public Class ucStepTable : Implements ISpiralGrids
                 objUTAF.ExecuteSQLQuery(query)
 
             Next
+            objUTAF.CommitTransaction()
 
             HasValueChanged = False
 
@@ -193,6 +198,7 @@ Public Class ucStepTable : Implements ISpiralGrids
             GlobalFunctions.DisplayMessage("Done", MessageType.None)
 
         Catch ex As Exception
+            objUTAF.RollbackTransaction()
             GlobalFunctions.DisplayMessage(ex.Message, MessageType.ErrorMessage)
         End Try
 
@@ -586,14 +592,21 @@ Public Class ucStepTable : Implements ISpiralGrids
     End Sub
 
     ''' <summary>
-    ''' Accepts a page node dragged from the tree whose grandparent is "Object Map" and appends one
-    ''' step for each object on that page, in SrNo order.
+    ''' The tree offers its nodes for Move; taking that effect lets them be dropped on the grid.
     ''' </summary>
     Private Sub dgvStepTable_DragEnter(sender As Object, e As DragEventArgs) Handles dgvStepTable.DragEnter
+        e.Effect = DragDropEffects.Move
+    End Sub
+
+    ''' <summary>
+    ''' Accepts a page node dropped from the tree whose grandparent is "Object Map" and appends one
+    ''' step for each object on that page, in SrNo order.
+    ''' </summary>
+    Private Sub dgvStepTable_DragDrop(sender As Object, e As DragEventArgs) Handles dgvStepTable.DragDrop
 
         Dim node = DirectCast(e.Data.GetData(GetType(TreeNode)), TreeNode)
         e.Effect = DragDropEffects.Copy
-        If node.Parent.Parent.Text.Equals("Object Map") Then
+        If node?.Parent?.Parent?.Text = "Object Map" Then
 
             Dim selectedPageWinFrame As Object = node.Text
             Dim iPageTypeID As Object = 3
@@ -670,8 +683,9 @@ Public Class ucStepTable : Implements ISpiralGrids
     End Function
 
     Public Sub export()
-        ' Output this data grid view to Excel.
-        Dim FileName As String = "C:\Users\fenverel\Desktop\TestCasesForALM\Exported_TestCases.xls"
+        ' Output this data grid view to Excel, in TestCasesForALM on the current user's desktop.
+        Dim FileName As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "TestCasesForALM", "Exported_TestCases.xls")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(FileName))
 
         Dim app As New Excel.Application
         app.Visible = True

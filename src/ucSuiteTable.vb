@@ -124,6 +124,9 @@ Public Class ucSuiteTable : Implements ISpiralGrids
             Dim strSQLCMD As String
             Dim iTestScriptID As Integer = objUTAF.getTestScriptID(strFileName)
 
+            ' The script row and its steps are written in one transaction, so a failed insert takes
+            ' back the delete below.
+            objUTAF.BeginTransaction()
             ' We need to update the scripts table to reflect the path of the script
             strSQLCMD = "Update testscripts Set Sync=1, Description='" & SqlText(objDescTextBox.Text) & "', ALMPath='" & SqlText(clsALMProperties.Path) & "', TestStatus='" & SqlText(clsALMProperties.TestStatus) & "', TestType='" & SqlText(clsALMProperties.TestType) & "', TestSource='" & SqlText(clsALMProperties.TestSource) & "' where id=" & iTestScriptID.ToString()
             objUTAF.ExecuteSQLQuery(strSQLCMD)
@@ -155,10 +158,12 @@ Public Class ucSuiteTable : Implements ISpiralGrids
                 objUTAF.ExecuteSQLQuery(strSQLCMD)
 
             Next
+            objUTAF.CommitTransaction()
 
             HasValueChanged = False
             GlobalFunctions.DisplayMessage("Done", MessageType.None)
         Catch ex As Exception
+            objUTAF.RollbackTransaction()
             GlobalFunctions.DisplayMessage(ex.Message, MessageType.ErrorMessage)
             ' The exception is rethrown after it is shown, so HasValueChanged stays True and the
             ' caller sees the failure.
@@ -214,6 +219,7 @@ Public Class ucSuiteTable : Implements ISpiralGrids
                     Dim externalComponentFrm As ExternalProjectComponentFrm = New ExternalProjectComponentFrm
                     externalComponentFrm.ShowDialog()
                     dgvSuiteTable.CurrentCell.Value = externalComponentFrm.sSelectedComponentName
+                    externalComponentFrm.Dispose()
                 Else
                     ' The rectangle is relative to the grid. The combo box shares Panel1 with the
                     ' grid, so adding the grid's offset places it over the cell.
@@ -289,6 +295,7 @@ Public Class ucSuiteTable : Implements ISpiralGrids
             dgvSuiteTable.Rows.Remove(selectedRow)
             HasValueChanged = True
         Next
+        ReOrgnizeRowNumbers()
     End Sub
 
     Public Sub CommentSelectedRows() Implements ISpiralGrids.CommentSelectedRows

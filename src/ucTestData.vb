@@ -58,10 +58,11 @@ Public Class ucTestData
         strTestDataFileID = objDB.getTestDataFileID(Me.strFileName)
 
         Dim columnList As List(Of String) = objDB.getTestDataColumnList(strTestDataFileID)
-        ' VB sizes arrays by upper bound, so this holds Count + 1 slots and the last stays
-        ' Nothing. AddColumnsToTestData skips Nothing entries. With an empty list, slot 0 is
-        ' Nothing and the fixed SrNo and TestCaseName columns are not added.
+        ' VB sizes arrays by upper bound, so this holds Count + 1 slots and the last is "".
+        ' AddColumnsToTestData skips empty entries. With an empty list, slot 0 is that "", so the
+        ' fixed SrNo and TestCaseName columns are still added.
         Dim columnArray(columnList.Count) As String
+        columnArray(columnList.Count) = ""
         Dim nCols, i As Integer
         For i = 0 To columnList.Count - 1
             columnArray(i) = columnList(i)
@@ -102,18 +103,19 @@ Public Class ucTestData
 
     ''' <summary>
     ''' Rewrites the whole table: it deletes every stored column and value for this table and
-    ''' project, then inserts them again from the grid. If a step throws, the error is shown and
-    ''' HasValueChanged stays set.
+    ''' project, then inserts them again from the grid, in one transaction. If a step throws, the
+    ''' deletes are taken back, the error is shown and HasValueChanged stays set.
     ''' </summary>
     Public Sub SaveTable()
+        Dim objDB As New SpiralDatabase
         Try
             DisplayMessage("Saving " & FileName, MessageType.None)
             Dim ds As New DataSet
             Dim dt As New DataTable("Sheet1")
             Dim c As Integer
-            Dim objDB As New SpiralDatabase
             Dim sqlQuery As String
             Dim fileID = objDB.getTestDataFileID(strFileName)
+            objDB.BeginTransaction()
             sqlQuery = "DELETE FROM testdatavalues where (TableID=" & fileID.ToString() & " and ProjectID=" & GlobalVariables.ProjectID.ToString() & ")"
             objDB.ExecuteSQLQuery(sqlQuery)
 
@@ -154,10 +156,12 @@ Public Class ucTestData
                 Next
                 dt.Rows.Add(dr)
             Next
+            objDB.CommitTransaction()
             ds.Tables.Add(dt)
             Me.HasValueChanged = False
             DisplayMessage("Done", MessageType.None)
         Catch ex As Exception
+            objDB.RollbackTransaction()
             DisplayMessage(ex.Message, MessageType.ErrorMessage)
         End Try
     End Sub
@@ -419,10 +423,17 @@ Public Class ucTestData
     End Sub
 
     ''' <summary>
-    ''' Columns are added as soon as the drag enters, not on drop. Only tree nodes two levels below
-    ''' "Object Map" add anything.
+    ''' The tree offers its nodes for Move; taking that effect lets them be dropped on the grid.
     ''' </summary>
     Private Sub dgvTestData_DragEnter(sender As Object, e As DragEventArgs) Handles dgvTestData.DragEnter
+        e.Effect = DragDropEffects.Move
+    End Sub
+
+    ''' <summary>
+    ''' Columns are added when a node is dropped. Only tree nodes two levels below "Object Map" add
+    ''' anything.
+    ''' </summary>
+    Private Sub dgvTestData_DragDrop(sender As Object, e As DragEventArgs) Handles dgvTestData.DragDrop
         Dim draggedNode As TreeNode = e.Data.GetData(GetType(TreeNode))
         e.Effect = DragDropEffects.Copy
         If draggedNode IsNot Nothing AndAlso draggedNode.Parent IsNot Nothing AndAlso draggedNode.Parent.Parent IsNot Nothing AndAlso draggedNode.Parent.Parent.Text.Equals("Object Map") Then
@@ -434,9 +445,10 @@ Public Class ucTestData
             Dim dsObjectRepository = objUTAF.Import(strSQLQuery)
             Try
                 For i = 0 To dsObjectRepository.Tables(0).Rows.Count - 1
+                    ' The column name is the third ':'-separated part of field 3; a row without it
+                    ' adds no column.
+                    If dsObjectRepository.Tables(0).Rows(i).Item(3).ToString.Split(":").Length < 3 Then Continue For
                     Dim objectTestDataColumn As New DataGridViewTextBoxColumn()
-                    ' The column name is the third ':'-separated part of field 3. A row without it
-                    ' throws, and the empty Catch then stops adding the remaining columns.
                     objectTestDataColumn.Name = dsObjectRepository.Tables(0).Rows(i).Item(3).ToString.Split(":")(2)
                     objectTestDataColumn.HeaderText = dsObjectRepository.Tables(0).Rows(i).Item(3).ToString.Split(":")(2)
                     objectTestDataColumn.SortMode = DataGridViewColumnSortMode.NotSortable

@@ -2,10 +2,12 @@ Imports MySqlConnector
 
 ''' <summary>
 ''' The project's database. ConnetDB keeps the connection details for every instance; each member
-''' opens its own connection from them. Values always travel as parameters.
+''' opens its own connection from them, or runs in the instance's open transaction. Values always
+''' travel as parameters.
 ''' </summary>
 Public Class SpiralDatabase
     Private Shared sConnectionString As String = ""
+    Private oTransaction As MySqlTransaction
 
     ''' <summary>
     ''' Connects to the server ("host" or "host\INSTANCE") and keeps the details on success. An
@@ -44,17 +46,32 @@ Public Class SpiralDatabase
         Return oConnection
     End Function
 
-    Private Function Query(ByVal sSql As String, ByVal ParamArray aValues() As Object) As DataTable
-        Using oConnection As MySqlConnection = OpenConnection(), oCommand As New MySqlCommand(sSql, oConnection)
-            For i As Integer = 0 To aValues.Length - 1
-                oCommand.Parameters.AddWithValue("@p" & i, aValues(i))
-            Next
-            Dim dtResult As New DataTable()
-            Using oReader = oCommand.ExecuteReader()
-                dtResult.Load(oReader)
+    ''' <summary>
+    ''' Runs the work on a command with the values as @p0, @p1, ...: inside the open transaction, else
+    ''' on a connection of its own.
+    ''' </summary>
+    Private Function WithCommand(Of T)(ByVal sSql As String, ByVal aValues() As Object, ByVal fWork As Func(Of MySqlCommand, T)) As T
+        Dim oConnection As MySqlConnection = If(oTransaction Is Nothing, OpenConnection(), oTransaction.Connection)
+        Try
+            Using oCommand As New MySqlCommand(sSql, oConnection, oTransaction)
+                For i As Integer = 0 To aValues.Length - 1
+                    oCommand.Parameters.AddWithValue("@p" & i, aValues(i))
+                Next
+                Return fWork(oCommand)
             End Using
-            Return dtResult
-        End Using
+        Finally
+            If oTransaction Is Nothing Then oConnection.Dispose()
+        End Try
+    End Function
+
+    Private Function Query(ByVal sSql As String, ByVal ParamArray aValues() As Object) As DataTable
+        Return WithCommand(sSql, aValues, Function(oCommand)
+                                              Dim dtResult As New DataTable()
+                                              Using oReader = oCommand.ExecuteReader()
+                                                  dtResult.Load(oReader)
+                                              End Using
+                                              Return dtResult
+                                          End Function)
     End Function
 
     Private Function Scalar(ByVal sSql As String, ByVal ParamArray aValues() As Object) As Integer
@@ -78,12 +95,36 @@ Public Class SpiralDatabase
     End Function
 
     Private Sub Execute(ByVal sSql As String, ByVal ParamArray aValues() As Object)
-        Using oConnection As MySqlConnection = OpenConnection(), oCommand As New MySqlCommand(sSql, oConnection)
-            For i As Integer = 0 To aValues.Length - 1
-                oCommand.Parameters.AddWithValue("@p" & i, aValues(i))
-            Next
-            oCommand.ExecuteNonQuery()
-        End Using
+        WithCommand(sSql, aValues, Function(oCommand) oCommand.ExecuteNonQuery())
+    End Sub
+
+    ''' <summary>
+    ''' Starts a transaction: this instance's statements run in it until CommitTransaction or
+    ''' RollbackTransaction, so a save that deletes rows and writes them again is kept whole.
+    ''' </summary>
+    Public Sub BeginTransaction()
+        oTransaction = OpenConnection().BeginTransaction()
+    End Sub
+
+    Public Sub CommitTransaction()
+        EndTransaction(True)
+    End Sub
+
+    ''' <summary>Takes back the statements of the open transaction; False when none is open.</summary>
+    Public Function RollbackTransaction() As Boolean
+        If oTransaction Is Nothing Then Return False
+        EndTransaction(False)
+        Return True
+    End Function
+
+    Private Sub EndTransaction(ByVal bCommit As Boolean)
+        Dim oConnection As MySqlConnection = oTransaction.Connection
+        Try
+            If bCommit Then oTransaction.Commit() Else oTransaction.Rollback()
+        Finally
+            oTransaction = Nothing
+            oConnection.Dispose()
+        End Try
     End Sub
 
     ''' <summary>

@@ -36,6 +36,9 @@ Public Class SpiralParentTests
         End Using
         Dim oDatabase As New SpiralDatabase
         Assert.Equal(oDatabase.getProjecctID(sName), GlobalVariables.ProjectID)
+        Dim sObjectMap As String = IO.Path.Combine(IO.Path.GetTempPath(), sName & ".xml")
+        IO.File.WriteAllText(sObjectMap, "<qtpRep:ObjectRepository xmlns:qtpRep=""http://repository.test""><qtpRep:Objects/></qtpRep:ObjectRepository>")
+        Assert.Equal(GlobalFunctions.UFT, GlobalFunctions.AutoSelectTestTool(sObjectMap))
         Assert.Contains(sName, oDatabase.getProjecctsList())
         Assert.Equal(sName, frmMain.tvwProjectExplorer.Nodes(0).Nodes(0).Text)
         Dim frmOpen As frmOpenProject = SpiralTest.My.MyProject.Forms.frmOpenProject
@@ -82,20 +85,24 @@ Public Class SpiralParentTests
 
     ''' <summary>
     ''' Opens an environment dialog of the Project menu, selects environment QA, reads its first row,
-    ''' adds the row given, and closes the dialog answering Yes to its save prompt.
+    ''' makes the edit given, and closes the dialog answering Yes to its save prompt, then the
+    ''' buttons given.
     ''' </summary>
-    Private Shared Function ShowEnvironment(ByVal mnuItem As ToolStripMenuItem, ByVal ParamArray asNewRow() As Object) As String()
+    Private Shared Function ShowEnvironment(ByVal mnuItem As ToolStripMenuItem, ByVal aEdit As Action(Of Form, DataGridView), ByVal ParamArray asAfterSave() As String) As String()
         Dim asShown As String() = Nothing
         Modal.Answer(Nothing, Sub(frm)
                                   Dim tvwTree As TreeView = Modal.Controls(Of TreeView)(frm).First()
                                   tvwTree.SelectedNode = tvwTree.Nodes(0).Nodes(0)
                                   Dim dgvRows As DataGridView = Modal.Controls(Of DataGridView)(frm).First()
                                   asShown = {CStr(dgvRows.Rows(0).Cells(0).Value), CStr(dgvRows.Rows(0).Cells(1).Value)}
-                                  If asNewRow.Length > 0 Then dgvRows.Rows.Add(asNewRow)
+                                  If aEdit IsNot Nothing Then aEdit(frm, dgvRows)
                                   dgvRows.CurrentCell = dgvRows.Rows(0).Cells(1)
                                   frm.Close()
                               End Sub)
         Modal.Answer("Yes")
+        For Each sButton As String In asAfterSave
+            Modal.Answer(sButton)
+        Next
         mnuItem.PerformClick()
         Modal.Done()
         Return asShown
@@ -106,10 +113,29 @@ Public Class SpiralParentTests
         Dim oDatabase = TestDatabase.NewProject()
         oDatabase.ExecuteSQLQuery("INSERT INTO environment (EnvironmentName,ProjectID) VALUES ('QA',@p0)", GlobalVariables.ProjectID)
         Dim frmMain As SpiralParent = MainWindow.Open()
+        Dim sNames As String = "SELECT PropName FROM environmentdetails WHERE ENVID=@p1 UNION ALL SELECT CONCAT('*',PropName) FROM credentials WHERE ENVID=@p1"
+        Dim iQA As Integer = oDatabase.getEnvironmentID("QA")
         For Each mnuItem As ToolStripMenuItem In {frmMain.EnvironmentToolStripMenuItem, frmMain.CredentialsToolStripMenuItem}
-            ShowEnvironment(mnuItem, "URL", "http://qa.test/a\b")
-            Assert.Equal({"URL", "http://qa.test/a\b"}, ShowEnvironment(mnuItem))
+            ShowEnvironment(mnuItem, Sub(frm, dgv) dgv.Rows.Add("URL", "http://qa.test/a\b"))
+            Assert.Equal({"URL", "http://qa.test/a\b"}, ShowEnvironment(mnuItem, Nothing))
+            ' A row too long for the database fails the save: the stored rows stay and the error is shown.
+            ShowEnvironment(mnuItem, Sub(frm, dgv) dgv.Rows.Add(New String("x"c, 300), "v"), "OK")
         Next
+        Assert.Equal({"URL", "*URL"}, TestDatabase.Column(oDatabase, sNames, iQA))
+        ' Delete Rows removes the selected rows, not the current one.
+        ShowEnvironment(frmMain.EnvironmentToolStripMenuItem, Sub(frm, dgv)
+                                                                   dgv.Rows.Add("User", "ann")
+                                                                   dgv.Rows.Add("Role", "Admin")
+                                                                   dgv.CurrentCell = dgv.Rows(1).Cells(0)
+                                                                   dgv.ClearSelection()
+                                                                   dgv.Rows(0).Selected = True
+                                                                   dgv.Rows(2).Selected = True
+                                                                   CType(frm, EnvironmentDetails).cmsDeleteRows.PerformClick()
+                                                               End Sub)
+        ' A credential with no value in the file yet shows an empty value.
+        oDatabase.ExecuteSQLQuery("INSERT INTO credentials (ENVID,PropName) VALUES (@p0,'Token')", iQA)
+        ShowEnvironment(frmMain.CredentialsToolStripMenuItem, Nothing)
+        Assert.Equal({"User", "*URL", "*Token"}, TestDatabase.Column(oDatabase, sNames, iQA))
         frmMain.Close()
     End Sub
 End Class

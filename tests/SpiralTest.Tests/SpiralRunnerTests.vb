@@ -105,6 +105,15 @@ Public Class RunOptionFrmTests
         Assert.Equal({"LoginScript", "PASS"}, {dgvLog.Rows(0).Cells(1).Value, dgvLog.Rows(0).Cells(3).Value})
         dgvLog = OpenLog(frmMain, ndTestSet.Nodes(0).Nodes(0))
         Assert.Equal({"PASS", "PASS", "PASS", "PASS", "PASS"}, dgvLog.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(3).Value).ToArray())
+        ' The Logs tree offers Delete below its root, and not while no node is selected.
+        Dim abOffered As New List(Of Boolean)
+        For Each ndLog As TreeNode In {ndTestSet.Parent.Parent.Parent, ndTestSet.Parent.Parent, Nothing}
+            frmMain.tvwLogExplorer.SelectedNode = ndLog
+            frmMain.cmsLogExplorer.Show(frmMain.tvwLogExplorer, Drawing.Point.Empty)
+            abOffered.Add(frmMain.cmsLogExplorer.Visible)
+            frmMain.cmsLogExplorer.Hide()
+        Next
+        Assert.Equal({False, True, False}, abOffered)
         frmMain.Close()
     End Sub
 End Class

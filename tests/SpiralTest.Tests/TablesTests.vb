@@ -10,6 +10,14 @@ Public Class TablesTests
     Public Sub NewTablesOpenSaveAndRefreshForEveryKind()
         Dim oDatabase = TestDatabase.NewProject()
         Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.tvwProjectExplorer.SelectedNode = Nothing
+        Using frmTable As New NewTable(GlobalVariables.ProjectDirectory)
+            frmTable.Show()
+            frmTable.listMenu.Items(0).Selected = True
+            frmTable.txtTableName.Text = "Nowhere"
+            frmTable.btnOK.PerformClick()
+        End Using
+        Assert.Empty(frmMain.tabMain.TabPages)
         For iKind As Integer = 0 To 4
             Dim ndCategory As TreeNode = frmMain.tvwProjectExplorer.Nodes(0).Nodes(0).Nodes(iKind)
             frmMain.tvwProjectExplorer.SelectedNode = ndCategory
@@ -68,6 +76,9 @@ Public Class TablesTests
     Public Sub DeleteFolderRemovesAnEmptyFolderAndRefusesOneThatHoldsATable()
         Dim oDatabase = AddScriptAndBatch()
         oDatabase.AddTestScriptComponentPath("Empty")
+        oDatabase.AddObjectMapPath("Mobile")
+        oDatabase.AddOjbectPage("Home", 3, oDatabase.getObjectPathID("Mobile"), 0)
+        oDatabase.ExecuteSQLQuery("INSERT INTO objectsinfo VALUES (1,@p0,@p1,'WebLink::Help','xpath','//a','')", oDatabase.getObjectPageID("Home", 3), GlobalVariables.ProjectID)
         Dim frmMain As SpiralParent = MainWindow.Open()
         frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Test Script Components", "Common")
         Modal.Answer("OK")
@@ -78,6 +89,13 @@ Public Class TablesTests
         Modal.Done()
         Assert.Equal({"Common"}, oDatabase.getFoldersList("ScriptComponent").ToArray())
         Assert.Equal({"Common"}, MainWindow.Texts(MainWindow.Node(frmMain, "Test Script Components")))
+        ' Edit > Delete on an object map folder deletes that folder with its pages and objects.
+        frmMain.tvwProjectExplorer.SelectedNode = MainWindow.Node(frmMain, "Object Map", "Web")
+        Modal.Answer("Yes")
+        frmMain.DeleteTable.PerformClick()
+        Modal.Done()
+        Assert.Equal({"Mobile"}, oDatabase.getFoldersList("ObjectMap").ToArray())
+        Assert.Equal({"Home WebLink::Help"}, TestDatabase.Column(oDatabase, "SELECT CONCAT_WS(' ',p.PageName,o.ObjectName) FROM objectsinfo o LEFT JOIN objectpages p ON p.ID=o.PageID WHERE o.ProjectID=@p0"))
         frmMain.Close()
     End Sub
 
@@ -220,11 +238,15 @@ Public Class TablesTests
         frmMain.OpenTable("LoginTest", TableType.SuiteTables, "", True)
         frmMain.OpenTable("Nightly", TableType.CycleDriverTables, "", True)
         frmMain.tabMain.SelectedIndex = 1
+        SelectRow(CType(frmMain.tabMain.SelectedTab.Controls(0), ucSuiteTable).dgvSuiteTable, 0)
+        frmMain.cmsCopyRows.PerformClick()
         frmMain.cmsMainTabCloseAllButThis.PerformClick()
         Assert.Equal({"ScriptTab\LoginTest"}, MainWindow.Tabs(frmMain))
         Assert.True(frmMain.tabMain.SelectedTab.Visible)
         frmMain.cmsMainTabCloseAll.PerformClick()
         Assert.Empty(frmMain.tabMain.TabPages)
+        MainWindow.Raise(frmMain.cmsMainTab, "Opening", New System.ComponentModel.CancelEventArgs())
+        Assert.False(frmMain.cmsPasteRows.Enabled)
         frmMain.Close()
     End Sub
 
@@ -239,9 +261,17 @@ Public Class TablesTests
         Dim frmMain As SpiralParent = MainWindow.Open()
         frmMain.OpenTable("Common\Spare", TableType.StepTables, "", True)
         Dim dgvSteps As DataGridView = CType(frmMain.tabMain.TabPages(0).Controls(0), ucStepTable).dgvStepTable
-        DragNode(dgvSteps, "DragEnter", MainWindow.Node(frmMain, "Object Map", "Web", "Login"), Drawing.Point.Empty)
+        Dim ndPage As TreeNode = MainWindow.Node(frmMain, "Object Map", "Web", "Login")
+        DragNode(dgvSteps, "DragEnter", ndPage, Drawing.Point.Empty)
+        DragNode(dgvSteps, "DragDrop", MainWindow.Node(frmMain), Drawing.Point.Empty)
+        DragNode(dgvSteps, "DragDrop", ndPage, Drawing.Point.Empty)
         Assert.Equal({"|Browser|CloseBrowser|", "Login|WebEdit::User|SetText|PV#User", "Login|WebButton::Go|Click|PV#Go"},
                      dgvSteps.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", Enumerable.Range(1, 4).Select(Function(i) CStr(r.Cells(i).Value)))).ToArray())
+        ' Cancel at the save prompt keeps the window and its unsaved table open.
+        Modal.Answer("Cancel")
+        frmMain.Close()
+        Modal.Done()
+        Assert.Equal({"ScriptComponent\Common\Spare"}, MainWindow.Tabs(frmMain))
         Modal.Answer("No")
         frmMain.Close()
         Modal.Done()
@@ -268,6 +298,11 @@ Public Class TablesTests
         frmMain.SaveTable()
         Assert.Equal({"UserName", "Password"}, oDatabase.getTestDataColumnList(iTable).ToArray())
         Assert.Equal({"LoginScript", "ann", ""}, TestDatabase.Column(oDatabase, "SELECT Value FROM testdatavalues WHERE ProjectID=@p0 AND TableID=@p1 ORDER BY RowID, ColID", iTable))
+        ' A table that holds test case names alone opens with them.
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdata (TestDataTableName,ProjectID,FolderPath) VALUES ('Names',@p0,@p1)", GlobalVariables.ProjectID, oDatabase.getTestDataPathID("Data"))
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatavalues VALUES (1,1,@p1,@p0,'LoginScript')", GlobalVariables.ProjectID, oDatabase.getTestDataFileID("Names"))
+        frmMain.OpenTable("Names", TableType.TestData, "", True)
+        Assert.Equal("LoginScript", CType(frmMain.tabMain.SelectedTab.Controls(0), ucTestData).dgvTestData.Rows(0).Cells(1).Value)
         frmMain.Close()
     End Sub
 
@@ -279,15 +314,84 @@ Public Class TablesTests
         Dim dgvScript As DataGridView = CType(frmMain.tabMain.TabPages(0).Controls(0), ucSuiteTable).dgvSuiteTable
         dgvScript.Rows(0).Cells(1).Value = "ExternalProjectComponent"
         dgvScript.CurrentCell = dgvScript.Rows(0).Cells(2)
+        Dim bSelectOnProject As Boolean = True
         Modal.Answer("Select", Sub(frm)
                                    Dim tvwProjects As TreeView = CType(frm, ExternalProjectComponentFrm).tvWExternalProject
-                                   tvwProjects.SelectedNode = tvwProjects.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = GlobalVariables.ProjectName).Nodes(0).Nodes(0).Nodes(0)
+                                   Dim ndProject As TreeNode = tvwProjects.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = GlobalVariables.ProjectName)
+                                   tvwProjects.SelectedNode = ndProject.Nodes(0).Nodes(0).Nodes(0)
+                                   tvwProjects.SelectedNode = ndProject
+                                   bSelectOnProject = CType(frm, ExternalProjectComponentFrm).btnSelect.Enabled
+                                   tvwProjects.SelectedNode = ndProject.Nodes(0).Nodes(0).Nodes(0)
                                End Sub)
         MainWindow.Raise(dgvScript, "CellClick", New DataGridViewCellEventArgs(2, 0))
         Modal.Done()
         Assert.Equal(GlobalVariables.ProjectName & ".Common.SignIn", dgvScript.Rows(0).Cells(2).Value)
+        Assert.False(bSelectOnProject)
         Modal.Answer("No")
         frmMain.Close()
         Modal.Done()
+    End Sub
+
+    ''' <summary>
+    ''' A save whose insert fails part-way, on a value too long for its column in a row put first,
+    ''' keeps the stored rows of each kind of table; a component's blank row is left out of its save.
+    ''' </summary>
+    <Fact>
+    Public Sub ASaveThatFailsPartWayKeepsTheStoredRows()
+        Dim oDatabase = AddScriptAndBatch()
+        oDatabase.AddTestDataFolderPath("Data")
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdata (TestDataTableName,ProjectID,FolderPath) VALUES ('Users',@p0,@p1)", GlobalVariables.ProjectID, oDatabase.getTestDataPathID("Data"))
+        Dim iTable As Integer = oDatabase.getTestDataFileID("Users")
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatacolumns VALUES (1,'UserName',@p1,@p0)", GlobalVariables.ProjectID, iTable)
+        oDatabase.ExecuteSQLQuery("INSERT INTO testdatavalues VALUES (1,1,@p1,@p0,'LoginScript'),(1,2,@p1,@p0,'ann')", GlobalVariables.ProjectID, iTable)
+        Dim sLong As New String("x"c, 300)
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        frmMain.OpenTable("Nightly", TableType.CycleDriverTables, "", True)
+        CType(frmMain.tabMain.SelectedTab.Controls(0), ucCycleDriverTable).dgvCycleDriverTable.Rows.Insert(0, "Other", sLong, "", "")
+        frmMain.SaveTable()
+        frmMain.OpenTable("LoginTest", TableType.SuiteTables, "", True)
+        CType(frmMain.tabMain.SelectedTab.Controls(0), ucSuiteTable).dgvSuiteTable.Rows.Insert(0, 1, sLong, "SignIn", "", "", "", "")
+        Assert.ThrowsAny(Of Exception)(Sub() frmMain.SaveTable())
+        frmMain.OpenTable("Web\Login", TableType.ObjectMap, "", True)
+        CType(frmMain.tabMain.SelectedTab.Controls(0), ucObjectMap).dgvObjectMapTable.Rows.Insert(0, "WebLink::Help", sLong, "//a", "")
+        frmMain.SaveTable()
+        frmMain.OpenTable("Users", TableType.TestData, "", True)
+        CType(frmMain.tabMain.SelectedTab.Controls(0), ucTestData).dgvTestData.Columns.Add(sLong, sLong)
+        frmMain.SaveTable()
+        frmMain.OpenTable("Common\SignIn", TableType.StepTables, "", True)
+        Dim dgvSteps As DataGridView = CType(frmMain.tabMain.SelectedTab.Controls(0), ucStepTable).dgvStepTable
+        dgvSteps.Rows.Insert(0, 1, sLong, "", "Click", "", "", "", "")
+        frmMain.SaveTable()
+        Dim sSteps As String = "SELECT CONCAT_WS(' ',SrNo,Action) FROM componentsteps WHERE ProjectID=@p0 AND TestScriptComponentID=@p1 ORDER BY SrNo"
+        Dim iComponent As Integer = oDatabase.getTestScriptComponentID("SignIn", oDatabase.getTestScriptComponentPathID("Common"))
+        Assert.Equal({"1 StartWebApplication", "2 SetText", "3 SetText"}, TestDatabase.Column(oDatabase, sSteps, iComponent))
+        dgvSteps.Rows(0).Cells(1).Value = ""
+        dgvSteps.Rows(0).Cells(3).Value = ""
+        dgvSteps.Rows(1).Cells(3).Value = "CloseBrowser"
+        frmMain.SaveTable()
+        Assert.Equal({"2 CloseBrowser", "3 SetText", "4 SetText"}, TestDatabase.Column(oDatabase, sSteps, iComponent))
+        Assert.Equal({"LoginTest"}, TestDatabase.Column(oDatabase, "SELECT SuiteTableName FROM batchscriptsteps WHERE ProjectID=@p0"))
+        Assert.Equal({"Common SignIn"}, TestDatabase.Column(oDatabase, "SELECT CONCAT_WS(' ',ComponentGroupName,StepName) FROM scriptsteps WHERE ProjectID=@p0"))
+        Assert.Equal({"WebEdit::User", "WebButton::Go"}, TestDatabase.Column(oDatabase, "SELECT ObjectName FROM objectsinfo WHERE ProjectID=@p0 ORDER BY SrNo"))
+        Assert.Equal({"LoginScript", "ann"}, TestDatabase.Column(oDatabase, "SELECT Value FROM testdatavalues WHERE ProjectID=@p0 ORDER BY RowID, ColID"))
+        Modal.Answer("No")
+        Modal.Answer("No")
+        frmMain.Close()
+        Modal.Done()
+    End Sub
+
+    <Fact>
+    Public Sub RunOnTheTreeMenuOffersTheSelectedScriptOrBatch()
+        AddScriptAndBatch()
+        Dim frmMain As SpiralParent = MainWindow.Open()
+        Dim asOffered As New List(Of String)
+        For Each ndItem As TreeNode In {MainWindow.Node(frmMain, "Test Scripts", "Smoke", "LoginTest"), MainWindow.Node(frmMain, "Batch Scripts", "Runs", "Nightly")}
+            frmMain.tvwProjectExplorer.SelectedNode = ndItem
+            Modal.Answer("Cancel", Sub(frm) asOffered.Add(String.Join("|", Modal.Controls(Of ComboBox)(frm).Select(Function(c) c.Text).Where(Function(t) t <> "").OrderBy(Function(t) t))))
+            frmMain.cmsRun.PerformClick()
+            Modal.Done()
+        Next
+        Assert.Equal({"LoginTest|Test Scripts", "Batch Scripts|Nightly"}, asOffered.ToArray())
+        frmMain.Close()
     End Sub
 End Class
