@@ -14,7 +14,7 @@ Imports System.Data.Common
 Partial Public Class SpiralParent
     Inherits System.Windows.Forms.Form
 
-#Region "Methods for current Batch |..."
+#Region "Automation Project Sync: components"
 
     ''' <summary>
     ''' Writes one Java class per component folder. The class is named after the folder (column 1),
@@ -459,7 +459,7 @@ Partial Public Class SpiralParent
                 ' data folder, for example, falls to the message below.
                 If tree.SelectedNode.Parent.Parent Is sDTarget.Parent Then
 
-                    'Dropping current batch onto itself.
+                    ' Dropping an item onto its own folder does nothing.
                     If tree.SelectedNode.Parent Is sDTarget Then Exit Sub
 
                     If tree.SelectedNode.Parent.Parent.Text.ToString.Equals("Test Data") Then
@@ -580,7 +580,7 @@ Partial Public Class SpiralParent
 
 #End Region
 
-#Region "Edit tool browser control 0"
+#Region "Environment, Credentials, ALM Sync and imports"
 
     Private Sub EnvironmentToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnvironmentToolStripMenuItem.Click
         Dim isfound As Boolean = False
