@@ -27,7 +27,7 @@ Public Class ExternalProjectComponentFrm
             aConfigRootNode = tvWExternalProject.Nodes.Add("Projects", "Projects")
 
             Dim aProjectsList As List(Of String)
-            aProjectsList = aDatabase.getProjecctsList()
+            aProjectsList = aDatabase.getProjectsList()
 
             ' With no projects, only the Projects root is shown.
             If (aProjectsList.Count = 0) Then Exit Sub
@@ -41,7 +41,7 @@ Public Class ExternalProjectComponentFrm
 
 
                 Dim aProjectID As Integer
-                aProjectID = aDatabase.getProjecctID(aProjectName)
+                aProjectID = aDatabase.getProjectID(aProjectName)
                 Dim aItemsList As List(Of String)
 
 

@@ -70,12 +70,12 @@ Public Class NewProject
                     Dim objDatabase As New SpiralLibrary.SpiralDatabase
                     ' The database name is fixed; server, user name and password are trimmed
                     ' before connecting.
-                    Dim bBond As Boolean = objDatabase.ConnetDB(txtDatabaseServer.Text.Trim, "SpiralTest", txtUserName.Text.Trim, txtPassword.Text.Trim)
+                    Dim bBond As Boolean = objDatabase.ConnectDB(txtDatabaseServer.Text.Trim, "SpiralTest", txtUserName.Text.Trim, txtPassword.Text.Trim)
 
                     If bBond = True Then
                         objDatabase.AddProject(txtProjectName.Text)
                         Dim ProjectID As Integer = 0
-                        ProjectID = objDatabase.getProjecctID(txtProjectName.Text)
+                        ProjectID = objDatabase.getProjectID(txtProjectName.Text)
                         GlobalVariables.ProjectID = ProjectID
                         ' The form closes before the explorer refresh, and the steps after it act
                         ' only on SpiralParent.

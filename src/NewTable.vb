@@ -182,14 +182,14 @@ Public Class NewTable
                 End If
             ElseIf listMenu.SelectedItems(0).Text.ToUpper() = "OBJECTS PAGE" Then
                 If SpiralParent.tvwProjectExplorer.SelectedNode?.Parent?.Text = "Object Map" Then
-                    ' The same 3 is passed to the lookup and to AddOjbectPage, so the duplicate
+                    ' The same 3 is passed to the lookup and to AddObjectPage, so the duplicate
                     ' check covers the kind being added. The two values must stay in step.
                     If (objUTAFDatabase.getObjectPageID(txtTableName.Text, 3) > 0) Then
                         MsgBox("Object Map page is already existing with this name. Please use different name.", MsgBoxStyle.Information)
                         Return
                     End If
                     Dim iTestComponentPathID As Integer = Convert.ToInt32(objUTAFDatabase.getPathID(SpiralParent.tvwProjectExplorer.SelectedNode.Text, "ObjectMap"))
-                    objUTAFDatabase.AddOjbectPage(txtTableName.Text, 3, iTestComponentPathID, 0)
+                    objUTAFDatabase.AddObjectPage(txtTableName.Text, 3, iTestComponentPathID, 0)
 
                     GlobalFunctions.RefreshProject()
 

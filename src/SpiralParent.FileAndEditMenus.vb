@@ -50,7 +50,7 @@ Partial Public Class SpiralParent
 
         ' The Windows login name is also stored as test data under "CurrentUserName", so test
         ' tables can refer to it.
-        GlobalVariables.GolbalTestDataAddUpdate("CurrentUserName", System.Environment.UserName)
+        GlobalVariables.GlobalTestDataAddUpdate("CurrentUserName", System.Environment.UserName)
 
         'set minimum height for toolstrip
         ToolStrip.Height = 30

@@ -212,7 +212,7 @@ Partial Public Class SpiralParent
             Dim BuildVersion As String = ""
             Dim RevisionVersion As String = ""
 
-            bConnevtionStatus = objSpiralDB.ConnetDB("dbserver.example", "SpiralTest", "", "")
+            bConnevtionStatus = objSpiralDB.ConnectDB("dbserver.example", "SpiralTest", "", "")
             If bConnevtionStatus = True Then
                 Dim UpdaterFileName = "SpiralTestUpdater.exe"
                 Dim InstallationFolder As String = "H:\QA Testing\Central Test Support\Spiral_Test2.0\SpiralTest"

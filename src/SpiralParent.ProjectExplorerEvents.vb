@@ -165,7 +165,7 @@ Partial Public Class SpiralParent
     ''' Component tables are opened as "group\name" because component names are only unique within a
     ''' group. The other types open by name alone. A failed open shows its error.
     ''' </summary>
-    Private Sub tvwProjectExporer_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles tvwProjectExplorer.NodeMouseDoubleClick
+    Private Sub tvwProjectExplorer_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles tvwProjectExplorer.NodeMouseDoubleClick
         Try
             If tvwProjectExplorer.SelectedNode.Level > 1 Then
                 If tvwProjectExplorer.SelectedNode.Text <> "Keyword Driven Framework" Then

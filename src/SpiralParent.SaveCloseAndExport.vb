@@ -349,7 +349,7 @@ Partial Public Class SpiralParent
         GlobalVariables.ProjectName = strProjectName
         GlobalVariables.TestingTool = objSLO.GetActiveObjectMap(GlobalVariables.ProjectPath)
         ' This path depends on TestingTool, so it must be built after GetActiveObjectMap returns.
-        GlobalVariables.ObjectRepositoyPath = GlobalVariables.ProjectDirectory & "\Object Map\" & GlobalVariables.TestingTool.ToString & "\ObjectMap.xls"
+        GlobalVariables.ObjectRepositoryPath = GlobalVariables.ProjectDirectory & "\Object Map\" & GlobalVariables.TestingTool.ToString & "\ObjectMap.xls"
     End Sub
 
     Private Sub SpiralParent_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

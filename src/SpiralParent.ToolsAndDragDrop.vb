@@ -372,7 +372,7 @@ Partial Public Class SpiralParent
         If type.Name = "ucStepTable" Then
             Dim objTestStepRow As ucStepTable
             objTestStepRow = CType(tabMain.TabPages(tabMain.SelectedIndex).Controls(0), ucStepTable)
-            objTestStepRow.RemovewBreakPoint()
+            objTestStepRow.RemoveBreakPoint()
 
         End If
     End Sub

@@ -9,16 +9,16 @@ Public Class frmOpenProject
     Private Sub btnGetProjects_Click()
         Dim objUTAFDB = New SpiralDatabase()
         cmbProjects.Items.Clear()
-        Dim bConnect As Boolean = objUTAFDB.ConnetDB(txtDatabaseServer.Text.Trim(), "SpiralTest", "", "")
+        Dim bConnect As Boolean = objUTAFDB.ConnectDB(txtDatabaseServer.Text.Trim(), "SpiralTest", "", "")
         If bConnect = True Then
             Dim sRoleName As String = objUTAFDB.getUserRole()
             Dim lstProjects As List(Of String)
             ' Any role name containing "Admin" (case-sensitive) sees every project. Other users
             ' get only their own list.
             If (sRoleName.Contains("Admin") = True) Then
-                lstProjects = objUTAFDB.getAllProjecctsList()
+                lstProjects = objUTAFDB.getAllProjectsList()
             Else
-                lstProjects = objUTAFDB.getProjecctsList()
+                lstProjects = objUTAFDB.getProjectsList()
             End If
 
             If lstProjects.Count <> 0 Then
@@ -46,7 +46,7 @@ Public Class frmOpenProject
             GlobalVariables.ProjectName = cmbProjects.SelectedItem
             GlobalVariables.ProjectDirectory = "C:\\Temp\\" & GlobalVariables.ProjectName
             Dim m_objDB As New SpiralDatabase()
-            Dim iProjectID As Integer = m_objDB.getProjecctID(cmbProjects.SelectedItem)
+            Dim iProjectID As Integer = m_objDB.getProjectID(cmbProjects.SelectedItem)
             Dim sTestingTooll As String = m_objDB.getAutomationTool(cmbProjects.SelectedItem)
             GlobalVariables.UserRole = m_objDB.getUserRole()
             GlobalVariables.ProjectID = iProjectID
@@ -68,7 +68,7 @@ Public Class frmOpenProject
     End Sub
 
 
-    Private Function UpdateAutditTable(ByVal sProjectID As String)
+    Private Function UpdateAuditTable(ByVal sProjectID As String)
     End Function
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click

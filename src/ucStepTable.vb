@@ -243,7 +243,7 @@ Public Class ucStepTable : Implements ISpiralGrids
                 If e.ColumnIndex = 2 Or e.ColumnIndex = 1 Or e.ColumnIndex = 3 Then
                     If e.ColumnIndex = 1 Then
                         cmbTestObject.Items.Clear()
-                        Dim pagesList = objUTAF.getOjectPagesList()
+                        Dim pagesList = objUTAF.getObjectPagesList()
 
                         ' The leading empty item lets the user clear the cell.
                         cmbTestObject.Items.Add("")
@@ -391,7 +391,7 @@ Public Class ucStepTable : Implements ISpiralGrids
             count = count + 1
         Next
 
-        ReOrgnizeRowNumbers()
+        ReOrganizeRowNumbers()
         ' Update Data
         HasValueChanged = True
     End Sub
@@ -411,7 +411,7 @@ Public Class ucStepTable : Implements ISpiralGrids
                 HasValueChanged = True
             End If
         Next
-        ReOrgnizeRowNumbers()
+        ReOrganizeRowNumbers()
     End Sub
 
     Public Sub ImportStepDescription(ByVal fileName As String)
@@ -429,7 +429,7 @@ Public Class ucStepTable : Implements ISpiralGrids
             dgvStepTable.Rows.Add(newRow)
 
         Next
-        ReOrgnizeRowNumbers()
+        ReOrganizeRowNumbers()
 
 
     End Sub
@@ -458,7 +458,7 @@ Public Class ucStepTable : Implements ISpiralGrids
 
     End Sub
 
-    Public Sub RemovewBreakPoint()
+    Public Sub RemoveBreakPoint()
         Dim count As Integer = 0
 
         For Each row As DataGridViewRow In dgvStepTable.SelectedRows
@@ -544,14 +544,14 @@ Public Class ucStepTable : Implements ISpiralGrids
             End If
 
         End If
-        ReOrgnizeRowNumbers()
+        ReOrganizeRowNumbers()
 
     End Sub
 
     ''' <summary>
     ''' Renumbers every row, including the placeholder, from 1 in display order.
     ''' </summary>
-    Public Function ReOrgnizeRowNumbers()
+    Public Function ReOrganizeRowNumbers()
         For i = 0 To dgvStepTable.Rows.Count - 1
             dgvStepTable.Rows(i).Cells(0).Value = i + 1
         Next
@@ -826,7 +826,7 @@ Public Class ucStepTable : Implements ISpiralGrids
     Private Sub dgvStepTable_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgvStepTable.CellEndEdit
         ' Column 6 is Step Description; finishing an edit there renumbers all steps.
         If e.ColumnIndex = 6 Then
-            ReOrgnizeRowNumbers()
+            ReOrganizeRowNumbers()
         End If
     End Sub
 

@@ -96,7 +96,7 @@ Public Class ucSuiteTable : Implements ISpiralGrids
         HasValueChanged = False
 
     End Sub
-    Public Function ReOrgnizeRowNumbers()
+    Public Function ReOrganizeRowNumbers()
         For i = 0 To dgvSuiteTable.Rows.Count - 1
             dgvSuiteTable.Rows(i).Cells(0).Value = i + 1
         Next
@@ -295,7 +295,7 @@ Public Class ucSuiteTable : Implements ISpiralGrids
             dgvSuiteTable.Rows.Remove(selectedRow)
             HasValueChanged = True
         Next
-        ReOrgnizeRowNumbers()
+        ReOrganizeRowNumbers()
     End Sub
 
     Public Sub CommentSelectedRows() Implements ISpiralGrids.CommentSelectedRows
@@ -343,7 +343,7 @@ Public Class ucSuiteTable : Implements ISpiralGrids
                 dgvSuiteTable.Rows.Insert(dgvSuiteTable.CurrentRow.Index + 1, 1)
             End If
         End If
-        ReOrgnizeRowNumbers()
+        ReOrganizeRowNumbers()
     End Sub
 
     Public Function IsLastRow() As Boolean Implements ISpiralGrids.IsLastRow
@@ -381,6 +381,6 @@ Public Class ucSuiteTable : Implements ISpiralGrids
 
     Private Sub dgvSuiteTable_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles dgvSuiteTable.RowsAdded
         ' Every insert, including each row added while loading, renumbers the whole ID column.
-        ReOrgnizeRowNumbers()
+        ReOrganizeRowNumbers()
     End Sub
 End Class

@@ -12,7 +12,7 @@ Public Module GlobalVariables
     Public TestExecutionStatus As String = ""
     Public ActiveObjectMap As String = ""
     Public UserRole As String = ""
-    Public ObjectRepositoyPath As String = ""
+    Public ObjectRepositoryPath As String = ""
     Public ALMProjectName As String = ""
     Public ALMTestPlanPath As String = ""
     Public AutomationTools As New Dictionary(Of Integer, String)
@@ -20,7 +20,7 @@ Public Module GlobalVariables
     Public objRuntimeTestData As New Dictionary(Of String, String)
 
     ''' <summary>Adds the key to the runtime test data, or updates its value when it is there.</summary>
-    Public Sub GolbalTestDataAddUpdate(ByVal sKey As String, ByVal sValue As String)
+    Public Sub GlobalTestDataAddUpdate(ByVal sKey As String, ByVal sValue As String)
         objRuntimeTestData(sKey) = sValue
     End Sub
 End Module

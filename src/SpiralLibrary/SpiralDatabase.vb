@@ -1,7 +1,7 @@
 Imports MySqlConnector
 
 ''' <summary>
-''' The project's database. ConnetDB keeps the connection details for every instance; each member
+''' The project's database. ConnectDB keeps the connection details for every instance; each member
 ''' opens its own connection from them, or runs in the instance's open transaction. Values always
 ''' travel as parameters.
 ''' </summary>
@@ -13,7 +13,7 @@ Public Class SpiralDatabase
     ''' Connects to the server ("host" or "host\INSTANCE") and keeps the details on success. An
     ''' empty user is the integrated login: the current OS user with no password.
     ''' </summary>
-    Public Function ConnetDB(ByVal sServer As String, ByVal sDatabase As String, ByVal sUser As String, ByVal sPassword As String) As Boolean
+    Public Function ConnectDB(ByVal sServer As String, ByVal sDatabase As String, ByVal sUser As String, ByVal sPassword As String) As Boolean
         Try
             Dim oBuilder As New MySqlConnectionStringBuilder()
             oBuilder.Server = sServer.Split("\"c)(0)
@@ -148,15 +148,15 @@ Public Class SpiralDatabase
         Return Text("SELECT RoleName FROM users WHERE LanID=@p0", Environment.UserName)
     End Function
 
-    Public Function getProjecctsList() As List(Of String)
+    Public Function getProjectsList() As List(Of String)
         Return List("SELECT p.ProjectName FROM projects p JOIN userprojects u ON u.ProjectID=p.ID WHERE u.LanID=@p0 ORDER BY p.ID", Environment.UserName)
     End Function
 
-    Public Function getAllProjecctsList() As List(Of String)
+    Public Function getAllProjectsList() As List(Of String)
         Return List("SELECT ProjectName FROM projects ORDER BY ID")
     End Function
 
-    Public Function getProjecctID(ByVal sProjectName As String) As Integer
+    Public Function getProjectID(ByVal sProjectName As String) As Integer
         Return Scalar("SELECT ID FROM projects WHERE ProjectName=@p0 ORDER BY ID LIMIT 1", sProjectName)
     End Function
 
@@ -175,7 +175,7 @@ Public Class SpiralDatabase
     ''' <summary>Adds the project with the current tool and gives its creator access.</summary>
     Public Sub AddProject(ByVal sProjectName As String)
         Execute("INSERT INTO projects (ProjectName,AutomationTool) VALUES (@p0,@p1)", sProjectName, GlobalVariables.TestingTool)
-        Execute("INSERT INTO userprojects (LanID,ProjectID) VALUES (@p0,@p1)", Environment.UserName, getProjecctID(sProjectName))
+        Execute("INSERT INTO userprojects (LanID,ProjectID) VALUES (@p0,@p1)", Environment.UserName, getProjectID(sProjectName))
     End Sub
 
     ' ---- Folders ----
@@ -280,11 +280,11 @@ Public Class SpiralDatabase
         Return Scalar("SELECT PageType FROM objectpages WHERE PageName=@p0 AND ToolID=@p1 AND ProjectID=@p2 ORDER BY ID LIMIT 1", sPageName, iToolID, GlobalVariables.ProjectID)
     End Function
 
-    Public Function getOjectPagesList() As List(Of String)
+    Public Function getObjectPagesList() As List(Of String)
         Return List("SELECT PageName FROM objectpages WHERE ProjectID=@p0 ORDER BY ID", GlobalVariables.ProjectID)
     End Function
 
-    Public Sub AddOjbectPage(ByVal sPageName As String, ByVal iToolID As Integer, ByVal iFolderPathID As Integer, ByVal iPageType As Integer)
+    Public Sub AddObjectPage(ByVal sPageName As String, ByVal iToolID As Integer, ByVal iFolderPathID As Integer, ByVal iPageType As Integer)
         Execute("INSERT INTO objectpages (PageName,ProjectID,ToolID,FolderPath,PageType) VALUES (@p0,@p1,@p2,@p3,@p4)", sPageName, GlobalVariables.ProjectID, iToolID, iFolderPathID, iPageType)
     End Sub
 

@@ -17,7 +17,7 @@ Public Class XMLOperations
         Dim lstSkipped As New List(Of String)
         If oDatabase.getPathID(sFolder, "ObjectMap") <= 0 Then oDatabase.AddObjectMapPath(sFolder)
         If oDatabase.getPathID(sFolder, "ScriptComponent") <= 0 Then oDatabase.AddTestScriptComponentPath(sFolder)
-        If oDatabase.getObjectPageID(sPage, 3) <= 0 Then oDatabase.AddOjbectPage(sPage, 3, oDatabase.getPathID(sFolder, "ObjectMap"), 0)
+        If oDatabase.getObjectPageID(sPage, 3) <= 0 Then oDatabase.AddObjectPage(sPage, 3, oDatabase.getPathID(sFolder, "ObjectMap"), 0)
         Dim iPageID As Integer = oDatabase.getObjectPageID(sPage, 3)
         Dim iComponentPathID As Integer = oDatabase.getPathID(sFolder, "ScriptComponent")
         For Each oTest As JObject In oSide("tests")

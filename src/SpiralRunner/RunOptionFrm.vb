@@ -77,7 +77,7 @@ Public Class RunOptionFrm
         Try
             If sEnvironment <> "" Then
                 For Each drValue As DataRow In objUTAF.Import("SELECT PropName, PropValue FROM environmentdetails WHERE ENVID=@p0", objUTAF.getEnvironmentID(sEnvironment)).Tables(0).Rows
-                    GlobalVariables.GolbalTestDataAddUpdate(drValue(0).ToString, drValue(1).ToString)
+                    GlobalVariables.GlobalTestDataAddUpdate(drValue(0).ToString, drValue(1).ToString)
                 Next
             End If
             objUTAF.ExecuteSQLQuery("INSERT INTO testresults (TestSetName, RunDate, ProjectID) VALUES (@p0,@p1,@p2)", sTestSetName, DateTime.Now.ToString("dd/MMMM/yyyy", CultureInfo.InvariantCulture), GlobalVariables.ProjectID)
@@ -158,7 +158,7 @@ Public Class RunOptionFrm
             Try
                 sActual = RunStep(drStep("BrowserPage").ToString, drStep("ObjectName").ToString, drStep("Action").ToString,
                                   ResolveValue(drStep("TestData").ToString, sTestDataTable, sScript, dictParameters))
-                If drStep("ReUsableOutputData").ToString <> "" Then GlobalVariables.GolbalTestDataAddUpdate(drStep("ReUsableOutputData").ToString, sActual)
+                If drStep("ReUsableOutputData").ToString <> "" Then GlobalVariables.GlobalTestDataAddUpdate(drStep("ReUsableOutputData").ToString, sActual)
             Catch ex As Exception
                 sActual = ex.Message
                 sResult = "FAIL"

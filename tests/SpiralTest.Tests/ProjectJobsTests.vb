@@ -3,7 +3,7 @@ Imports SpiralTest
 Public Class ProjectJobsTests
     Friend Shared Sub AddLoginComponent(ByVal oDatabase As SpiralDatabase)
         oDatabase.AddObjectMapPath("Web")
-        oDatabase.AddOjbectPage("Login", 3, oDatabase.getObjectPathID("Web"), 0)
+        oDatabase.AddObjectPage("Login", 3, oDatabase.getObjectPathID("Web"), 0)
         oDatabase.ExecuteSQLQuery("INSERT INTO objectsinfo VALUES (1,@p0,@p1,'WebEdit::User','xpath','//input[@id=''user'']',''),(2,@p0,@p1,'WebButton::Go','xpath','//button','')", oDatabase.getObjectPageID("Login", 3), GlobalVariables.ProjectID)
         oDatabase.AddTestScriptComponentPath("Common")
         oDatabase.AddTestScriptComponent("SignIn", oDatabase.getTestScriptComponentPathID("Common"))

@@ -3,7 +3,7 @@ Public Class SpiralDatabaseTests
     Public Sub FolderAndTableAreFoundByNameWithinTheProject()
         Dim oDatabase = TestDatabase.NewProject()
         Assert.Equal("SuperAdmin", oDatabase.getUserRole())
-        Assert.Contains(GlobalVariables.ProjectName, oDatabase.getProjecctsList())
+        Assert.Contains(GlobalVariables.ProjectName, oDatabase.getProjectsList())
         oDatabase.AddTestScriptPath("Smoke\Login")
         Dim iPathID As Integer = oDatabase.getPathID("Smoke\Login", "Script")
         Assert.True(iPathID > 0)
@@ -37,7 +37,7 @@ Public Class SpiralDatabaseTests
 
     <Fact>
     Public Sub ConnectingToAnUnknownServerFails()
-        Assert.False(New SpiralDatabase().ConnetDB("nosuchserver.invalid", "SpiralTest", "", ""))
+        Assert.False(New SpiralDatabase().ConnectDB("nosuchserver.invalid", "SpiralTest", "", ""))
     End Sub
 End Class
 

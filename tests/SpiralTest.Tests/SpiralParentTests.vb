@@ -35,11 +35,11 @@ Public Class SpiralParentTests
             frmNew.btnCreateProject.PerformClick()
         End Using
         Dim oDatabase As New SpiralDatabase
-        Assert.Equal(oDatabase.getProjecctID(sName), GlobalVariables.ProjectID)
+        Assert.Equal(oDatabase.getProjectID(sName), GlobalVariables.ProjectID)
         Dim sObjectMap As String = IO.Path.Combine(IO.Path.GetTempPath(), sName & ".xml")
         IO.File.WriteAllText(sObjectMap, "<qtpRep:ObjectRepository xmlns:qtpRep=""http://repository.test""><qtpRep:Objects/></qtpRep:ObjectRepository>")
         Assert.Equal(GlobalFunctions.UFT, GlobalFunctions.AutoSelectTestTool(sObjectMap))
-        Assert.Contains(sName, oDatabase.getProjecctsList())
+        Assert.Contains(sName, oDatabase.getProjectsList())
         Assert.Equal(sName, frmMain.tvwProjectExplorer.Nodes(0).Nodes(0).Text)
         Dim frmOpen As frmOpenProject = SpiralTest.My.MyProject.Forms.frmOpenProject
         frmOpen.Show()
@@ -64,7 +64,7 @@ Public Class SpiralParentTests
     <Fact>
     Public Sub RunTimeVariablesShowsTheVariablesAndProjectPropertiesKeepABackslash()
         TestDatabase.NewProject()
-        GlobalVariables.GolbalTestDataAddUpdate("Shown", "ann")
+        GlobalVariables.GlobalTestDataAddUpdate("Shown", "ann")
         Dim frmMain As SpiralParent = MainWindow.Open()
         Dim asVariables As String() = Nothing
         Modal.Answer(Nothing, Sub(frm)

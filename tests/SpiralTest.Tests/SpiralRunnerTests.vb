@@ -13,7 +13,7 @@ Public Class RunOptionFrmTests
             "<button id='go' onclick=""document.getElementById('out').textContent=document.getElementById('user').value+'/'+document.getElementById('role').value"">Go</button><div id='out'></div></body></html>")
         Dim iProject As Integer = GlobalVariables.ProjectID
         oDatabase.AddObjectMapPath("Web")
-        oDatabase.AddOjbectPage("Login", 3, oDatabase.getObjectPathID("Web"), 0)
+        oDatabase.AddObjectPage("Login", 3, oDatabase.getObjectPathID("Web"), 0)
         oDatabase.ExecuteSQLQuery("INSERT INTO objectsinfo VALUES (1,@p0,@p1,'WebEdit::User','id','user',''),(2,@p0,@p1,'WebSelect::Role','css','#role','')," &
             "(3,@p0,@p1,'WebButton::Go','xpath',@p2,''),(4,@p0,@p1,'XMLElement::Out','xpath','//div[@id=''out'']','')", oDatabase.getObjectPageID("Login", 3), iProject, sButtonXpath)
         oDatabase.AddTestScriptComponentPath("Common")

@@ -2,12 +2,12 @@
 Public Module TestDatabase
     Public Function NewProject() As SpiralDatabase
         Dim oDatabase As New SpiralDatabase()
-        Assert.True(oDatabase.ConnetDB("dbserver.example\SQLEXPRESS", "SpiralTest", "", ""))
+        Assert.True(oDatabase.ConnectDB("dbserver.example\SQLEXPRESS", "SpiralTest", "", ""))
         GlobalVariables.TestingTool = "Selenium"
         Dim sName As String = "Test" & Guid.NewGuid().ToString("N")
         oDatabase.AddProject(sName)
         GlobalVariables.ProjectName = sName
-        GlobalVariables.ProjectID = oDatabase.getProjecctID(sName)
+        GlobalVariables.ProjectID = oDatabase.getProjectID(sName)
         GlobalVariables.ProjectDirectory = IO.Path.Combine(IO.Path.GetTempPath(), sName)
         Return oDatabase
     End Function
