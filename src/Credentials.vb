@@ -363,8 +363,8 @@ Public Class Credentials
                 Dim lstEnvChngfromDB As List(Of String) = objUTAFDB.getFoldersList("Environment")
 
                 Dim objXMLDoc As New XmlDocument
-                Dim xmlDeclairation As XmlDeclaration = objXMLDoc.CreateXmlDeclaration("1.0", "ISO-8859-1", "yes")
-                objXMLDoc.AppendChild(xmlDeclairation)
+                Dim declaration As XmlDeclaration = objXMLDoc.CreateXmlDeclaration("1.0", "ISO-8859-1", "yes")
+                objXMLDoc.AppendChild(declaration)
 
                 Dim nodeCredentials As XmlElement = objXMLDoc.CreateElement("Credentials")
                 objXMLDoc.AppendChild(nodeCredentials)

@@ -13,12 +13,12 @@ Public Class NewProject
     End Sub
 
     Private Sub btnProjectLocation_Click(sender As Object, e As EventArgs)
-        Dim ofdOpenProejct As New FolderBrowserDialog
-        ofdOpenProejct.Description = "Please select Project Location"
-        ofdOpenProejct.RootFolder = Environment.SpecialFolder.Desktop
-        ofdOpenProejct.SelectedPath = My.Computer.FileSystem.SpecialDirectories.Desktop
-        If ofdOpenProejct.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtDatabaseServer.Text = ofdOpenProejct.SelectedPath
+        Dim ofdOpenProject As New FolderBrowserDialog
+        ofdOpenProject.Description = "Please select Project Location"
+        ofdOpenProject.RootFolder = Environment.SpecialFolder.Desktop
+        ofdOpenProject.SelectedPath = My.Computer.FileSystem.SpecialDirectories.Desktop
+        If ofdOpenProject.ShowDialog = Windows.Forms.DialogResult.OK Then
+            txtDatabaseServer.Text = ofdOpenProject.SelectedPath
         End If
     End Sub
 
@@ -118,14 +118,14 @@ Public Class NewProject
     End Sub
 
     Private Sub btnObjectMap_Click(sender As Object, e As EventArgs)
-        Dim ofdOpenProejct As New OpenFileDialog
-        ofdOpenProejct.Title = "Keyword Driven Framework - New Project"
-        ofdOpenProejct.InitialDirectory = GlobalVariables.InstallationPath
-        ofdOpenProejct.Filter = "XML(*.xml)|*.xml"
-        ofdOpenProejct.FilterIndex = 2
-        ofdOpenProejct.RestoreDirectory = True
-        If ofdOpenProejct.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            txtUserName.Text = ofdOpenProejct.FileName
+        Dim ofdOpenProject As New OpenFileDialog
+        ofdOpenProject.Title = "Keyword Driven Framework - New Project"
+        ofdOpenProject.InitialDirectory = GlobalVariables.InstallationPath
+        ofdOpenProject.Filter = "XML(*.xml)|*.xml"
+        ofdOpenProject.FilterIndex = 2
+        ofdOpenProject.RestoreDirectory = True
+        If ofdOpenProject.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtUserName.Text = ofdOpenProject.FileName
         End If
     End Sub
 

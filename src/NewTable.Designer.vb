@@ -30,7 +30,7 @@ Partial Class NewTable
         Me.txtTableName = New System.Windows.Forms.TextBox()
         Me.btnOK = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
-        Me.lblCoulmns = New System.Windows.Forms.Label()
+        Me.lblColumns = New System.Windows.Forms.Label()
         Me.txtColumns = New System.Windows.Forms.TextBox()
         Me.btnCollection = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -122,14 +122,14 @@ Partial Class NewTable
         Me.btnCancel.Text = "Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True
         '
-        'lblCoulmns
+        'lblColumns
         '
-        Me.lblCoulmns.AutoSize = True
-        Me.lblCoulmns.Location = New System.Drawing.Point(13, 191)
-        Me.lblCoulmns.Name = "lblCoulmns"
-        Me.lblCoulmns.Size = New System.Drawing.Size(47, 13)
-        Me.lblCoulmns.TabIndex = 10
-        Me.lblCoulmns.Text = "Columns"
+        Me.lblColumns.AutoSize = True
+        Me.lblColumns.Location = New System.Drawing.Point(13, 191)
+        Me.lblColumns.Name = "lblColumns"
+        Me.lblColumns.Size = New System.Drawing.Size(47, 13)
+        Me.lblColumns.TabIndex = 10
+        Me.lblColumns.Text = "Columns"
         '
         'txtColumns
         '
@@ -161,7 +161,7 @@ Partial Class NewTable
         Me.ClientSize = New System.Drawing.Size(556, 263)
         Me.Controls.Add(Me.btnCollection)
         Me.Controls.Add(Me.txtColumns)
-        Me.Controls.Add(Me.lblCoulmns)
+        Me.Controls.Add(Me.lblColumns)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.txtTableName)
@@ -191,7 +191,7 @@ Partial Class NewTable
     Friend WithEvents txtTableName As TextBox
     Friend WithEvents btnOK As Button
     Friend WithEvents btnCancel As Button
-    Friend WithEvents lblCoulmns As Label
+    Friend WithEvents lblColumns As Label
     Friend WithEvents txtColumns As TextBox
     Friend WithEvents btnCollection As Button
 End Class

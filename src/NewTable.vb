@@ -76,13 +76,13 @@ Public Class NewTable
     Private Sub listMenu_SelectedIndexChanged(sender As Object, e As EventArgs) Handles listMenu.SelectedIndexChanged
 
         ' The column controls are disabled first so that only Test Data turns them on.
-        lblCoulmns.Enabled = False
+        lblColumns.Enabled = False
         txtColumns.Enabled = False
         btnCollection.Enabled = False
         If listMenu.SelectedItems.Count > 0 Then
             If listMenu.SelectedItems.Item(0).Text.ToUpper = "TEST DATA" Then
                 lblDescription.Text = "One liner for test data"
-                lblCoulmns.Enabled = True
+                lblColumns.Enabled = True
                 txtColumns.Enabled = True
                 btnCollection.Enabled = True
             ElseIf listMenu.SelectedItems.Item(0).Text.ToUpper = "TEST SCRIPT COMPONENT" Then

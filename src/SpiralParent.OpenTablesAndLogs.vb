@@ -206,14 +206,14 @@ Partial Public Class SpiralParent
             Dim dtTable As New DataSet
             Dim iCount As Integer
             Dim objSpiralDB As New SpiralDatabase
-            Dim bConnevtionStatus As Boolean
+            Dim bConnectionStatus As Boolean
             Dim MajorVersion As String = ""
             Dim MinorVersion As String = ""
             Dim BuildVersion As String = ""
             Dim RevisionVersion As String = ""
 
-            bConnevtionStatus = objSpiralDB.ConnectDB("dbserver.example", "SpiralTest", "", "")
-            If bConnevtionStatus = True Then
+            bConnectionStatus = objSpiralDB.ConnectDB("dbserver.example", "SpiralTest", "", "")
+            If bConnectionStatus = True Then
                 Dim UpdaterFileName = "SpiralTestUpdater.exe"
                 Dim InstallationFolder As String = "H:\QA Testing\Central Test Support\Spiral_Test2.0\SpiralTest"
                 Dim UpdaterActualPath As String = ""

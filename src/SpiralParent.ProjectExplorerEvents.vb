@@ -273,9 +273,9 @@ Partial Public Class SpiralParent
                         Dim strupdatedataFilesSqlQuery As String
                         strupdatedataFilesSqlQuery = "UPDATE testdata SET TestDataTableName='" & Replace(e.Label, "'", "''") & "'  where (ProjectID=" & GlobalVariables.ProjectID.ToString() & " And ID=" & dataID & ")"
                         objUTAF.ExecuteSQLQuery(strupdatedataFilesSqlQuery)
-                        Dim strupdateaurgumentSqlQuery As String
-                        strupdateaurgumentSqlQuery = "UPDATE scriptsteps SET Aruguments='" & Replace(e.Label, "'", "''") & "'  where (Aruguments =" & "'" & Replace(strRenamingFilename, "'", "''") & "' and ProjectID=" & GlobalVariables.ProjectID.ToString() & ")"
-                        objUTAF.ExecuteSQLQuery(strupdateaurgumentSqlQuery)
+                        Dim strupdateArgumentSqlQuery As String
+                        strupdateArgumentSqlQuery = "UPDATE scriptsteps SET Aruguments='" & Replace(e.Label, "'", "''") & "'  where (Aruguments =" & "'" & Replace(strRenamingFilename, "'", "''") & "' and ProjectID=" & GlobalVariables.ProjectID.ToString() & ")"
+                        objUTAF.ExecuteSQLQuery(strupdateArgumentSqlQuery)
                     Else    ' User chose No or dialog box dismissed.
                         Cancelled = True
                         e.CancelEdit = True

@@ -72,7 +72,7 @@ Partial Public Class SpiralParent
     ''' Appends one line of Java for a step to SAutoTestScript. It returns an empty string on
     ''' success, and Nothing after an error has been shown.
     ''' </summary>
-    Private Function AutoTestStep(ByVal sObjectPageName As String, ByVal sObjectMapElementName As String, ByVal sOperastion As String, ByVal sValue As String)
+    Private Function AutoTestStep(ByVal sObjectPageName As String, ByVal sObjectMapElementName As String, ByVal sOperation As String, ByVal sValue As String)
         Try
 
             Dim sTestStepIcon As String
@@ -86,7 +86,7 @@ Partial Public Class SpiralParent
             If sObjectMapElementName.Contains("::") = True Then
 
                 sObjectType = sObjectMapElementName.Split(New Char() {":"})(0)
-                Select Case sOperastion
+                Select Case sOperation
 
                     Case "SyncAndVerify"
                         SAutoTestScript = SAutoTestScript + "ObjectOp.isElementPresent(""" + sObjectMapElementName.Replace("::", "_") + """," + sObjectPageName + "." + sObjectMapElementName.Replace("::", "_") + ");" + vbCrLf
@@ -107,7 +107,7 @@ Partial Public Class SpiralParent
 
             Else
 
-                Select Case sOperastion
+                Select Case sOperation
 
                     Case "StartWebApplication"
                         ' The value is split on commas and the first two parts become the two

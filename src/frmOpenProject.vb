@@ -47,10 +47,10 @@ Public Class frmOpenProject
             GlobalVariables.ProjectDirectory = "C:\\Temp\\" & GlobalVariables.ProjectName
             Dim m_objDB As New SpiralDatabase()
             Dim iProjectID As Integer = m_objDB.getProjectID(cmbProjects.SelectedItem)
-            Dim sTestingTooll As String = m_objDB.getAutomationTool(cmbProjects.SelectedItem)
+            Dim sTestingTool As String = m_objDB.getAutomationTool(cmbProjects.SelectedItem)
             GlobalVariables.UserRole = m_objDB.getUserRole()
             GlobalVariables.ProjectID = iProjectID
-            GlobalVariables.TestingTool = sTestingTooll
+            GlobalVariables.TestingTool = sTestingTool
             GlobalVariables.ALMProjectName = m_objDB.getALMProjectName(cmbProjects.SelectedItem)
             GlobalVariables.ALMTestPlanPath = m_objDB.getALMProjectPath(cmbProjects.SelectedItem)
             ' Keep these after the GlobalVariables assignments. Anything they read from

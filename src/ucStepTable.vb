@@ -415,9 +415,9 @@ Public Class ucStepTable : Implements ISpiralGrids
     End Sub
 
     Public Sub ImportStepDescription(ByVal fileName As String)
-        Dim objSelctedResults As New SpiralLibrary.SpiralExcel
+        Dim objSpiralExcel As New SpiralLibrary.SpiralExcel
         Dim stepsDS As New System.Data.DataSet
-        stepsDS = objSelctedResults.Import(fileName)
+        stepsDS = objSpiralExcel.Import(fileName)
 
         Dim LoopCase As Integer = stepsDS.Tables(0).Rows.Count - 1
         Dim loopCount As Integer = stepsDS.Tables(0).Rows.Count - 1

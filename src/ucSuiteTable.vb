@@ -300,10 +300,10 @@ Public Class ucSuiteTable : Implements ISpiralGrids
 
     Public Sub CommentSelectedRows() Implements ISpiralGrids.CommentSelectedRows
         ' Marks every selected row as commented
-        Dim lastRowNumer As Integer = 0
+        Dim lastRowNumber As Integer = 0
         For Each selectedRow As DataGridViewRow In dgvSuiteTable.SelectedRows
             CommentRow(selectedRow.Index)
-            lastRowNumer = selectedRow.Index
+            lastRowNumber = selectedRow.Index
         Next
     End Sub
     Public Sub UnCommentSelectedRows() Implements ISpiralGrids.UnCommentSelectedRows

@@ -453,17 +453,17 @@ Public Class ucTestData
                     objectTestDataColumn.HeaderText = dsObjectRepository.Tables(0).Rows(i).Item(3).ToString.Split(":")(2)
                     objectTestDataColumn.SortMode = DataGridViewColumnSortMode.NotSortable
                     objectTestDataColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-                    Dim columnAlreadyNexist As Boolean = False
+                    Dim columnAlreadyExists As Boolean = False
 
 
                     For Each column In Me.dgvTestData.Columns
                         ' The duplicate check ignores case, so a name differing only in case from
                         ' an existing column is not added.
                         If (column.Name.ToString().ToUpper.Equals(objectTestDataColumn.Name.ToUpper)) Then
-                            columnAlreadyNexist = True
+                            columnAlreadyExists = True
                         End If
                     Next
-                    If (Not columnAlreadyNexist) Then
+                    If (Not columnAlreadyExists) Then
                         Me.dgvTestData.Columns.Add(objectTestDataColumn)
                     End If
 
