@@ -60,8 +60,8 @@ Partial Public Class SpiralParent
     End Sub
 
     Private Sub cmsRefresh_Click(sender As Object, e As EventArgs) Handles cmsRefresh.Click
-        Dim selectedTableAs As String = tabMain.SelectedTab.Text
-        RefreshTable(selectedTableAs)
+        Dim strTabText As String = tabMain.SelectedTab.Text
+        RefreshTable(strTabText)
     End Sub
     Private Sub cmsMainTab_Opening(sender As Object, e As CancelEventArgs) Handles cmsMainTab.Opening
         'Show paste only if the same type of row is copied
@@ -136,7 +136,7 @@ Partial Public Class SpiralParent
     Private Sub tvwLogExplorer_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles tvwLogExplorer.NodeMouseDoubleClick
         If e.Button = MouseButtons.Left Then
             Dim dbRead As DataSet
-            Dim str
+            Dim sQuery
             If tvwLogExplorer.SelectedNode.Level = 3 Then
                 OpenLogs(tvwLogExplorer.SelectedNode.Text, TableType.CycleLog, tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text, tvwLogExplorer.SelectedNode.Parent.Parent.Text)
                 Dim TestSet As String = tvwLogExplorer.SelectedNode.Text
@@ -144,10 +144,10 @@ Partial Public Class SpiralParent
                 If Month.Length = 1 Then
                     Month = "0" + Month
                 End If
-                Dim Date1 As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text
-                Dim TestSetID As Integer = objUTAF.getTestSetID(TestSet, Date1)
-                str = "SELECT * FROM batchresults where (TestSetID=" + TestSetID.ToString + " and ProjectID=" + GlobalVariables.ProjectID.ToString + ")"
-                dbRead = objUTAF.Import(str)
+                Dim strDate As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text
+                Dim TestSetID As Integer = objUTAF.getTestSetID(TestSet, strDate)
+                sQuery = "SELECT * FROM batchresults where (TestSetID=" + TestSetID.ToString + " and ProjectID=" + GlobalVariables.ProjectID.ToString + ")"
+                dbRead = objUTAF.Import(sQuery)
                 If dbRead.Tables(0).Rows.Count <> 0 Then
                     For iRowCounter1 As Integer = 0 To dbRead.Tables(0).Rows.Count - 1
                         If tvwLogExplorer.SelectedNode.Nodes.Find(dbRead.Tables(0).Rows(iRowCounter1)(2).ToString, False).Length = 0 Then
@@ -168,13 +168,13 @@ Partial Public Class SpiralParent
                 If Month.Length = 1 Then
                     Month = "0" + Month
                 End If
-                Dim Date1 As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Text
-                Dim TestSetID As Integer = objUTAF.getTestSetID(TestSet, Date1)
+                Dim strDate As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Text
+                Dim TestSetID As Integer = objUTAF.getTestSetID(TestSet, strDate)
 
                 Dim BatchName As String = tvwLogExplorer.SelectedNode.Text
-                Dim QueryTestScriptInBatch As Integer = objUTAF.getBatchTestSetID(BatchName, TestSetID)
-                str = "SELECT * FROM testscriptresults where (BatchID=" + QueryTestScriptInBatch.ToString + ")"
-                dbRead = objUTAF.Import(str)
+                Dim iBatchTestSetID As Integer = objUTAF.getBatchTestSetID(BatchName, TestSetID)
+                sQuery = "SELECT * FROM testscriptresults where (BatchID=" + iBatchTestSetID.ToString + ")"
+                dbRead = objUTAF.Import(sQuery)
                 If dbRead.Tables(0).Rows.Count <> 0 Then
                     For iRowCounter2 As Integer = 0 To dbRead.Tables(0).Rows.Count - 1
                         If tvwLogExplorer.SelectedNode.Nodes.Find(dbRead.Tables(0).Rows(iRowCounter2)(3).ToString, False).Length = 0 Then
@@ -203,7 +203,7 @@ Partial Public Class SpiralParent
 
             'read the properties version information
             Dim LatestVersion As String
-            Dim dtTable As New DataSet
+            Dim dsMasterKeys As New DataSet
             Dim iCount As Integer
             Dim objSpiralDB As New SpiralDatabase
             Dim bConnectionStatus As Boolean
@@ -218,21 +218,21 @@ Partial Public Class SpiralParent
                 Dim InstallationFolder As String = "H:\QA Testing\Central Test Support\Spiral_Test2.0\SpiralTest"
                 Dim UpdaterActualPath As String = ""
                 Dim strSQL = "SELECT KeyName, KeyValue FROM masterkey WHERE KeyName IN ('InstallationFolder','AppMajorVersion','AppMinorVersion','AppBuildVersion','AppRevisionVersion','UpaterExePath')"
-                dtTable = objSpiralDB.Import(strSQL)
+                dsMasterKeys = objSpiralDB.Import(strSQL)
 
-                For iCount = 0 To dtTable.Tables(0).Rows.Count() - 1
-                    If dtTable.Tables(0).Rows(iCount).Item("KeyName").ToString = "InstallationFolder" Then
-                        InstallationFolder = dtTable.Tables(0).Rows(iCount).Item("KeyValue").ToString
-                    ElseIf dtTable.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppMajorVersion" Then
-                        MajorVersion = dtTable.Tables(0).Rows(iCount).Item("KeyValue").ToString
-                    ElseIf dtTable.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppMinorVersion" Then
-                        MinorVersion = dtTable.Tables(0).Rows(iCount).Item("KeyValue").ToString
-                    ElseIf dtTable.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppBuildVersion" Then
-                        BuildVersion = dtTable.Tables(0).Rows(iCount).Item("KeyValue").ToString
-                    ElseIf dtTable.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppRevisionVersion" Then
-                        RevisionVersion = dtTable.Tables(0).Rows(iCount).Item("KeyValue").ToString
-                    ElseIf dtTable.Tables(0).Rows(iCount).Item("KeyName").ToString = "UpaterExePath" Then
-                        UpdaterActualPath = dtTable.Tables(0).Rows(iCount).Item("KeyValue").ToString
+                For iCount = 0 To dsMasterKeys.Tables(0).Rows.Count() - 1
+                    If dsMasterKeys.Tables(0).Rows(iCount).Item("KeyName").ToString = "InstallationFolder" Then
+                        InstallationFolder = dsMasterKeys.Tables(0).Rows(iCount).Item("KeyValue").ToString
+                    ElseIf dsMasterKeys.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppMajorVersion" Then
+                        MajorVersion = dsMasterKeys.Tables(0).Rows(iCount).Item("KeyValue").ToString
+                    ElseIf dsMasterKeys.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppMinorVersion" Then
+                        MinorVersion = dsMasterKeys.Tables(0).Rows(iCount).Item("KeyValue").ToString
+                    ElseIf dsMasterKeys.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppBuildVersion" Then
+                        BuildVersion = dsMasterKeys.Tables(0).Rows(iCount).Item("KeyValue").ToString
+                    ElseIf dsMasterKeys.Tables(0).Rows(iCount).Item("KeyName").ToString = "AppRevisionVersion" Then
+                        RevisionVersion = dsMasterKeys.Tables(0).Rows(iCount).Item("KeyValue").ToString
+                    ElseIf dsMasterKeys.Tables(0).Rows(iCount).Item("KeyName").ToString = "UpaterExePath" Then
+                        UpdaterActualPath = dsMasterKeys.Tables(0).Rows(iCount).Item("KeyValue").ToString
                     End If
                 Next
                 LatestVersion = MajorVersion + "." + MinorVersion + "." + BuildVersion + "." + RevisionVersion
@@ -469,13 +469,13 @@ Partial Public Class SpiralParent
     Private Sub LoadSuiteTable(ByVal tabPageIndex As Integer, _
                                ByVal strTableName As String, _
                                ByVal checkAccessInfo As Boolean)
-        Dim ucSuiteAs As New ucSuiteTable
-        ucSuiteAs.Visible = True
-        ucSuiteAs.Dock = DockStyle.Fill
+        Dim ucSuiteTable As New ucSuiteTable
+        ucSuiteTable.Visible = True
+        ucSuiteTable.Dock = DockStyle.Fill
         tabMain.TabPages(tabPageIndex).Controls.Clear()
-        tabMain.TabPages(tabPageIndex).Controls.Add(ucSuiteAs)
-        ucSuiteAs.FileName = strTableName
-        ucSuiteAs.PopulateGridview(checkAccessInfo)
+        tabMain.TabPages(tabPageIndex).Controls.Add(ucSuiteTable)
+        ucSuiteTable.FileName = strTableName
+        ucSuiteTable.PopulateGridview(checkAccessInfo)
     End Sub
 
     Private Sub LoadTestData(ByVal tabPageIndex As Integer, _
@@ -533,9 +533,9 @@ Partial Public Class SpiralParent
                     If Month.Length = 1 Then
                         Month = "0" + Month
                     End If
-                    Dim Date1 As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Parent.Text
+                    Dim strDate As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Parent.Text
 
-                    ucStepLog.PopulateGridview(tvwLogExplorer.SelectedNode.Text, tvwLogExplorer.SelectedNode.Parent.Text, tvwLogExplorer.SelectedNode.Parent.Parent.Text, Date1)
+                    ucStepLog.PopulateGridview(tvwLogExplorer.SelectedNode.Text, tvwLogExplorer.SelectedNode.Parent.Text, tvwLogExplorer.SelectedNode.Parent.Parent.Text, strDate)
                 Case TableType.SuiteLog
                     AddNewTab(strTabName)
                     Dim ucSuiteLog As New ucSuiteLog
@@ -549,9 +549,9 @@ Partial Public Class SpiralParent
                     If Month.Length = 1 Then
                         Month = "0" + Month
                     End If
-                    Dim Date1 As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Text
+                    Dim strDate As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Parent.Text
 
-                    ucSuiteLog.PopulateGridview(strTableName, tvwLogExplorer.SelectedNode.Parent.Text, Date1)
+                    ucSuiteLog.PopulateGridview(strTableName, tvwLogExplorer.SelectedNode.Parent.Text, strDate)
                 Case TableType.CycleLog
                     AddNewTab(strTabName)
                     Dim ucCycleLog As New ucCycleLog
@@ -565,9 +565,9 @@ Partial Public Class SpiralParent
                     If Month.Length = 1 Then
                         Month = "0" + Month
                     End If
-                    Dim Date1 As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text
+                    Dim strDate As String = Month + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Text + "/" + tvwLogExplorer.SelectedNode.Parent.Parent.Parent.Text
 
-                    ucCycleLog.PopulateGridview(strTableName, Date1)
+                    ucCycleLog.PopulateGridview(strTableName, strDate)
                 Case TableType.LogGraph
                     AddNewTab(strTabName)
                     Dim ucGraph As New ucGraph

@@ -298,12 +298,12 @@ Partial Public Class SpiralParent
                     End If
                 ElseIf tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" Then
                     If MessageBox.Show("Are you sure you want to delete this Object?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        Dim oTextBox As String = tvwProjectExplorer.SelectedNode.Text
+                        Dim strPageName As String = tvwProjectExplorer.SelectedNode.Text
                         Dim strQuery As Object
                         Dim toolnum As Object = 3
                         ' The page ID is found from the node text with the same tool number that
                         ' paste uses.
-                        Dim pagenum As Object = objUTAF.getObjectPageID(oTextBox, toolnum)
+                        Dim pagenum As Object = objUTAF.getObjectPageID(strPageName, toolnum)
                         strQuery = "DELETE FROM objectsinfo where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And PageID=" & pagenum & ")"
                         objUTAF.ExecuteSQLQuery(strQuery)
                         strQuery = "DELETE FROM objectpages where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And ID=" & pagenum & ")"

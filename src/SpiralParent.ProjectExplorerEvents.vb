@@ -220,9 +220,9 @@ Partial Public Class SpiralParent
                 Cancelled = True
             Else
                 If tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Object Map" Then
-                    Dim GroupType As Integer = 3
-                    Dim objectPageID As Integer = objUTAF.getObjectPageID(strRenamingFilename, GroupType)
-                    Dim referredpages As Integer = objUTAF.getObjectPagesCountwithExistingName(strRenamingFilename, GroupType)
+                    Dim iToolID As Integer = 3
+                    Dim objectPageID As Integer = objUTAF.getObjectPageID(strRenamingFilename, iToolID)
+                    Dim referredpages As Integer = objUTAF.getObjectPagesCountwithExistingName(strRenamingFilename, iToolID)
                     Dim message As String = ""
                     Dim title As String
                     title = "Change Confirmation"
@@ -236,12 +236,12 @@ Partial Public Class SpiralParent
                     Dim style = MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical
                     Dim response = MsgBox(message, style, title)
                     If response = MsgBoxResult.Yes Then    ' User chose Yes.
-                        Dim strupdateObservationSqlQuery As String
+                        Dim strupdatePageNameSqlQuery As String
                         ' Single quotes are doubled to keep the name inside the SQL literal, e.g.
                         ' Bob's becomes Bob''s. Every statement is scoped by ProjectID so rows of
                         ' other projects with the same ID or name are left alone.
-                        strupdateObservationSqlQuery = "UPDATE objectpages SET PageName='" & Replace(e.Label, "'", "''") & "'  where (ProjectID=" & GlobalVariables.ProjectID.ToString() & " And ID=" & objectPageID & ")"
-                        objUTAF.ExecuteSQLQuery(strupdateObservationSqlQuery)
+                        strupdatePageNameSqlQuery = "UPDATE objectpages SET PageName='" & Replace(e.Label, "'", "''") & "'  where (ProjectID=" & GlobalVariables.ProjectID.ToString() & " And ID=" & objectPageID & ")"
+                        objUTAF.ExecuteSQLQuery(strupdatePageNameSqlQuery)
                         Dim strupdateStepPageSqlQuery As String
                         strupdateStepPageSqlQuery = "UPDATE componentsteps SET BrowserPage='" & Replace(e.Label, "'", "''") & "'  where (BrowserPage =" & "'" & Replace(strRenamingFilename, "'", "''") & "' and ProjectID=" & GlobalVariables.ProjectID.ToString() & ")"
                         objUTAF.ExecuteSQLQuery(strupdateStepPageSqlQuery)
@@ -308,9 +308,9 @@ Partial Public Class SpiralParent
                         Dim strupdateComponentsSqlQuery As String
                         strupdateComponentsSqlQuery = "UPDATE testscriptcomponents SET ComponentName='" & Replace(e.Label, "'", "''") & "'  where (ProjectID=" & GlobalVariables.ProjectID.ToString() & " And ID=" & scriptID & " And ComponentID= " & scriptPathID & ")"
                         objUTAF.ExecuteSQLQuery(strupdateComponentsSqlQuery)
-                        Dim strupdateObjectsSqlQuery As String
-                        strupdateObjectsSqlQuery = "UPDATE scriptsteps SET StepName='" & Replace(e.Label, "'", "''") & "'  where (ProjectID=" & GlobalVariables.ProjectID.ToString() & " And StepName=" & "'" & Replace(strRenamingFilename, "'", "''") & "' and ComponentGroupName='" & Replace(scriptGroupName, "'", "''") & "' )"
-                        objUTAF.ExecuteSQLQuery(strupdateObjectsSqlQuery)
+                        Dim strupdateStepNameSqlQuery As String
+                        strupdateStepNameSqlQuery = "UPDATE scriptsteps SET StepName='" & Replace(e.Label, "'", "''") & "'  where (ProjectID=" & GlobalVariables.ProjectID.ToString() & " And StepName=" & "'" & Replace(strRenamingFilename, "'", "''") & "' and ComponentGroupName='" & Replace(scriptGroupName, "'", "''") & "' )"
+                        objUTAF.ExecuteSQLQuery(strupdateStepNameSqlQuery)
                     Else    ' User chose No or dialog box dismissed.
                         Cancelled = True
                         e.CancelEdit = True

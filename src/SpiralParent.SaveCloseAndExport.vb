@@ -14,30 +14,30 @@ Partial Public Class SpiralParent
     ''' </summary>
     Private Sub FindRecursive(ByVal affectedTable As String, ByVal tNode As TreeNode, ByVal cellPosition As Integer, ByVal OldValue As String, ByVal NewValue As String, ByVal IsTableDeleted As Boolean)
         Dim objTreeNode As TreeNode
-        Dim objTreeNode1 As TreeNode
+        Dim objTableNode As TreeNode
         For Each objTreeNode In tNode.Nodes
             If objTreeNode.Text = affectedTable Then
-                For Each objTreeNode1 In objTreeNode.Nodes
-                    Dim spListoBj As New SpiralLibrary.SpiralExcel
-                    CanReflectChange = spListoBj.ChangeCellValue(GlobalVariables.ProjectDirectory & "\" & affectedTable & "\" & objTreeNode1.Text & ".xls", cellPosition, OldValue, NewValue, IsTableDeleted, CanReflectChange)
+                For Each objTableNode In objTreeNode.Nodes
+                    Dim objSpiralExcel As New SpiralLibrary.SpiralExcel
+                    CanReflectChange = objSpiralExcel.ChangeCellValue(GlobalVariables.ProjectDirectory & "\" & affectedTable & "\" & objTableNode.Text & ".xls", cellPosition, OldValue, NewValue, IsTableDeleted, CanReflectChange)
                     Dim strTableName As String = String.Empty
                     ' Folder names map to the tab prefixes that RefreshTable splits on. A folder
                     ' not listed here leaves the name empty, so no open tab matches.
                     Select Case affectedTable.Trim
                         Case "Test Data"
-                            strTableName = "TestData\" & objTreeNode1.Text
+                            strTableName = "TestData\" & objTableNode.Text
 
                         Case "Test Script Components"
-                            strTableName = "StepTab\" & objTreeNode1.Text
+                            strTableName = "StepTab\" & objTableNode.Text
 
                         Case "Test Scripts"
-                            strTableName = "SuiteTab\" & objTreeNode1.Text
+                            strTableName = "SuiteTab\" & objTableNode.Text
 
                         Case "Batch Scripts"
-                            strTableName = "CycleTab\" & objTreeNode1.Text
+                            strTableName = "CycleTab\" & objTableNode.Text
 
                         Case "Object Map"
-                            strTableName = objTreeNode1.Text
+                            strTableName = objTableNode.Text
                     End Select
                     RefreshTableIfOpen(strTableName)
                 Next
@@ -384,8 +384,8 @@ Partial Public Class SpiralParent
             If openFileDlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 ' The selected tab must host ucTestData. Any other control makes the cast fail,
                 ' and the Catch shows the error.
-                Dim TestData As ucTestData = CType(Me.tabMain.TabPages(Me.tabMain.SelectedIndex).Controls(0), ucTestData)
-                TestData.ImportTestData(openFileDlg.FileName)
+                Dim objTestData As ucTestData = CType(Me.tabMain.TabPages(Me.tabMain.SelectedIndex).Controls(0), ucTestData)
+                objTestData.ImportTestData(openFileDlg.FileName)
             End If
         Catch ex As Exception
             GlobalFunctions.DisplayMessage(ex.Message, MessageType.ErrorMessage)
@@ -413,8 +413,8 @@ Partial Public Class SpiralParent
     End Sub
 
     Private Sub ALMSyncToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ALMSyncToolStripMenuItem.Click
-        Dim obj As New ALMUpload("", "", Me)
-        obj.ShowDialog()
+        Dim objALMUpload As New ALMUpload("", "", Me)
+        objALMUpload.ShowDialog()
     End Sub
 
     Private Sub AutomationProjectSyncToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AutomationProjectSyncToolStripMenuItem.Click
@@ -425,10 +425,10 @@ Partial Public Class SpiralParent
     End Sub
 
     Public Function UpdateObjectMap()
-        Dim str, str2 As String
-        str = ""
-        str2 = "SELECT * FROM objectpages where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
-        Dim result As DataSet = objUTAF.Import(str2)
+        Dim strJava, strSQL As String
+        strJava = ""
+        strSQL = "SELECT * FROM objectpages where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
+        Dim result As DataSet = objUTAF.Import(strSQL)
         For i As Integer = 0 To result.Tables.Item(0).Rows.Count - 1
             Dim SqlQuery As String = "SELECT * FROM objectsinfo where (ProjectID=" & GlobalVariables.ProjectID.ToString & " and PageID=" & result.Tables.Item(0).Rows.Item(i).Item(0).ToString & ")"
 
@@ -437,36 +437,36 @@ Partial Public Class SpiralParent
             Dim resultObject As DataSet = objUTAF.Import(SqlQuery)
             ' Column 1 of each page row becomes both the Java class name and the file name. Column
             ' 0 is the page ID used in the query above.
-            str = "package project.pageobjects;" + vbCrLf + " public class " + result.Tables.Item(0).Rows.Item(i).Item(1).ToString + " { " + vbCrLf
+            strJava = "package project.pageobjects;" + vbCrLf + " public class " + result.Tables.Item(0).Rows.Item(i).Item(1).ToString + " { " + vbCrLf
             For j As Integer = 0 To resultObject.Tables.Item(0).Rows.Count - 1
                 ' Column 3 becomes the field name, with "::" replaced by "_", and columns 4 and 5
                 ' become the value. For example, "Login::User", "id", "user" gives: public static
                 ' String Login_User="id=user";
-                str = str + "public static String " + resultObject.Tables.Item(0).Rows.Item(j).Item(3).ToString.Replace("::", "_") + "=" + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(4).ToString + "=" + resultObject.Tables.Item(0).Rows.Item(j).Item(5).ToString + Chr(34) + ";" + vbCrLf
+                strJava = strJava + "public static String " + resultObject.Tables.Item(0).Rows.Item(j).Item(3).ToString.Replace("::", "_") + "=" + Chr(34) + resultObject.Tables.Item(0).Rows.Item(j).Item(4).ToString + "=" + resultObject.Tables.Item(0).Rows.Item(j).Item(5).ToString + Chr(34) + ";" + vbCrLf
             Next
-            str = str + "}"
+            strJava = strJava + "}"
             ' Each page's file is overwritten on every run.
-            System.IO.File.WriteAllText("C:/SVN/Functional_Automation/JAVA/Projects/" + GlobalVariables.ProjectName + "/src/project/pageobjects/" + strFileName, str)
+            System.IO.File.WriteAllText("C:/SVN/Functional_Automation/JAVA/Projects/" + GlobalVariables.ProjectName + "/src/project/pageobjects/" + strFileName, strJava)
         Next
     End Function
     Public Function CreateTestCases()
 
-        Dim str, str2 As String
+        Dim str, strSQL As String
         str = ""
-        str2 = "SELECT * FROM testscripts where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
-        Dim result As DataSet = objUTAF.Import(str2)
+        strSQL = "SELECT * FROM testscripts where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
+        Dim result As DataSet = objUTAF.Import(strSQL)
         For i As Integer = 0 To result.Tables.Item(0).Rows.Count - 1
-            Dim str3 As String
+            Dim strJava As String
             ' The template is read relative to the current working directory and reloaded for
             ' every script. That way each script's replacements start from the untouched template.
-            str3 = System.IO.File.ReadAllText(System.IO.Directory.GetCurrentDirectory() + "\JavaTest.txt")
+            strJava = System.IO.File.ReadAllText(System.IO.Directory.GetCurrentDirectory() + "\JavaTest.txt")
             Dim SqlQuery As String = "SELECT * FROM scriptsteps where (ProjectID=" & GlobalVariables.ProjectID.ToString & " and ScriptID=" & result.Tables.Item(0).Rows.Item(i).Item(0).ToString & ")"
 
             Dim strFileName As String = result.Tables.Item(0).Rows.Item(i).Item(1).ToString & ".java"
             Dim resultObject As DataSet = objUTAF.Import(SqlQuery)
 
-            str3 = str3.Replace("TestClassName", result.Tables.Item(0).Rows.Item(i).Item(1).ToString)
-            str3 = str3.Replace("TestCaseNameVariable", result.Tables.Item(0).Rows.Item(i).Item(1).ToString + "_Test")
+            strJava = strJava.Replace("TestClassName", result.Tables.Item(0).Rows.Item(i).Item(1).ToString)
+            strJava = strJava.Replace("TestCaseNameVariable", result.Tables.Item(0).Rows.Item(i).Item(1).ToString + "_Test")
             Dim TestCaseSteps As String = ""
             Dim TestDataSteps As String = ""
             For j As Integer = 0 To resultObject.Tables.Item(0).Rows.Count - 1
@@ -489,14 +489,14 @@ Partial Public Class SpiralParent
             Next
             ' Text inserted by one Replace is scanned by the Replace calls after it. Generated
             ' content that contains a later placeholder name would be altered.
-            str3 = str3.Replace("TestDataSteps", TestDataSteps)
-            str3 = str3.Replace("TestCaseSteps", TestCaseSteps)
-            System.IO.File.WriteAllText("C:/SVN/Functional_Automation/JAVA/Projects/" + GlobalVariables.ProjectName + "/src/project/testcases/" + strFileName, str3)
+            strJava = strJava.Replace("TestDataSteps", TestDataSteps)
+            strJava = strJava.Replace("TestCaseSteps", TestCaseSteps)
+            System.IO.File.WriteAllText("C:/SVN/Functional_Automation/JAVA/Projects/" + GlobalVariables.ProjectName + "/src/project/testcases/" + strFileName, strJava)
         Next
     End Function
 
     Public Sub exportTestData()
-        Dim message As String = ""
+        Dim strXmlFile As String = ""
         Try
             Dim folderPath As String = "F:\\Resources\\TestData\\" & GlobalVariables.ProjectName & "\\"
 
@@ -517,7 +517,7 @@ Partial Public Class SpiralParent
                 table.TableName = "TestData"
                 table.Columns.Add("TestCaseName")
                 ' This holds the target file so the error message can name the table that failed.
-                message = folderPath & result.Tables.Item(0).Rows.Item(i).Item(0).ToString & ".xml"
+                strXmlFile = folderPath & result.Tables.Item(0).Rows.Item(i).Item(0).ToString & ".xml"
                 For j As Integer = 0 To ColumnList.Count - 1
                     table.Columns.Add(ColumnList.Item(j))
                 Next
@@ -525,7 +525,7 @@ Partial Public Class SpiralParent
                 ' another and fill each row left to right. Fewer than rowCount * (Count + 1)
                 ' values throws, and the Catch reports it with the file path.
                 sql = "SELECT * FROM testdatavalues where (TableID=" & result.Tables.Item(0).Rows.Item(i).Item(2).ToString & " and ProjectID=" & GlobalVariables.ProjectID.ToString & ") order by rowid,ColID"
-                Dim result1 As DataSet = objUTAF.Import(sql)
+                Dim dsValues As DataSet = objUTAF.Import(sql)
                 Dim rowCount As Integer = objUTAF.getTestDataNoOfRows(result.Tables.Item(0).Rows.Item(i).Item(2))
                 Dim rowid As Integer = 0
                 Dim ColID As Integer = 0
@@ -535,7 +535,7 @@ Partial Public Class SpiralParent
                     ' TestCaseName column plus one per listed column. With 3 listed columns, cells
                     ' 0-3 of the first row take values 0-3 and the second row takes 4-7.
                     For k As Integer = 0 To ColumnList.Count
-                        Row.Item(k) = Convert.ToString(result1.Tables.Item(0).Rows(rowid).Item(4))
+                        Row.Item(k) = Convert.ToString(dsValues.Tables.Item(0).Rows(rowid).Item(4))
                         rowid = rowid + 1
                     Next
                     table.Rows.Add(Row)
@@ -545,7 +545,7 @@ Partial Public Class SpiralParent
             Next
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message + "  " + message)
+            MessageBox.Show(ex.Message + "  " + strXmlFile)
         End Try
     End Sub
 

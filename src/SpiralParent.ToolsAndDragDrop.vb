@@ -23,17 +23,17 @@ Partial Public Class SpiralParent
     ''' </summary>
     Public Sub CreateAutoTestCaseComponents()
         ''Create Test Case components automatically in JAVA by giving name of static component (default code)
-        Dim sQuery, sQuery2, sQuery3 As String
-        Dim dsTestData1, dsTestData2, dsTestData3 As DataSet
+        Dim sFoldersQuery, sComponentsQuery, sStepsQuery As String
+        Dim dsComponentFolders, dsComponents, dsComponentSteps As DataSet
         Dim StepTable As Object
 
-        sQuery = "SELECT * FROM testscriptcomponentPath where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
-        dsTestData1 = objUTAF.Import(sQuery)
-        For i As Integer = 0 To dsTestData1.Tables(0).Rows.Count - 1
-            Dim dsJava As String
+        sFoldersQuery = "SELECT * FROM testscriptcomponentPath where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
+        dsComponentFolders = objUTAF.Import(sFoldersQuery)
+        For i As Integer = 0 To dsComponentFolders.Tables(0).Rows.Count - 1
+            Dim sJavaClass As String
             ' The template is re-read for each folder so that replacements for one class never
             ' carry into the next.
-            dsJava = File.ReadAllText(Directory.GetCurrentDirectory & "\JavaTestComponent.txt")
+            sJavaClass = File.ReadAllText(Directory.GetCurrentDirectory & "\JavaTestComponent.txt")
             ' AutoTestStep appends to the shared SAutoTestScript field, so it must be emptied
             ' before each class and after each method. Otherwise steps would leak into the next
             ' method.
@@ -41,29 +41,29 @@ Partial Public Class SpiralParent
             SAutoTestScriptbefore = ""
             ' Replace hits every occurrence of "ClassName" in the template, not just the class
             ' declaration.
-            dsJava = dsJava.Replace("ClassName", dsTestData1.Tables(0).Rows(i).Item(1).ToString())
-            sQuery2 = "SELECT * FROM testscriptcomponents where (ProjectID=" & GlobalVariables.ProjectID.ToString & " And ComponentID= '" & dsTestData1.Tables(0).Rows(i).Item(0).ToString & "')"
-            dsTestData2 = objUTAF.Import(sQuery2)
+            sJavaClass = sJavaClass.Replace("ClassName", dsComponentFolders.Tables(0).Rows(i).Item(1).ToString())
+            sComponentsQuery = "SELECT * FROM testscriptcomponents where (ProjectID=" & GlobalVariables.ProjectID.ToString & " And ComponentID= '" & dsComponentFolders.Tables(0).Rows(i).Item(0).ToString & "')"
+            dsComponents = objUTAF.Import(sComponentsQuery)
             Dim sFunction As String = ""
-            For x As Integer = 0 To dsTestData2.Tables(0).Rows.Count - 1
-                sFunction = sFunction + "public static void " + dsTestData2.Tables(0).Rows(x).Item(1).ToString() + "(Map<String, String> dicTestData)" + vbCrLf + "{" + vbCrLf
-                Dim sID = dsTestData2.Tables(0).Rows(x).Item(0).ToString()
-                sQuery3 = "Select * FROM componentsteps where (ProjectID=" & GlobalVariables.ProjectID.ToString & " And TestScriptComponentID=" & sID & ")"
-                dsTestData3 = objUTAF.Import(sQuery3)
+            For x As Integer = 0 To dsComponents.Tables(0).Rows.Count - 1
+                sFunction = sFunction + "public static void " + dsComponents.Tables(0).Rows(x).Item(1).ToString() + "(Map<String, String> dicTestData)" + vbCrLf + "{" + vbCrLf
+                Dim sID = dsComponents.Tables(0).Rows(x).Item(0).ToString()
+                sStepsQuery = "Select * FROM componentsteps where (ProjectID=" & GlobalVariables.ProjectID.ToString & " And TestScriptComponentID=" & sID & ")"
+                dsComponentSteps = objUTAF.Import(sStepsQuery)
                 StepTable = ""
-                For j As Integer = 0 To dsTestData3.Tables(0).Rows.Count - 1
+                For j As Integer = 0 To dsComponentSteps.Tables(0).Rows.Count - 1
                     ' Step columns 3 to 6 are page name, object map element, operation and value.
-                    AutoTestStep(dsTestData3.Tables(0).Rows(j).Item(3).ToString, dsTestData3.Tables(0).Rows(j).Item(4).ToString, dsTestData3.Tables(0).Rows(j).Item(5).ToString, dsTestData3.Tables(0).Rows(j).Item(6).ToString)
+                    AutoTestStep(dsComponentSteps.Tables(0).Rows(j).Item(3).ToString, dsComponentSteps.Tables(0).Rows(j).Item(4).ToString, dsComponentSteps.Tables(0).Rows(j).Item(5).ToString, dsComponentSteps.Tables(0).Rows(j).Item(6).ToString)
                 Next
                 ' Every step of this component has been appended by now; the method body is closed
                 ' here.
                 sFunction = sFunction + SAutoTestScript + "}" + vbCrLf
                 SAutoTestScript = ""
             Next
-            dsJava = dsJava.Replace("TestComponentSteps", sFunction)
+            sJavaClass = sJavaClass.Replace("TestComponentSteps", sFunction)
             ' The output file name is the folder name, so two folders with the same name overwrite
             ' one another.
-            File.WriteAllText("C:/SVN/Functional_Automation/JAVA/Projects/" & GlobalVariables.ProjectName & "/src/project/functions/" & dsTestData1.Tables(0).Rows(i).Item(1).ToString & ".java", dsJava)
+            File.WriteAllText("C:/SVN/Functional_Automation/JAVA/Projects/" & GlobalVariables.ProjectName & "/src/project/functions/" & dsComponentFolders.Tables(0).Rows(i).Item(1).ToString & ".java", sJavaClass)
         Next
     End Sub
 
@@ -186,7 +186,7 @@ Partial Public Class SpiralParent
             propertyform.ShowDialog()
         Else
 
-            Dim xmlfile As WebObjProp
+            Dim objWebObjProp As WebObjProp
             Dim dsXMLTable As New DataSet
             Dim objGrid As New DataGridView
             Dim dsXMLList As New DataTable
@@ -240,14 +240,14 @@ Partial Public Class SpiralParent
                     End If
                 Next
             End If
-            xmlfile = New WebObjProp("", True, dsXMLList, Me)
-            xmlfile.ShowDialog()
+            objWebObjProp = New WebObjProp("", True, dsXMLList, Me)
+            objWebObjProp.ShowDialog()
 
-            If xmlfile.ReturnAllProperties = True Then
+            If objWebObjProp.ReturnAllProperties = True Then
                 objGrid.Rows.Clear()
                 Dim c As Integer = 0
 
-                For Each rowvalue As STEPOBJECT In xmlfile.SLIST
+                For Each rowvalue As STEPOBJECT In objWebObjProp.SLIST
                     Dim ivalue As Integer = objGrid.Rows.Add
                     objGrid.Rows(ivalue).Cells(0).Value = rowvalue.DisplayName
                     ' Objects whose display name starts with "WinImage" keep their captured image
@@ -266,14 +266,14 @@ Partial Public Class SpiralParent
 
                     ' c walks ATTRIBUTECHAIN rows in step with SLIST, so the dialog must return
                     ' both in the same order and with at least as many attribute rows as objects.
-                    objGrid.Rows(ivalue).Cells(3).Value = Convert.ToString(xmlfile.ATTRIBUTECHAIN.Rows(c)("Value XML"))
+                    objGrid.Rows(ivalue).Cells(3).Value = Convert.ToString(objWebObjProp.ATTRIBUTECHAIN.Rows(c)("Value XML"))
                     Try
                         ' A preview that cannot be decoded is skipped silently; the row keeps its
                         ' text values.
                         If (Not IsDBNull(rowvalue.ObjectImage)) Then
-                            Dim xYz As Byte()
-                            xYz = CType(rowvalue.ObjectImage, Byte())
-                            Dim memStream As New MemoryStream(xYz)
+                            Dim bImage As Byte()
+                            bImage = CType(rowvalue.ObjectImage, Byte())
+                            Dim memStream As New MemoryStream(bImage)
 
                             objGrid.Rows(ivalue).Cells(4).Value = Image.FromStream(memStream)
                         End If
@@ -360,9 +360,9 @@ Partial Public Class SpiralParent
         ' The tab's first control is matched by type name, so breakpoint actions do nothing on
         ' tabs that are not step tables.
         If type.Name = "ucStepTable" Then
-            Dim objTestStepRow As ucStepTable
-            objTestStepRow = CType(tabMain.TabPages(tabMain.SelectedIndex).Controls(0), ucStepTable)
-            objTestStepRow.InsertBreakPoint()
+            Dim objStepTable As ucStepTable
+            objStepTable = CType(tabMain.TabPages(tabMain.SelectedIndex).Controls(0), ucStepTable)
+            objStepTable.InsertBreakPoint()
         End If
     End Sub
 
@@ -370,9 +370,9 @@ Partial Public Class SpiralParent
         Dim type As System.Type
         type = tabMain.TabPages(tabMain.SelectedIndex).Controls(0).[GetType]
         If type.Name = "ucStepTable" Then
-            Dim objTestStepRow As ucStepTable
-            objTestStepRow = CType(tabMain.TabPages(tabMain.SelectedIndex).Controls(0), ucStepTable)
-            objTestStepRow.RemoveBreakPoint()
+            Dim objStepTable As ucStepTable
+            objStepTable = CType(tabMain.TabPages(tabMain.SelectedIndex).Controls(0), ucStepTable)
+            objStepTable.RemoveBreakPoint()
 
         End If
     End Sub
@@ -442,13 +442,13 @@ Partial Public Class SpiralParent
             Dim tree As TreeView = CType(sender, TreeView)
             Dim pt As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
 
-            Dim sDTarget As TreeNode
+            Dim targetNode As TreeNode
             ' Dropping on empty space gives no node here; the exception on the next line ends in
             ' the Catch, which shows it.
-            sDTarget = tree.GetNodeAt(pt)
+            targetNode = tree.GetNodeAt(pt)
 
             Dim sTargetType As String
-            sTargetType = sDTarget.Parent.Text
+            sTargetType = targetNode.Parent.Text
 
             ' InStr is a substring test, so any target whose parent text appears anywhere inside
             ' TestItemTypes passes this check.
@@ -457,15 +457,15 @@ Partial Public Class SpiralParent
                 ' A move is allowed only within one category: the dragged item's grandparent (the
                 ' category root) must be the drop target's parent. Dragging a script onto a test
                 ' data folder, for example, falls to the message below.
-                If tree.SelectedNode.Parent.Parent Is sDTarget.Parent Then
+                If tree.SelectedNode.Parent.Parent Is targetNode.Parent Then
 
                     ' Dropping an item onto its own folder does nothing.
-                    If tree.SelectedNode.Parent Is sDTarget Then Exit Sub
+                    If tree.SelectedNode.Parent Is targetNode Then Exit Sub
 
                     If tree.SelectedNode.Parent.Parent.Text.ToString.Equals("Test Data") Then
 
                         Dim sourcePath As String = tree.SelectedNode.Text
-                        Dim targetPathID As Integer = objUTAF.getTestDataPathID(sDTarget.Text)
+                        Dim targetPathID As Integer = objUTAF.getTestDataPathID(targetNode.Text)
 
                         Dim testdataFileID As Integer = objUTAF.getTestDataFileID(sourcePath)
 
@@ -480,7 +480,7 @@ Partial Public Class SpiralParent
                         tree.SelectedNode.Remove()
 
                         Dim newchildNode As TreeNode
-                        newchildNode = sDTarget.Nodes.Add(sourcePath)
+                        newchildNode = targetNode.Nodes.Add(sourcePath)
                         ' Image index 8 marks a test data file; the other branches use 5 for
                         ' object pages, 6 for components, 10 for test scripts and 12 for batch
                         ' scripts.
@@ -491,7 +491,7 @@ Partial Public Class SpiralParent
                     ElseIf tree.SelectedNode.Parent.Parent.Text.ToString.Equals("Object Map") Then
 
                         Dim sourcePath As String = tree.SelectedNode.Text
-                        Dim targetPathID As Integer = objUTAF.getObjectPathID(sDTarget.Text)
+                        Dim targetPathID As Integer = objUTAF.getObjectPathID(targetNode.Text)
                         Dim objectpageID As Integer = objUTAF.getObjectPageID(sourcePath, 3)
 
                         Dim sQuery As String
@@ -502,7 +502,7 @@ Partial Public Class SpiralParent
                         tree.SelectedNode.Remove()
 
                         Dim newchildNode As TreeNode
-                        newchildNode = sDTarget.Nodes.Add(sourcePath)
+                        newchildNode = targetNode.Nodes.Add(sourcePath)
                         newchildNode.ImageIndex = 5
                         newchildNode.SelectedImageIndex = 5
 
@@ -515,7 +515,7 @@ Partial Public Class SpiralParent
                         ' the tree.
                         Dim sourceTestComponentPathID As Integer = objUTAF.getTestScriptComponentPathID(tree.SelectedNode.Parent.Text)
                         Dim testcomponentID As Integer = objUTAF.getTestScriptComponentID(sourcePath, sourceTestComponentPathID)
-                        Dim targettestcomponentPathID As Integer = objUTAF.getTestScriptComponentPathID(sDTarget.Text)
+                        Dim targettestcomponentPathID As Integer = objUTAF.getTestScriptComponentPathID(targetNode.Text)
 
 
                         Dim sQuery As String
@@ -527,7 +527,7 @@ Partial Public Class SpiralParent
                         tree.SelectedNode.Remove()
 
                         Dim newchildNode As TreeNode
-                        newchildNode = sDTarget.Nodes.Add(sourcePath)
+                        newchildNode = targetNode.Nodes.Add(sourcePath)
                         newchildNode.ImageIndex = 6
                         newchildNode.SelectedImageIndex = 6
 
@@ -535,7 +535,7 @@ Partial Public Class SpiralParent
                     ElseIf tree.SelectedNode.Parent.Parent.Text.ToString.Equals("Test Scripts") Then
 
                         Dim sourcePath As String = tree.SelectedNode.Text
-                        Dim targetPathID As Integer = objUTAF.getTestScriptPathID(sDTarget.Text)
+                        Dim targetPathID As Integer = objUTAF.getTestScriptPathID(targetNode.Text)
                         Dim scriptID As Integer = objUTAF.getTestScriptID(sourcePath)
 
                         Dim sQuery As String
@@ -546,14 +546,14 @@ Partial Public Class SpiralParent
                         tree.SelectedNode.Remove()
 
                         Dim newchildNode As TreeNode
-                        newchildNode = sDTarget.Nodes.Add(sourcePath)
+                        newchildNode = targetNode.Nodes.Add(sourcePath)
                         newchildNode.ImageIndex = 10
                         newchildNode.SelectedImageIndex = 10
 
                     ElseIf tree.SelectedNode.Parent.Parent.Text.ToString.Equals("Batch Scripts") Then
 
                         Dim sourcePath As String = tree.SelectedNode.Text
-                        Dim targetPathID As Integer = objUTAF.getBatchScriptPathID(sDTarget.Text)
+                        Dim targetPathID As Integer = objUTAF.getBatchScriptPathID(targetNode.Text)
                         Dim batchscriptID As Integer = objUTAF.getBatchScriptID(sourcePath)
 
                         Dim sQuery As String
@@ -564,12 +564,12 @@ Partial Public Class SpiralParent
                         tree.SelectedNode.Remove()
 
                         Dim newchildNode As TreeNode
-                        newchildNode = sDTarget.Nodes.Add(sourcePath)
+                        newchildNode = targetNode.Nodes.Add(sourcePath)
                         newchildNode.ImageIndex = 12
                         newchildNode.SelectedImageIndex = 12
                     End If
                 Else
-                    MsgBox(tree.SelectedNode.Parent.Parent.Text + " File cannot move into" + sDTarget.Parent.Text)
+                    MsgBox(tree.SelectedNode.Parent.Parent.Text + " File cannot move into" + targetNode.Parent.Text)
                 End If
             End If
 
@@ -681,30 +681,30 @@ Partial Public Class SpiralParent
                 ' 4 status, 5 type, 6 source.
                 Dim rows As Integer = ds.Tables(0).Rows.Count - 1
                 Dim columns As Integer = ds.Tables(0).Columns.Count - 1
-                Dim value As String
+                Dim strInsertScript As String
                 Dim values(columns) As String
 
                 For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
 
-                    Dim objpath = ds.Tables(0).Rows(i).Item(2).ToString
+                    Dim strFolderPath = ds.Tables(0).Rows(i).Item(2).ToString
 
-                    Dim iID = objUTAF.getTestScriptPathID(objpath)
+                    Dim iPathID = objUTAF.getTestScriptPathID(strFolderPath)
                     ' A folder path id of 0 means the folder does not exist yet. It is inserted
                     ' and then looked up again to get its new id.
-                    If iID.Equals(0) Then
-                        Dim value1 As String
+                    If iPathID.Equals(0) Then
+                        Dim strInsertPath As String
                         ' Single quotes are doubled so names like O'Brien stay inside the SQL
                         ' string literal.
-                        value1 = "INSERT INTO testscriptpath (Path,ProjectID) VALUES ('" & objpath.Replace("'", "''") & "'," & GlobalVariables.ProjectID.ToString & ")"
-                        objUTAF.ExecuteSQLQuery(value1)
-                        iID = objUTAF.getTestScriptPathID(objpath)
+                        strInsertPath = "INSERT INTO testscriptpath (Path,ProjectID) VALUES ('" & strFolderPath.Replace("'", "''") & "'," & GlobalVariables.ProjectID.ToString & ")"
+                        objUTAF.ExecuteSQLQuery(strInsertPath)
+                        iPathID = objUTAF.getTestScriptPathID(strFolderPath)
                     End If
 
-                    value = "INSERT INTO testscripts (TestScriptName,ProjectID,ALMPath,FolderPath,Description,TestStatus,TestType,TestSource) VALUES " & "('" & ds.Tables(0).Rows(i).Item(0).ToString.Replace("'", "''") &
-                    "'," & GlobalVariables.ProjectID.ToString & ",'" & ds.Tables(0).Rows(i).Item(1).ToString.Replace("'", "''") & "','" & iID & "','" & ds.Tables(0).Rows(i).Item(3).ToString.Replace("'", "''") & "','" & ds.Tables(0).Rows(i).Item(4).ToString.Replace("'", "''") & "','" & ds.Tables(0).Rows(i).Item(5).ToString.Replace("'", "''") & "','" & ds.Tables(0).Rows(i).Item(6).ToString.Replace("'", "''") & "')"
+                    strInsertScript = "INSERT INTO testscripts (TestScriptName,ProjectID,ALMPath,FolderPath,Description,TestStatus,TestType,TestSource) VALUES " & "('" & ds.Tables(0).Rows(i).Item(0).ToString.Replace("'", "''") &
+                    "'," & GlobalVariables.ProjectID.ToString & ",'" & ds.Tables(0).Rows(i).Item(1).ToString.Replace("'", "''") & "','" & iPathID & "','" & ds.Tables(0).Rows(i).Item(3).ToString.Replace("'", "''") & "','" & ds.Tables(0).Rows(i).Item(4).ToString.Replace("'", "''") & "','" & ds.Tables(0).Rows(i).Item(5).ToString.Replace("'", "''") & "','" & ds.Tables(0).Rows(i).Item(6).ToString.Replace("'", "''") & "')"
                     ' Each row is inserted on its own, so rows before a failing one stay in the
                     ' database when the error is shown.
-                    objUTAF.ExecuteSQLQuery(value)
+                    objUTAF.ExecuteSQLQuery(strInsertScript)
 
                 Next
 
