@@ -317,8 +317,8 @@ Public Class Credentials
                         Dim dsEnvPropBindMethods = objUTAFDB.Import(sSQLQuery)
 
                         For i As Integer = 0 To dsEnvPropBindMethods.Tables(0).Rows.Count - 1
-                            Dim PeleProperties As XmlElement = objXMLDoc.CreateElement(dsEnvPropBindMethods.Tables(0).Rows(i)(2).ToString())
-                            eleEnvDetails.AppendChild(PeleProperties)
+                            Dim eleProperty As XmlElement = objXMLDoc.CreateElement(dsEnvPropBindMethods.Tables(0).Rows(i)(2).ToString())
+                            eleEnvDetails.AppendChild(eleProperty)
 
 
 

@@ -187,12 +187,12 @@ Public Class EnvironmentDetails
 
         Dim nodes(3) As System.Windows.Forms.TreeNode
         tvwEnvironment.Nodes.Clear()
-        Dim tNParent1 As System.Windows.Forms.TreeNode = tvwEnvironment.Nodes.Add("Environments", "Environments")
-        Dim Arr_sEnvironments As List(Of String) = objUTAFDB.getFoldersList("Environment")
-        Dim nodeTable As Windows.Forms.TreeNode
-        tNParent1.Nodes.Clear()
-        For Each sTable In Arr_sEnvironments
-            nodeTable = tNParent1.Nodes.Add(sTable, sTable)
+        Dim nodeEnvironments As System.Windows.Forms.TreeNode = tvwEnvironment.Nodes.Add("Environments", "Environments")
+        Dim lstEnvironments As List(Of String) = objUTAFDB.getFoldersList("Environment")
+        Dim nodeEnvironment As Windows.Forms.TreeNode
+        nodeEnvironments.Nodes.Clear()
+        For Each sEnvironment In lstEnvironments
+            nodeEnvironment = nodeEnvironments.Nodes.Add(sEnvironment, sEnvironment)
         Next
         tvwEnvironment.ExpandAll()
 

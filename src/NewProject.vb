@@ -70,9 +70,9 @@ Public Class NewProject
                     Dim objDatabase As New SpiralLibrary.SpiralDatabase
                     ' The database name is fixed; server, user name and password are trimmed
                     ' before connecting.
-                    Dim bBond As Boolean = objDatabase.ConnectDB(txtDatabaseServer.Text.Trim, "SpiralTest", txtUserName.Text.Trim, txtPassword.Text.Trim)
+                    Dim bConnected As Boolean = objDatabase.ConnectDB(txtDatabaseServer.Text.Trim, "SpiralTest", txtUserName.Text.Trim, txtPassword.Text.Trim)
 
-                    If bBond = True Then
+                    If bConnected = True Then
                         objDatabase.AddProject(txtProjectName.Text)
                         Dim ProjectID As Integer = 0
                         ProjectID = objDatabase.getProjectID(txtProjectName.Text)

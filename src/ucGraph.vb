@@ -56,8 +56,8 @@ Public Class ucGraph
 
             ' Batch Script Logs feed the Cycle counts.
             If System.IO.Directory.Exists(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Batch Script Logs") Then
-                Dim dis As New System.IO.DirectoryInfo(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Batch Script Logs")
-                Dim arrFiles As System.IO.FileInfo() = dis.GetFiles()
+                Dim objLogFolder As New System.IO.DirectoryInfo(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Batch Script Logs")
+                Dim arrFiles As System.IO.FileInfo() = objLogFolder.GetFiles()
                 ' Every file in the folder is imported regardless of extension, and subfolders are
                 ' not searched. Only the first table is read, and it must have a Result column.
                 For Each ufile In arrFiles
@@ -81,8 +81,8 @@ Public Class ucGraph
 
             ' Test Script Component Logs feed the Step counts.
             If System.IO.Directory.Exists(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Test Script Component Logs") Then
-                Dim dis As New System.IO.DirectoryInfo(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Test Script Component Logs")
-                Dim arrFiles As System.IO.FileInfo() = dis.GetFiles()
+                Dim objLogFolder As New System.IO.DirectoryInfo(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Test Script Component Logs")
+                Dim arrFiles As System.IO.FileInfo() = objLogFolder.GetFiles()
                 For Each ufile In arrFiles
                     ds = New DataSet
                     ds = objSpiralExcel.Import(ufile.FullName)
@@ -102,8 +102,8 @@ Public Class ucGraph
 
             ' Test Script Logs feed the Suite counts.
             If System.IO.Directory.Exists(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Test Script Logs") Then
-                Dim dis As New System.IO.DirectoryInfo(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Test Script Logs")
-                Dim arrFiles As System.IO.FileInfo() = dis.GetFiles()
+                Dim objLogFolder As New System.IO.DirectoryInfo(GlobalVariables.ProjectDirectory & "\Logs\" & strFolderName & "\" & strMachineName & "\Test Script Logs")
+                Dim arrFiles As System.IO.FileInfo() = objLogFolder.GetFiles()
                 For Each ufile In arrFiles
                     ds = New DataSet
                     ds = objSpiralExcel.Import(ufile.FullName)

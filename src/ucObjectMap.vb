@@ -37,13 +37,13 @@ Public Class ucObjectMap
 
     Public Sub PopulateGridview()
         Dim ds As DataSet
-        Dim iObjectType = 3
+        Dim iToolID = 3
         ' Only the part after the first backslash is kept, so "A\B" becomes "B". The field itself
         ' is overwritten, so SheetName returns the shortened value afterwards.
         If (strSheetName.Contains("\")) Then
             strSheetName = Split(strSheetName, "\")(1)
         End If
-        Dim intPageId As Integer = objUTAF.getObjectPageID(strSheetName, iObjectType)
+        Dim intPageId As Integer = objUTAF.getObjectPageID(strSheetName, iToolID)
         Dim strQuery As String = "SELECT * FROM objectsinfo where (PageID=" & intPageId.ToString & " and ProjectID=" & GlobalVariables.ProjectID.ToString & ") order by SrNo Asc"
         ds = objUTAF.Import(strQuery)
 
@@ -61,14 +61,14 @@ Public Class ucObjectMap
                     End If
                 Next
                 If (ds.Tables(0).Rows(i)(3).ToString.StartsWith("WinImage::")) Then
-                    Dim b() As Byte
+                    Dim bImage() As Byte
                     ' An object name starting with "WinImage::" marks a row whose property value
                     ' (database column 5, grid cell 2) holds Base64 image data. It is decoded into
                     ' the image cell. A bad string throws, and the catch below stops loading the
                     ' remaining rows.
-                    b = Convert.FromBase64String(ds.Tables(0).Rows(i)(5))
-                    Dim ms As New System.IO.MemoryStream(b)
-                    dgvObjectMapTable.Rows(i).Cells(4).Value = Image.FromStream(ms)
+                    bImage = Convert.FromBase64String(ds.Tables(0).Rows(i)(5))
+                    Dim memStream As New System.IO.MemoryStream(bImage)
+                    dgvObjectMapTable.Rows(i).Cells(4).Value = Image.FromStream(memStream)
                 End If
             Next
         Catch ex As Exception
@@ -83,20 +83,20 @@ Public Class ucObjectMap
         Try
             DisplayMessage("Saving " & SheetName, MessageType.None)
             Dim strQuery
-            Dim iObjectType = 3
-            Dim intPageId As Integer = objUTAF.getObjectPageID(SheetName, iObjectType)
-            Dim intPageType As Integer = objUTAF.getObjectPageType(strSheetName, iObjectType)
+            Dim iToolID = 3
+            Dim intPageId As Integer = objUTAF.getObjectPageID(SheetName, iToolID)
+            Dim intPageType As Integer = objUTAF.getObjectPageType(strSheetName, iToolID)
 
             ' When the page type is 0, every row of the page is deleted and then written again, in
             ' one transaction; the stored rows of other page types are left as they are.
             Dim DATA_SET As New DataSet
-            Dim DTD As New DataTable
-            DTD.TableName = SheetName
-            DTD.Columns.Add(New DataColumn("SrNo"))
-            DTD.Columns.Add(New DataColumn("ObjectName"))
-            DTD.Columns.Add(New DataColumn("ObjectProperty"))
-            DTD.Columns.Add(New DataColumn("ObjectPropertyValue"))
-            DTD.Columns.Add(New DataColumn("ObjectPropertyXML"))
+            Dim dtObjectMap As New DataTable
+            dtObjectMap.TableName = SheetName
+            dtObjectMap.Columns.Add(New DataColumn("SrNo"))
+            dtObjectMap.Columns.Add(New DataColumn("ObjectName"))
+            dtObjectMap.Columns.Add(New DataColumn("ObjectProperty"))
+            dtObjectMap.Columns.Add(New DataColumn("ObjectPropertyValue"))
+            dtObjectMap.Columns.Add(New DataColumn("ObjectPropertyXML"))
 
             If (intPageType = 0) Then
                 objUTAF.BeginTransaction()
@@ -104,7 +104,7 @@ Public Class ucObjectMap
                 objUTAF.ExecuteSQLQuery(strQuery)
                 ' Count - 2 skips the trailing new row, which has not been committed yet.
                 For intRowCount As Integer = 0 To dgvObjectMapTable.Rows.Count - 2
-                    Dim objDR As DataRow = DTD.NewRow
+                    Dim objDR As DataRow = dtObjectMap.NewRow
                     ' SrNo is renumbered from 1 in grid order, so row moves and deletions are
                     ' persisted.
                     objDR(0) = (intRowCount + 1).ToString
@@ -117,13 +117,13 @@ Public Class ucObjectMap
                             objDR(intColumnCount + 1) = dgvObjectMapTable.Rows(intRowCount).Cells(intColumnCount).EditedFormattedValue.ToString
                         End If
                     Next
-                    DTD.Rows.Add(objDR)
+                    dtObjectMap.Rows.Add(objDR)
                     ' Single quotes are doubled so the values stay inside the SQL string literals.
                     strQuery = "INSERT INTO objectsinfo VALUES(" + objDR(0) + "," + intPageId.ToString + "," + GlobalVariables.ProjectID.ToString() + ",'" + Replace(objDR(1), "'", "''") + "','" + Replace(objDR(2), "'", "''") + "','" + Replace(objDR(3), "'", "''") + "','" + Replace(objDR(4), "'", "''") + "')"
                     objUTAF.ExecuteSQLQuery(strQuery)
                 Next
                 objUTAF.CommitTransaction()
-                DATA_SET.Tables.Add(DTD)
+                DATA_SET.Tables.Add(dtObjectMap)
             End If
             HasValueChanged = False
             DisplayMessage("Done", MessageType.None)

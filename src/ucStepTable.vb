@@ -44,7 +44,7 @@ Public Class ucStepTable : Implements ISpiralGrids
     ''' 0 selects the path, part 1 the component.
     ''' </summary>
     Public Sub PopulateGridview(ByVal checkAccessInfo As Boolean)
-        Dim strTestScriptID As Integer
+        Dim iComponentID As Integer
         Dim strFolderName As String
         Dim stepsQuery As String
         Dim readScriptStepsDS As DataSet
@@ -52,10 +52,10 @@ Public Class ucStepTable : Implements ISpiralGrids
 
         strFolderName = strFileName.Split("\")(0)
         iPathID = objUTAF.getTestScriptComponentPathID(strFolderName)
-        strTestScriptID = objUTAF.getTestScriptComponentID(strFileName.Split("\")(1), iPathID)
+        iComponentID = objUTAF.getTestScriptComponentID(strFileName.Split("\")(1), iPathID)
         ' SrNo ordering fixes the display order; step numbers in cell 0 are regenerated as 1..n,
         ' not read from the table.
-        stepsQuery = "SELECT * FROM componentsteps where (TestScriptComponentID=" + strTestScriptID.ToString() + " and ProjectID=" + GlobalVariables.ProjectID.ToString + ") order by SrNo Asc"
+        stepsQuery = "SELECT * FROM componentsteps where (TestScriptComponentID=" + iComponentID.ToString() + " and ProjectID=" + GlobalVariables.ProjectID.ToString + ") order by SrNo Asc"
         readScriptStepsDS = objUTAF.Import(stepsQuery)
 
         If readScriptStepsDS.Tables(0).Rows.Count = 0 Then
@@ -131,10 +131,10 @@ Public Class ucStepTable : Implements ISpiralGrids
             Dim folder As Object = strTableName.Split("\")(1)
             Dim scriptFileName As String = strFileName.Split("\")(1)
             Dim iPathID As Integer = objUTAF.getTestScriptComponentPathID(folder)
-            Dim strTestScriptID As Integer = objUTAF.getTestScriptComponentID(scriptFileName, iPathID)
+            Dim iComponentID As Integer = objUTAF.getTestScriptComponentID(scriptFileName, iPathID)
 
             objUTAF.BeginTransaction()
-            Dim query As Object = "DELETE FROM componentsteps where (TestScriptComponentID=" + strTestScriptID.ToString() + " and ProjectID=" + GlobalVariables.ProjectID.ToString() + ")"
+            Dim query As Object = "DELETE FROM componentsteps where (TestScriptComponentID=" + iComponentID.ToString() + " and ProjectID=" + GlobalVariables.ProjectID.ToString() + ")"
             objUTAF.ExecuteSQLQuery(query)
 
             ' Stops at Count - 2 so the grid's empty new-row placeholder is never stored.
@@ -157,7 +157,7 @@ Public Class ucStepTable : Implements ISpiralGrids
                         ' so a row gets them once any of its cells holds a value; a row without
                         ' them is blank and is left out below.
                         row(0) = (i + 1).ToString()
-                        row(1) = strTestScriptID
+                        row(1) = iComponentID
                         row(2) = GlobalVariables.ProjectID
 
                     End If
@@ -271,12 +271,12 @@ Public Class ucStepTable : Implements ISpiralGrids
 
                             cmbTestObject.Items.Add("")
 
-                            ' The page type passed to getObjectPageID is 3, the same value the
+                            ' The tool ID passed to getObjectPageID is 3, the same value the
                             ' object-map drop uses.
-                            Dim iPageTypeID As Object = 3
+                            Dim iToolID As Object = 3
 
 
-                            Dim iPageID = objUTAF.getObjectPageID(windowFrameObject, iPageTypeID)
+                            Dim iPageID = objUTAF.getObjectPageID(windowFrameObject, iToolID)
 
                             Dim readObjectsQuery = "SELECT * FROM objectsinfo where (PageID=" + iPageID.ToString() + " and ProjectID=" + GlobalVariables.ProjectID.ToString() + ")"
 
@@ -609,9 +609,9 @@ Public Class ucStepTable : Implements ISpiralGrids
         If node?.Parent?.Parent?.Text = "Object Map" Then
 
             Dim selectedPageWinFrame As Object = node.Text
-            Dim iPageTypeID As Object = 3
+            Dim iToolID As Object = 3
 
-            Dim iPageID = objUTAF.getObjectPageID(selectedPageWinFrame, iPageTypeID)
+            Dim iPageID = objUTAF.getObjectPageID(selectedPageWinFrame, iToolID)
 
             Dim readObjectsQuery = "SELECT * FROM objectsinfo where (PageID=" + iPageID.ToString() + " and ProjectID=" + GlobalVariables.ProjectID.ToString() + ") Order By SrNo Asc"
 

@@ -48,16 +48,16 @@ Public Class ucTestData
 
     Public Sub PopulateGridview(ByVal checkAccessInfo As Boolean)
         Dim excelObj As New SpiralExcel
-        Dim strTestDataFileID As Integer
+        Dim iTestDataFileID As Integer
         Dim strSQLQuery As String
         Dim dsTestData As DataSet
         Dim nRows As Integer
         Dim objDB As New SpiralDatabase
         ' The file name must already have a table ID. Columns, values and row count are all looked
         ' up by that ID.
-        strTestDataFileID = objDB.getTestDataFileID(Me.strFileName)
+        iTestDataFileID = objDB.getTestDataFileID(Me.strFileName)
 
-        Dim columnList As List(Of String) = objDB.getTestDataColumnList(strTestDataFileID)
+        Dim columnList As List(Of String) = objDB.getTestDataColumnList(iTestDataFileID)
         ' VB sizes arrays by upper bound, so this holds Count + 1 slots and the last is "".
         ' AddColumnsToTestData skips empty entries. With an empty list, slot 0 is that "", so the
         ' fixed SrNo and TestCaseName columns are still added.
@@ -73,9 +73,9 @@ Public Class ucTestData
         ' The order by RowID then ColID lays the values out row by row, so a single running index
         ' (nCols) can walk them. Item(4) is the value field, matching the insert order in
         ' SaveTable.
-        strSQLQuery = "SELECT * FROM testdatavalues where (TableID=" & strTestDataFileID.ToString() & " and ProjectID=" & GlobalVariables.ProjectID.ToString() & ") order by RowID,ColID Asc"
+        strSQLQuery = "SELECT * FROM testdatavalues where (TableID=" & iTestDataFileID.ToString() & " and ProjectID=" & GlobalVariables.ProjectID.ToString() & ") order by RowID,ColID Asc"
         dsTestData = objDB.Import(strSQLQuery)
-        nRows = objDB.getTestDataNoOfRows(strTestDataFileID)
+        nRows = objDB.getTestDataNoOfRows(iTestDataFileID)
 
         nCols = 0
         Dim j As Integer
@@ -180,8 +180,8 @@ Public Class ucTestData
         If e.RowIndex > -1 Then
             If e.ColumnIndex = 1 Then
                 Me.cmbTestObject.Items.Clear()
-                Dim TestdataName As List(Of String) = objUTAF.getTestScriptList
-                For Each name As String In TestdataName
+                Dim lstTestScripts As List(Of String) = objUTAF.getTestScriptList
+                For Each name As String In lstTestScripts
                     Me.cmbTestObject.Items.Add(name.ToString)
                 Next
                 Dim r As System.Drawing.Rectangle = Me.dgvTestData.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
@@ -438,9 +438,9 @@ Public Class ucTestData
         e.Effect = DragDropEffects.Copy
         If draggedNode IsNot Nothing AndAlso draggedNode.Parent IsNot Nothing AndAlso draggedNode.Parent.Parent IsNot Nothing AndAlso draggedNode.Parent.Parent.Text.Equals("Object Map") Then
             Dim pageName = draggedNode.Text
-            Dim pageType As Integer = 3
+            Dim iToolID As Integer = 3
 
-            Dim pageId As Integer = objUTAF.getObjectPageID(pageName, pageType)
+            Dim pageId As Integer = objUTAF.getObjectPageID(pageName, iToolID)
             Dim strSQLQuery = "SELECT * FROM objectsinfo where (PageID=" & pageId.ToString() & " and ProjectID=" & GlobalVariables.ProjectID.ToString() & ") order by SrNo Asc"
             Dim dsObjectRepository = objUTAF.Import(strSQLQuery)
             Try
