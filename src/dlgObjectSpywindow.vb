@@ -388,19 +388,19 @@ Public Class dlgObjectSpywindow
     End Sub
 
     Private Sub btnGetAllObjects_Click(sender As Object, e As EventArgs)
-        For Each elemento As HtmlElement In WebBrowser1.Document.All
+        For Each pageElement As HtmlElement In WebBrowser1.Document.All
             Dim objName As String = ""
-            If String.IsNullOrEmpty(getElementName(elemento)) Then
-                If Not String.IsNullOrEmpty(elemento.Id) Then
-                    objName = getObjectType(elemento) & "::" & elemento.Id
+            If String.IsNullOrEmpty(getElementName(pageElement)) Then
+                If Not String.IsNullOrEmpty(pageElement.Id) Then
+                    objName = getObjectType(pageElement) & "::" & pageElement.Id
                     Dim objectType As String = "xpath"
-                    Dim objectValue As String = getXpath(elemento)
+                    Dim objectValue As String = getXpath(pageElement)
                     objectMap.AddObjectRow(objName, objectType, objectValue)
                 End If
             Else
-                objName = getObjectType(elemento) & "::" & getElementName(elemento)
+                objName = getObjectType(pageElement) & "::" & getElementName(pageElement)
                 Dim objectType As String = "xpath"
-                Dim objectValue As String = getXpath(elemento)
+                Dim objectValue As String = getXpath(pageElement)
                 objectMap.AddObjectRow(objName, objectType, objectValue)
             End If
 
@@ -444,21 +444,21 @@ Public Class dlgObjectSpywindow
     End Sub
 
     Private Sub btnGetPageProperties_Click(sender As Object, e As EventArgs) Handles btnGetPageProperties.Click
-        For Each elemento As HtmlElement In WebBrowser1.Document.All
+        For Each pageElement As HtmlElement In WebBrowser1.Document.All
             Dim objName As String = ""
-            If String.IsNullOrEmpty(getElementName(elemento)) Then
-                If Not String.IsNullOrEmpty(elemento.Id) Then
+            If String.IsNullOrEmpty(getElementName(pageElement)) Then
+                If Not String.IsNullOrEmpty(pageElement.Id) Then
                     ' Elements with neither name nor id are skipped. Each one added is stored with
                     ' its absolute XPath.
-                    objName = getObjectType(elemento) & "::" & elemento.Id
+                    objName = getObjectType(pageElement) & "::" & pageElement.Id
                     Dim objectType As String = "xpath"
-                    Dim objectValue As String = getXpath(elemento)
+                    Dim objectValue As String = getXpath(pageElement)
                     objectMap.AddObjectRow(objName, objectType, objectValue)
                 End If
             Else
-                objName = getObjectType(elemento) & "::" & getElementName(elemento)
+                objName = getObjectType(pageElement) & "::" & getElementName(pageElement)
                 Dim objectType As String = "xpath"
-                Dim objectValue As String = getXpath(elemento)
+                Dim objectValue As String = getXpath(pageElement)
                 objectMap.AddObjectRow(objName, objectType, objectValue)
             End If
 
