@@ -36,7 +36,6 @@ Public Class Credentials
     ''' child's key and text are the environment name.
     ''' </summary>
     Public Function RefreshCredentials()
-        Dim arrNodes(3) As TreeNode
         tvwCredentials.Nodes.Clear()
         Dim nodeCredentials As TreeNode = tvwCredentials.Nodes.Add("Credentials", "Credentials")
         Dim sEnvList As List(Of String) = objUTAFDB.getFoldersList("Environment")
@@ -86,7 +85,6 @@ Public Class Credentials
     ''' </summary>
     Public Function SaveTable()
 
-        Dim dsCredent = New DataSet
         Dim datatable1 = New DataTable("Sheet1")
         datatable1.Columns.Add(New DataColumn("PropName"))
         datatable1.Columns.Add(New DataColumn("PropValue"))

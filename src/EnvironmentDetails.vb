@@ -82,7 +82,6 @@ Public Class EnvironmentDetails
     ''' </summary>
     Sub SaveTable()
 
-        Dim utafds As New DataSet
         Dim utafdt As New DataTable("Sheet1")
         utafdt.Columns.Add(New DataColumn("PropName"))
         utafdt.Columns.Add(New DataColumn("PropValue"))
@@ -185,7 +184,6 @@ Public Class EnvironmentDetails
     ''' </summary>
     Function RefreshEnvironment()
 
-        Dim nodes(3) As System.Windows.Forms.TreeNode
         tvwEnvironment.Nodes.Clear()
         Dim nodeEnvironments As System.Windows.Forms.TreeNode = tvwEnvironment.Nodes.Add("Environments", "Environments")
         Dim lstEnvironments As List(Of String) = objUTAFDB.getFoldersList("Environment")

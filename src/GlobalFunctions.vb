@@ -30,7 +30,6 @@ Public Class GlobalFunctions
         Try
             SpiralParent.tvwProjectExplorer.Nodes.Clear()
 
-            Dim nodes(3) As TreeNode
             Dim rootNode As TreeNode
             Dim testSetNode As TreeNode
             Dim objectMapNode As TreeNode

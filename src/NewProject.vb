@@ -74,9 +74,7 @@ Public Class NewProject
 
                     If bConnected = True Then
                         objDatabase.AddProject(txtProjectName.Text)
-                        Dim ProjectID As Integer = 0
-                        ProjectID = objDatabase.getProjectID(txtProjectName.Text)
-                        GlobalVariables.ProjectID = ProjectID
+                        GlobalVariables.ProjectID = objDatabase.getProjectID(txtProjectName.Text)
                         ' The form closes before the explorer refresh, and the steps after it act
                         ' only on SpiralParent.
                         Me.Close()

@@ -58,10 +58,6 @@ Partial Public Class SpiralParent
         'Disable project specific settings
         DisableProjectSpecificSettings()
 
-        Dim objExcel As New SpiralExcel
-        Dim objTest As DataSet = New DataSet
-
-
         '----- Stores automation tool value and ID --------
         Dim dictAutomationTools As New Dictionary(Of Integer, String)
         ' Both tool dictionaries are keyed by the same tool ID, so a new tool must be added to

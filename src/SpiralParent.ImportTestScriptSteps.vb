@@ -30,12 +30,7 @@ Partial Public Class SpiralParent
             If openFiledialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim xls As SpiralExcel
                 xls = New SpiralExcel
-                Dim s_xls As DataSet : s_xls = New DataSet
-                s_xls = xls.Import(openFiledialog1.FileName)
-                Dim irow As Integer = s_xls.Tables(0).Rows.Count - 1
-                Dim icols As Integer = s_xls.Tables(0).Columns.Count - 1
-                Dim cols() As String
-                ReDim Preserve cols(icols)
+                Dim s_xls As DataSet = xls.Import(openFiledialog1.FileName)
                 ' Only the first table is read; an empty sheet imports nothing, and a missing
                 ' table raises an error caught below.
                 For i As Integer = 0 To s_xls.Tables(0).Rows.Count - 1

@@ -29,10 +29,6 @@ Partial Public Class SpiralParent
         ElseIf objControl.Name = "ucCycleDriverTable" Then
             Dim objCycleDriverTable As ucCycleDriverTable = tabMain.TabPages(tabMain.SelectedIndex).Controls.Item(0)
             objCycleDriverTable.CommentSelectedRows()
-        ElseIf objControl.Name = "ucTestData" Then
-            Dim objucTestData As ucTestData = tabMain.TabPages(tabMain.SelectedIndex).Controls.Item(0)
-        ElseIf objControl.Name = "ucObjectMap" Then
-            Dim objucObjectMap As ucObjectMap = tabMain.TabPages(tabMain.SelectedIndex).Controls.Item(0)
         End If
     End Sub
 
@@ -48,10 +44,6 @@ Partial Public Class SpiralParent
         ElseIf objControl.Name = "ucCycleDriverTable" Then
             Dim objCycleDriverTable As ucCycleDriverTable = tabMain.TabPages(tabMain.SelectedIndex).Controls.Item(0)
             objCycleDriverTable.UnCommentSelectedRows()
-        ElseIf objControl.Name = "ucTestData" Then
-            Dim objucTestData As ucTestData = tabMain.TabPages(tabMain.SelectedIndex).Controls.Item(0)
-        ElseIf objControl.Name = "ucObjectMap" Then
-            Dim objucObjectMap As ucObjectMap = tabMain.TabPages(tabMain.SelectedIndex).Controls.Item(0)
         End If
     End Sub
 
@@ -120,8 +112,7 @@ Partial Public Class SpiralParent
                 Dim rowCount As Integer
                 rowCount = objucObjectMap.dgvObjectMapTable.Rows.GetRowCount(DataGridViewElementStates.Selected)
                 If rowCount = 1 Then
-                    Dim row As DataGridViewRow = New DataGridViewRow()
-                    row = objucObjectMap.dgvObjectMapTable.SelectedRows(0)
+                    Dim row As DataGridViewRow = objucObjectMap.dgvObjectMapTable.SelectedRows(0)
                     sObjectRename = row.Cells(0).Value.ToString
                     EditObjectName.Visible = True
                 Else

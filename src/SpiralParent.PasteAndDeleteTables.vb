@@ -175,10 +175,7 @@ Partial Public Class SpiralParent
             Else
                 If tvwProjectExplorer.SelectedNode.Parent.Text = "Test Script Components" Then
                     If MessageBox.Show("Are you sure you want to delete this Component Group?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        Dim oTextBox As String = tvwProjectExplorer.SelectedNode.Text
                         Dim strQuery As Object
-                        Dim toolnum As Object = 3
-                        Dim pagenum As Integer = objUTAF.getPathID(tvwProjectExplorer.SelectedNode.Text, "ScriptComponent")
                         ' Only the folder's path row is removed. The folder is matched by project
                         ' and exact text, with single quotes doubled.
                         strQuery = "DELETE FROM testscriptcomponentPath where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And Path='" + tvwProjectExplorer.SelectedNode.Text.Replace("'", "''") + "')"
@@ -188,10 +185,7 @@ Partial Public Class SpiralParent
                     End If
                 ElseIf tvwProjectExplorer.SelectedNode.Parent.Text = "Test Data" Then
                     If MessageBox.Show("Are you sure you want to delete this Component Group?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        Dim oTextBox As String = tvwProjectExplorer.SelectedNode.Text
                         Dim strQuery As Object
-                        Dim toolnum As Object = 3
-                        Dim pagenum As Integer = objUTAF.getPathID(tvwProjectExplorer.SelectedNode.Text, "TestData")
                         strQuery = "DELETE FROM testdatapath where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And Path='" + tvwProjectExplorer.SelectedNode.Text.Replace("'", "''") + "')"
                         objUTAF.ExecuteSQLQuery(strQuery)
                     Else
@@ -199,10 +193,7 @@ Partial Public Class SpiralParent
                     End If
                 ElseIf tvwProjectExplorer.SelectedNode.Parent.Text = "Test Scripts" Then
                     If MessageBox.Show("Are you sure you want to delete this Component Group?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        Dim oTextBox As String = tvwProjectExplorer.SelectedNode.Text
                         Dim strQuery As Object
-                        Dim toolnum As Object = 3
-                        Dim pagenum As Integer = objUTAF.getPathID(tvwProjectExplorer.SelectedNode.Text, "Script")
                         strQuery = "DELETE FROM testscriptpath where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And Path='" + tvwProjectExplorer.SelectedNode.Text.Replace("'", "''") + "')"
                         objUTAF.ExecuteSQLQuery(strQuery)
                     Else
@@ -211,10 +202,7 @@ Partial Public Class SpiralParent
 
                 ElseIf tvwProjectExplorer.SelectedNode.Parent.Text = "Batch Scripts" Then
                     If MessageBox.Show("Are you sure you want to delete this Component Group?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        Dim oTextBox As String = tvwProjectExplorer.SelectedNode.Text
                         Dim strQuery As Object
-                        Dim toolnum As Object = 3
-                        Dim pagenum As Integer = objUTAF.getPathID(tvwProjectExplorer.SelectedNode.Text, "Batch")
                         strQuery = "DELETE FROM batchscriptspath where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And Path='" + tvwProjectExplorer.SelectedNode.Text.Replace("'", "''") + "')"
                         objUTAF.ExecuteSQLQuery(strQuery)
                     Else
@@ -222,10 +210,7 @@ Partial Public Class SpiralParent
                     End If
                 ElseIf tvwProjectExplorer.SelectedNode.Parent.Text = "Object Map" Then
                     If MessageBox.Show("Are you sure you want to delete this Component Group?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        Dim oTextBox As String = tvwProjectExplorer.SelectedNode.Text
                         Dim strQuery As Object
-                        Dim toolnum As Object = 3
-                        Dim pagenum As Integer = objUTAF.getPathID(tvwProjectExplorer.SelectedNode.Text, "ObjectMap")
                         strQuery = "DELETE FROM objectmappath where (ProjectID=" + GlobalVariables.ProjectID.ToString + " And Path='" + tvwProjectExplorer.SelectedNode.Text.Replace("'", "''") + "')"
                         objUTAF.ExecuteSQLQuery(strQuery)
                     Else
@@ -330,7 +315,6 @@ Partial Public Class SpiralParent
                     If MessageBox.Show("Are you sure you want to delete this table?", "Confirm delete", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                         DisplayMessage("Deleting file", MessageType.None)
 
-                        Dim dummystr As String = ""
                         If tvwProjectExplorer.SelectedNode.Parent.Parent.Text = "Test Data" Then
                             Dim nodeID As Integer = objUTAF.getTestDataFileID(tvwProjectExplorer.SelectedNode.Text.ToString)
                             Dim strQuery As Object
@@ -428,19 +412,16 @@ Partial Public Class SpiralParent
             ' empty page. Types are compared by name.
             Dim strCntrlType As Type = tabMain.TabPages(tabMain.SelectedIndex).Controls(0).GetType()
             If strCntrlType.Name = "ucStepTable" Then
-                Dim stepcontroller As ucStepTable = tabMain.TabPages(tabMain.SelectedIndex).Controls(0)
                 ImportStepDescription.Enabled = True
             Else
                 ImportStepDescription.Enabled = False
             End If
             If strCntrlType.Name = "ucObjectMap" Then
-                Dim objectmapcontroller As ucObjectMap = tabMain.TabPages(tabMain.SelectedIndex).Controls(0)
                 ObjectSpySC.Enabled = True
             Else
                 ObjectSpySC.Enabled = False
             End If
             If strCntrlType.Name = "ucTestData" Then
-                Dim objTestData As ucTestData = tabMain.TabPages(tabMain.SelectedIndex).Controls(0)
                 ImportTestData.Enabled = True
             Else
                 ImportTestData.Enabled = False

@@ -225,31 +225,6 @@ Partial Public Class SpiralParent
         End If
         If bCanContinue = True Then
             Dim nIndex As Integer = Me.tabMain.SelectedIndex
-            Dim strTabText As String = Me.tabMain.TabPages(nIndex).Text
-            Dim objExcel As New SpiralExcel
-            Dim strWorkSheetMode As String = SpiralLibrary.WorkSheetMode.ReadOnly.ToString
-            Dim strFilePath As String = GlobalVariables.ProjectDirectory
-            Dim strTableNames() As String = strTabText.Split("\")
-            If strTableNames.Length > 1 Then
-                Dim strTableType As String = strTableNames(0)
-                Select Case strTableType
-                    Case "TestData"
-                        strFilePath = strFilePath & "\Test Data\" & strTableNames(1) & ".xls"
-                        Dim objTestData As SpiralManualTest.ucTestData = CType(Me.tabMain.TabPages(Me.tabMain.SelectedIndex).Controls(0), SpiralManualTest.ucTestData)
-                    Case "StepTab"
-                        Dim objStepTable As SpiralManualTest.ucStepTable = CType(Me.tabMain.TabPages(Me.tabMain.SelectedIndex).Controls(0), SpiralManualTest.ucStepTable)
-                    Case "SuiteTab"
-                        Dim objSuiteTable As SpiralManualTest.ucSuiteTable = CType(Me.tabMain.TabPages(Me.tabMain.SelectedIndex).Controls(0), SpiralManualTest.ucSuiteTable)
-                    Case "CycleTab"
-                        Dim objCDTable As SpiralManualTest.ucCycleDriverTable = CType(Me.tabMain.TabPages(Me.tabMain.SelectedIndex).Controls(0), SpiralManualTest.ucCycleDriverTable)
-                    Case "Selenium"
-                        Dim objObjectMap As SpiralManualTest.ucObjectMap = CType(Me.tabMain.TabPages(Me.tabMain.SelectedIndex).Controls(0), SpiralManualTest.ucObjectMap)
-                    Case "CycleLog"
-                    Case "LogGraph"
-                    Case "StepLog"
-                    Case "SuiteLog"
-                End Select
-            End If
             RemoveTab(nIndex)
         End If
     End Sub
@@ -451,8 +426,7 @@ Partial Public Class SpiralParent
     End Function
     Public Function CreateTestCases()
 
-        Dim str, strSQL As String
-        str = ""
+        Dim strSQL As String
         strSQL = "SELECT * FROM testscripts where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
         Dim result As DataSet = objUTAF.Import(strSQL)
         For i As Integer = 0 To result.Tables.Item(0).Rows.Count - 1

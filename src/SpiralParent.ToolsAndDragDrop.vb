@@ -25,7 +25,6 @@ Partial Public Class SpiralParent
         ''Create Test Case components automatically in JAVA by giving name of static component (default code)
         Dim sFoldersQuery, sComponentsQuery, sStepsQuery As String
         Dim dsComponentFolders, dsComponents, dsComponentSteps As DataSet
-        Dim StepTable As Object
 
         sFoldersQuery = "SELECT * FROM testscriptcomponentPath where (ProjectID=" & GlobalVariables.ProjectID.ToString & ")"
         dsComponentFolders = objUTAF.Import(sFoldersQuery)
@@ -50,7 +49,6 @@ Partial Public Class SpiralParent
                 Dim sID = dsComponents.Tables(0).Rows(x).Item(0).ToString()
                 sStepsQuery = "Select * FROM componentsteps where (ProjectID=" & GlobalVariables.ProjectID.ToString & " And TestScriptComponentID=" & sID & ")"
                 dsComponentSteps = objUTAF.Import(sStepsQuery)
-                StepTable = ""
                 For j As Integer = 0 To dsComponentSteps.Tables(0).Rows.Count - 1
                     ' Step columns 3 to 6 are page name, object map element, operation and value.
                     AutoTestStep(dsComponentSteps.Tables(0).Rows(j).Item(3).ToString, dsComponentSteps.Tables(0).Rows(j).Item(4).ToString, dsComponentSteps.Tables(0).Rows(j).Item(5).ToString, dsComponentSteps.Tables(0).Rows(j).Item(6).ToString)
@@ -152,7 +150,7 @@ Partial Public Class SpiralParent
         ' contains "ObjectMap". With no tabs open it stays disabled.
         ObjectSpySC.Enabled = False
         If tabMain.TabPages.Count > 0 Then
-            If CType(tabMain.SelectedTab.Text, String).Contains("ObjectMap") Then
+            If tabMain.SelectedTab.Text.Contains("ObjectMap") Then
                 ObjectSpySC.Enabled = True
             Else
                 ObjectSpySC.Enabled = False
@@ -161,7 +159,7 @@ Partial Public Class SpiralParent
     End Sub
 
     Private Sub tabMain_ControlAdded(sender As Object, e As ControlEventArgs) Handles tabMain.ControlAdded
-        If CType(e.Control.Text, String).Contains("ObjectMap") Then
+        If e.Control.Text.Contains("ObjectMap") Then
             ObjectSpySC.Enabled = True
         Else
             ObjectSpySC.Enabled = False
@@ -674,15 +672,11 @@ Partial Public Class SpiralParent
 
 
                 Dim objSpiralExcel = New SpiralLibrary.SpiralExcel
-                Dim ds As DataSet = New DataSet
 
-                ds = objSpiralExcel.Import(fileDialog.FileName)
+                Dim ds As DataSet = objSpiralExcel.Import(fileDialog.FileName)
                 ' Spreadsheet columns are 0 script name, 1 ALM path, 2 folder path, 3 description,
                 ' 4 status, 5 type, 6 source.
-                Dim rows As Integer = ds.Tables(0).Rows.Count - 1
-                Dim columns As Integer = ds.Tables(0).Columns.Count - 1
                 Dim strInsertScript As String
-                Dim values(columns) As String
 
                 For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
 

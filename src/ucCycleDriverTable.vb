@@ -69,7 +69,6 @@ Public Class ucCycleDriverTable
         Try
             DisplayMessage("Saving " & FileName, MessageType.None)
 
-            Dim ds As New DataSet
             Dim dt As New DataTable("Sheet1")
 
 
@@ -181,8 +180,7 @@ Public Class ucCycleDriverTable
     End Sub
 
     Public Function GetSelectedRows() As DataGridViewSelectedRowCollection
-        Dim rowCollection = dgvCycleDriverTable.SelectedRows
-        Return rowCollection
+        Return dgvCycleDriverTable.SelectedRows
     End Function
 
     Public Sub InsertSelectedRows(ByVal rowCollection As DataGridViewSelectedRowCollection)

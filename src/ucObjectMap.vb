@@ -89,7 +89,6 @@ Public Class ucObjectMap
 
             ' When the page type is 0, every row of the page is deleted and then written again, in
             ' one transaction; the stored rows of other page types are left as they are.
-            Dim DATA_SET As New DataSet
             Dim dtObjectMap As New DataTable
             dtObjectMap.TableName = SheetName
             dtObjectMap.Columns.Add(New DataColumn("SrNo"))
@@ -123,7 +122,6 @@ Public Class ucObjectMap
                     objUTAF.ExecuteSQLQuery(strQuery)
                 Next
                 objUTAF.CommitTransaction()
-                DATA_SET.Tables.Add(dtObjectMap)
             End If
             HasValueChanged = False
             DisplayMessage("Done", MessageType.None)
@@ -137,17 +135,14 @@ Public Class ucObjectMap
     End Sub
 
     Public Function GetSelectedRows() As System.Windows.Forms.DataGridViewSelectedRowCollection
-        Dim selectedRowCollection As DataGridViewSelectedRowCollection
-        selectedRowCollection = dgvObjectMapTable.SelectedRows
-        Return selectedRowCollection
+        Return dgvObjectMapTable.SelectedRows
     End Function
     Public Sub InsertSelectedRows(rowCollection As System.Windows.Forms.DataGridViewSelectedRowCollection)
         Dim q As Integer = 0
         For Each objRow As DataGridViewRow In rowCollection
-            Dim tempRow As New DataGridViewRow
             ' The clone is an unattached row with the same cell layout, and values are copied
             ' across by position.
-            tempRow = objRow.Clone
+            Dim tempRow As DataGridViewRow = objRow.Clone
             Dim p As Integer = 0
             For Each objCell As DataGridViewCell In objRow.Cells
                 tempRow.Cells(p).Value = objCell.Value

@@ -39,10 +39,9 @@ Public Class ucStepLog
     Public Sub PopulateGridview(ByVal sTestComponentName, ByVal sTestName, ByVal sParentName, ByVal sDate)
         Dim strSQLTestComponents As String
         Dim objdata As DataSet
-        Dim sMachineName1 As Object = sParentName
         ' Each lookup needs the ID from the one before, so the order is fixed; the parent name
         ' serves as the machine name.
-        Dim iTestSetID As Integer = objUTAF.getTestSetID(sMachineName1, sDate)
+        Dim iTestSetID As Integer = objUTAF.getTestSetID(sParentName, sDate)
         Dim iBatchTestSetID As Integer = objUTAF.getBatchTestSetID(sTestName, iTestSetID)
         Dim iTestscriptid As Integer = objUTAF.getTestScriptID(sTestComponentName, iBatchTestSetID, iTestSetID)
         ' The ID is an Integer, so only digits go into the SQL text.

@@ -109,7 +109,6 @@ Public Class ucStepTable : Implements ISpiralGrids
         Try
             GlobalFunctions.DisplayMessage("Saving " + FileName, MessageType.None)
 
-            Dim gridScriptDS As New DataSet()
             Dim dt As New DataTable("Sheet1")
 
             dt.Columns.Add(New DataColumn("SrNo"))
@@ -122,8 +121,6 @@ Public Class ucStepTable : Implements ISpiralGrids
             dt.Columns.Add(New DataColumn("ReUsableOutputData"))
             dt.Columns.Add(New DataColumn("Steps"))
             dt.Columns.Add(New DataColumn("IsCommented"))
-
-            Dim myExportDS As DataSet
 
 
             ' The folder is taken from part 1 of strTableName, while the component name comes from
@@ -416,10 +413,8 @@ Public Class ucStepTable : Implements ISpiralGrids
 
     Public Sub ImportStepDescription(ByVal fileName As String)
         Dim objSpiralExcel As New SpiralLibrary.SpiralExcel
-        Dim stepsDS As New System.Data.DataSet
-        stepsDS = objSpiralExcel.Import(fileName)
+        Dim stepsDS As System.Data.DataSet = objSpiralExcel.Import(fileName)
 
-        Dim LoopCase As Integer = stepsDS.Tables(0).Rows.Count - 1
         Dim loopCount As Integer = stepsDS.Tables(0).Rows.Count - 1
 
         For i As Integer = 0 To loopCount

@@ -114,7 +114,6 @@ Public Class ucSuiteTable : Implements ISpiralGrids
     Public Sub SaveTable()
         Try
             GlobalFunctions.DisplayMessage("Saving " & FileName, MessageType.None)
-            Dim ds As Data.DataSet = New DataSet
             Dim dt As Data.DataTable = New DataTable("Sheet1")
             dt.Columns.Add(New DataColumn("StepName"))
             dt.Columns.Add(New DataColumn("Aruguments"))

@@ -47,7 +47,6 @@ Public Class ucTestData
 #End Region
 
     Public Sub PopulateGridview(ByVal checkAccessInfo As Boolean)
-        Dim excelObj As New SpiralExcel
         Dim iTestDataFileID As Integer
         Dim strSQLQuery As String
         Dim dsTestData As DataSet
@@ -210,9 +209,7 @@ Public Class ucTestData
     End Sub
 
     Public Function GetSelectedRows() As DataGridViewSelectedRowCollection
-        Dim Selected_Rows As DataGridViewSelectedRowCollection
-        Selected_Rows = Me.dgvTestData.SelectedRows
-        Return Selected_Rows
+        Return Me.dgvTestData.SelectedRows
     End Function
 
     Public Sub InsertSelectedRows(ByVal rowCollection As DataGridViewSelectedRowCollection)

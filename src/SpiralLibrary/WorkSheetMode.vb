@@ -1,4 +1,0 @@
-Public Enum WorkSheetMode
-    [ReadOnly]
-    ReadWrite
-End Enum
