@@ -1,7 +1,6 @@
 Imports System.IO
 Imports SpiralLibrary
 Imports SpiralLibrary.SpiralDatabase
-Imports SpiralManualTest
 Imports System.Xml
 Imports SpiralALM
 Imports SpiralRunner

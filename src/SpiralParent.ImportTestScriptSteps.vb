@@ -4,11 +4,9 @@ Imports SpiralRunner
 Imports System.IO
 Imports System.Data.SqlClient
 Imports Excel = Microsoft.Office.Interop.Excel
-Imports TreeViewDragDrop
 Imports mshtml
 Imports System.ComponentModel
 Imports System.Data.OleDb
-Imports SpiralALM.XMLExchange
 
 
 Partial Public Class SpiralParent

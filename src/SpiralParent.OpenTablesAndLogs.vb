@@ -1,7 +1,4 @@
 Imports SpiralLibrary
-Imports SpiralLibrary.SpiralAlm
-Imports SpiralTest.ucStepEditor
-Imports SpiralTest.ucCycleDriverEditor
 Imports System.Net.Sockets
 Imports System.Runtime.InteropServices
 Imports System.ComponentModel

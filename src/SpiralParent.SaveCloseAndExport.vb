@@ -1,6 +1,5 @@
 Imports System.Drawing.Printing
 Imports SpiralLibrary
-Imports SpiralManualTest
 Imports SpiralALM
 Imports System.IO
 
