@@ -23,27 +23,27 @@ Partial Class NewProject
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(NewProject))
-        Me.lblLocation = New System.Windows.Forms.Label()
+        Me.lblDatabaseServer = New System.Windows.Forms.Label()
         Me.txtDatabaseServer = New System.Windows.Forms.TextBox()
-        Me.lblObjectMap = New System.Windows.Forms.Label()
+        Me.lblUserName = New System.Windows.Forms.Label()
         Me.btnCreateProject = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.lblProjectName = New System.Windows.Forms.Label()
         Me.txtProjectName = New System.Windows.Forms.TextBox()
-        Me.lblTestingTool = New System.Windows.Forms.Label()
+        Me.lblPassword = New System.Windows.Forms.Label()
         Me.txtPassword = New System.Windows.Forms.TextBox()
         Me.txtUserName = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
         '
-        'lblLocation
+        'lblDatabaseServer
         '
-        Me.lblLocation.AutoSize = True
-        Me.lblLocation.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblLocation.Location = New System.Drawing.Point(12, 59)
-        Me.lblLocation.Name = "lblLocation"
-        Me.lblLocation.Size = New System.Drawing.Size(110, 15)
-        Me.lblLocation.TabIndex = 0
-        Me.lblLocation.Text = "Database Server:"
+        Me.lblDatabaseServer.AutoSize = True
+        Me.lblDatabaseServer.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblDatabaseServer.Location = New System.Drawing.Point(12, 59)
+        Me.lblDatabaseServer.Name = "lblDatabaseServer"
+        Me.lblDatabaseServer.Size = New System.Drawing.Size(110, 15)
+        Me.lblDatabaseServer.TabIndex = 0
+        Me.lblDatabaseServer.Text = "Database Server:"
         '
         'txtDatabaseServer
         '
@@ -53,15 +53,15 @@ Partial Class NewProject
         Me.txtDatabaseServer.Size = New System.Drawing.Size(324, 20)
         Me.txtDatabaseServer.TabIndex = 7
         '
-        'lblObjectMap
+        'lblUserName
         '
-        Me.lblObjectMap.AutoSize = True
-        Me.lblObjectMap.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblObjectMap.Location = New System.Drawing.Point(12, 95)
-        Me.lblObjectMap.Name = "lblObjectMap"
-        Me.lblObjectMap.Size = New System.Drawing.Size(73, 15)
-        Me.lblObjectMap.TabIndex = 6
-        Me.lblObjectMap.Text = "UserName:"
+        Me.lblUserName.AutoSize = True
+        Me.lblUserName.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblUserName.Location = New System.Drawing.Point(12, 95)
+        Me.lblUserName.Name = "lblUserName"
+        Me.lblUserName.Size = New System.Drawing.Size(73, 15)
+        Me.lblUserName.TabIndex = 6
+        Me.lblUserName.Text = "UserName:"
         '
         'btnCreateProject
         '
@@ -101,15 +101,15 @@ Partial Class NewProject
         Me.txtProjectName.Size = New System.Drawing.Size(324, 20)
         Me.txtProjectName.TabIndex = 0
         '
-        'lblTestingTool
+        'lblPassword
         '
-        Me.lblTestingTool.AutoSize = True
-        Me.lblTestingTool.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblTestingTool.Location = New System.Drawing.Point(12, 129)
-        Me.lblTestingTool.Name = "lblTestingTool"
-        Me.lblTestingTool.Size = New System.Drawing.Size(69, 15)
-        Me.lblTestingTool.TabIndex = 14
-        Me.lblTestingTool.Text = "Password:"
+        Me.lblPassword.AutoSize = True
+        Me.lblPassword.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPassword.Location = New System.Drawing.Point(12, 129)
+        Me.lblPassword.Name = "lblPassword"
+        Me.lblPassword.Size = New System.Drawing.Size(69, 15)
+        Me.lblPassword.TabIndex = 14
+        Me.lblPassword.Text = "Password:"
         '
         'txtPassword
         '
@@ -137,15 +137,15 @@ Partial Class NewProject
         Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(512, 222)
         Me.Controls.Add(Me.txtPassword)
-        Me.Controls.Add(Me.lblTestingTool)
+        Me.Controls.Add(Me.lblPassword)
         Me.Controls.Add(Me.txtProjectName)
         Me.Controls.Add(Me.lblProjectName)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnCreateProject)
         Me.Controls.Add(Me.txtUserName)
-        Me.Controls.Add(Me.lblObjectMap)
+        Me.Controls.Add(Me.lblUserName)
         Me.Controls.Add(Me.txtDatabaseServer)
-        Me.Controls.Add(Me.lblLocation)
+        Me.Controls.Add(Me.lblDatabaseServer)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -157,14 +157,14 @@ Partial Class NewProject
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents lblLocation As Label
+    Friend WithEvents lblDatabaseServer As Label
     Friend WithEvents txtDatabaseServer As TextBox
-    Friend WithEvents lblObjectMap As Label
+    Friend WithEvents lblUserName As Label
     Friend WithEvents btnCreateProject As Button
     Friend WithEvents btnCancel As Button
     Friend WithEvents lblProjectName As Label
     Friend WithEvents txtProjectName As TextBox
-    Friend WithEvents lblTestingTool As Label
+    Friend WithEvents lblPassword As Label
     Friend WithEvents txtPassword As TextBox
     Friend WithEvents txtUserName As TextBox
 End Class

@@ -170,7 +170,7 @@ Public Class NewProject
         End If
     End Sub
 
-    Private Sub txtProjectLocation_Leave(sender As Object, e As EventArgs) Handles txtDatabaseServer.Leave
+    Private Sub txtDatabaseServer_Leave(sender As Object, e As EventArgs) Handles txtDatabaseServer.Leave
         EnableCreateButton()
     End Sub
 
@@ -198,15 +198,15 @@ Public Class NewProject
         End If
     End Sub
 
-    Private Sub txtTestingTool_TextChanged(sender As Object, e As EventArgs) Handles txtPassword.TextChanged
+    Private Sub txtPassword_TextChanged(sender As Object, e As EventArgs) Handles txtPassword.TextChanged
         EnableCreateButton()
     End Sub
 
-    Private Sub lblTestingTool_Click(sender As Object, e As EventArgs) Handles lblTestingTool.Click
+    Private Sub lblPassword_Click(sender As Object, e As EventArgs) Handles lblPassword.Click
 
     End Sub
 
-    Private Sub lblObjectMap_Click(sender As Object, e As EventArgs) Handles lblObjectMap.Click
+    Private Sub lblUserName_Click(sender As Object, e As EventArgs) Handles lblUserName.Click
 
     End Sub
 

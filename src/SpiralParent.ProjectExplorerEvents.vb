@@ -548,7 +548,7 @@ Partial Public Class SpiralParent
 
 #End Region
 
-    Private Sub AddColumns_Click(sender As Object, e As EventArgs) Handles AddRemoveColumns.Click
+    Private Sub AddRemoveColumns_Click(sender As Object, e As EventArgs) Handles AddRemoveColumns.Click
         ' Assumes the selected tab hosts a ucTestData as its first control. The column editor is
         ' shown modeless, so the table stays usable while it is open.
         Dim testDataControl As ucTestData = tabMain.TabPages(tabMain.SelectedIndex).Controls.Item(0)

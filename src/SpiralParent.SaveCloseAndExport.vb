@@ -326,7 +326,7 @@ Partial Public Class SpiralParent
         GlobalVariables.ObjectRepositoryPath = GlobalVariables.ProjectDirectory & "\Object Map\" & GlobalVariables.TestingTool.ToString & "\ObjectMap.xls"
     End Sub
 
-    Private Sub SpiralParent_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub SpiralParent_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim intPage As Integer
         ' Tabs are closed from last to first so removing one doesn't shift the indexes still to be
         ' visited. Each tab is selected first because CloseTable works on the selected tab. Cancel

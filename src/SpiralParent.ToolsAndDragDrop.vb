@@ -293,7 +293,7 @@ Partial Public Class SpiralParent
 
 #Region "Delete Component Group"
 
-    Private Sub cmsPEDeleteComponentGrp_Click(sender As Object, e As EventArgs) Handles cmsPEDeleteFolder.Click
+    Private Sub cmsPEDeleteFolder_Click(sender As Object, e As EventArgs) Handles cmsPEDeleteFolder.Click
 
         DeleteSelectedComponentGroup()
     End Sub

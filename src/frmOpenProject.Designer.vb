@@ -25,7 +25,7 @@ Partial Class frmOpenProject
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.btnOpenProject = New System.Windows.Forms.Button()
         Me.txtDatabaseServer = New System.Windows.Forms.TextBox()
-        Me.lblLocation = New System.Windows.Forms.Label()
+        Me.lblDatabaseServer = New System.Windows.Forms.Label()
         Me.lblProjectName = New System.Windows.Forms.Label()
         Me.cmbProjects = New System.Windows.Forms.ComboBox()
         Me.SuspendLayout()
@@ -61,16 +61,16 @@ Partial Class frmOpenProject
         Me.txtDatabaseServer.TabIndex = 21
         Me.txtDatabaseServer.Text = "dbserver.example\SQLEXPRESS"
         '
-        'lblLocation
+        'lblDatabaseServer
         '
-        Me.lblLocation.AutoSize = True
-        Me.lblLocation.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblLocation.Location = New System.Drawing.Point(16, 30)
-        Me.lblLocation.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.lblLocation.Name = "lblLocation"
-        Me.lblLocation.Size = New System.Drawing.Size(141, 19)
-        Me.lblLocation.TabIndex = 17
-        Me.lblLocation.Text = "Database Server:"
+        Me.lblDatabaseServer.AutoSize = True
+        Me.lblDatabaseServer.Font = New System.Drawing.Font("Arial Black", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblDatabaseServer.Location = New System.Drawing.Point(16, 30)
+        Me.lblDatabaseServer.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.lblDatabaseServer.Name = "lblDatabaseServer"
+        Me.lblDatabaseServer.Size = New System.Drawing.Size(141, 19)
+        Me.lblDatabaseServer.TabIndex = 17
+        Me.lblDatabaseServer.Text = "Database Server:"
         '
         'lblProjectName
         '
@@ -104,7 +104,7 @@ Partial Class frmOpenProject
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOpenProject)
         Me.Controls.Add(Me.txtDatabaseServer)
-        Me.Controls.Add(Me.lblLocation)
+        Me.Controls.Add(Me.lblDatabaseServer)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.Name = "frmOpenProject"
         Me.Text = "OpenProject"
@@ -115,7 +115,7 @@ Partial Class frmOpenProject
     Friend WithEvents btnCancel As Button
     Friend WithEvents btnOpenProject As Button
     Friend WithEvents txtDatabaseServer As TextBox
-    Friend WithEvents lblLocation As Label
+    Friend WithEvents lblDatabaseServer As Label
     Friend WithEvents lblProjectName As Label
     Friend WithEvents cmbProjects As ComboBox
 End Class

@@ -175,7 +175,7 @@ Public Class ucCycleDriverTable
         End If
     End Sub
 
-    Private Sub dgvCycleDriverTablee_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCycleDriverTable.CellValueChanged
+    Private Sub dgvCycleDriverTable_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCycleDriverTable.CellValueChanged
         HasValueChanged = True
     End Sub
 
