@@ -26,7 +26,7 @@ Partial Class SpiralParent
     Friend WithEvents tabMenu As System.Windows.Forms.TabControl
     Friend WithEvents tabPageProjectExplorer As System.Windows.Forms.TabPage
     Friend WithEvents tvwProjectExplorer As System.Windows.Forms.TreeView
-    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageLogExplorer As System.Windows.Forms.TabPage
     Friend WithEvents tvwLogExplorer As System.Windows.Forms.TreeView
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
     Friend WithEvents ExportTestStepDescriptionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -36,7 +36,7 @@ Partial Class SpiralParent
     Friend WithEvents ObjectSpySC As System.Windows.Forms.ToolStripButton
     Friend WithEvents cmsPEDeleteFolder As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExportTestDataToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents PasswordManagementToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PasswordEncoderToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
     Friend WithEvents SearchToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents CopyColumnHeader As ToolStripMenuItem

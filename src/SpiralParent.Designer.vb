@@ -51,7 +51,7 @@ Partial Class SpiralParent
         Me.SaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
-        Me.PasswordManagementToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PasswordEncoderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -67,8 +67,8 @@ Partial Class SpiralParent
         Me.RefreshProjectToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProjectToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ProjectSettings = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MandatoryProperties = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RunTimeVariablesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ProjectPropertiesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImportStepDescription = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImportTestData = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportTestStepDescriptionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -102,7 +102,7 @@ Partial Class SpiralParent
         Me.tabMenu = New System.Windows.Forms.TabControl()
         Me.tabPageProjectExplorer = New System.Windows.Forms.TabPage()
         Me.tvwProjectExplorer = New System.Windows.Forms.TreeView()
-        Me.TabPage2 = New System.Windows.Forms.TabPage()
+        Me.tabPageLogExplorer = New System.Windows.Forms.TabPage()
         Me.tvwLogExplorer = New System.Windows.Forms.TreeView()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
@@ -125,7 +125,7 @@ Partial Class SpiralParent
         Me.SplitContainer2.SuspendLayout()
         Me.tabMenu.SuspendLayout()
         Me.tabPageProjectExplorer.SuspendLayout()
-        Me.TabPage2.SuspendLayout()
+        Me.tabPageLogExplorer.SuspendLayout()
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer1.Panel1.SuspendLayout()
         Me.SplitContainer1.Panel2.SuspendLayout()
@@ -387,7 +387,7 @@ Partial Class SpiralParent
         'FileMenu
         '
         Me.FileMenu.BackColor = System.Drawing.Color.Transparent
-        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.NewTableToolStripMenuItem, Me.CloseProjectToolStripMenuItem, Me.ToolStripSeparator3, Me.SaveToolStripMenuItem, Me.SaveAllToolStripMenuItem, Me.ToolStripSeparator4, Me.PasswordManagementToolStripMenuItem, Me.ToolStripSeparator5, Me.ExitToolStripMenuItem})
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.NewTableToolStripMenuItem, Me.CloseProjectToolStripMenuItem, Me.ToolStripSeparator3, Me.SaveToolStripMenuItem, Me.SaveAllToolStripMenuItem, Me.ToolStripSeparator4, Me.PasswordEncoderToolStripMenuItem, Me.ToolStripSeparator5, Me.ExitToolStripMenuItem})
         Me.FileMenu.ImageTransparentColor = System.Drawing.Color.Transparent
         Me.FileMenu.Name = "FileMenu"
         Me.FileMenu.Size = New System.Drawing.Size(46, 24)
@@ -439,11 +439,11 @@ Partial Class SpiralParent
         Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
         Me.ToolStripSeparator4.Size = New System.Drawing.Size(227, 6)
         '
-        'PasswordManagementToolStripMenuItem
+        'PasswordEncoderToolStripMenuItem
         '
-        Me.PasswordManagementToolStripMenuItem.Name = "PasswordManagementToolStripMenuItem"
-        Me.PasswordManagementToolStripMenuItem.Size = New System.Drawing.Size(230, 24)
-        Me.PasswordManagementToolStripMenuItem.Text = "Password Encoder"
+        Me.PasswordEncoderToolStripMenuItem.Name = "PasswordEncoderToolStripMenuItem"
+        Me.PasswordEncoderToolStripMenuItem.Size = New System.Drawing.Size(230, 24)
+        Me.PasswordEncoderToolStripMenuItem.Text = "Password Encoder"
         '
         'ToolStripSeparator5
         '
@@ -536,7 +536,7 @@ Partial Class SpiralParent
         '
         'ProjectToolStripMenuItem
         '
-        Me.ProjectToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator6, Me.ProjectSettings, Me.MandatoryProperties, Me.ImportStepDescription, Me.ImportTestData, Me.ExportTestStepDescriptionToolStripMenuItem, Me.ALMSyncToolStripMenuItem, Me.AutomationProjectSyncToolStripMenuItem, Me.ObjectSpyToolStripMenuItem, Me.ExportTestDataToolStripMenuItem, Me.EnvironmentToolStripMenuItem, Me.CredentialsToolStripMenuItem, Me.ImportSeleniumIDEToolStripMenuItem, Me.ImportTestScriptsToolStripMenuItem, Me.ImportTestScriptStepsToolStripMenuItem})
+        Me.ProjectToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator6, Me.RunTimeVariablesToolStripMenuItem, Me.ProjectPropertiesToolStripMenuItem, Me.ImportStepDescription, Me.ImportTestData, Me.ExportTestStepDescriptionToolStripMenuItem, Me.ALMSyncToolStripMenuItem, Me.AutomationProjectSyncToolStripMenuItem, Me.ObjectSpyToolStripMenuItem, Me.ExportTestDataToolStripMenuItem, Me.EnvironmentToolStripMenuItem, Me.CredentialsToolStripMenuItem, Me.ImportSeleniumIDEToolStripMenuItem, Me.ImportTestScriptsToolStripMenuItem, Me.ImportTestScriptStepsToolStripMenuItem})
         Me.ProjectToolStripMenuItem.Enabled = False
         Me.ProjectToolStripMenuItem.Name = "ProjectToolStripMenuItem"
         Me.ProjectToolStripMenuItem.Size = New System.Drawing.Size(70, 24)
@@ -547,18 +547,18 @@ Partial Class SpiralParent
         Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
         Me.ToolStripSeparator6.Size = New System.Drawing.Size(285, 6)
         '
-        'ProjectSettings
+        'RunTimeVariablesToolStripMenuItem
         '
-        Me.ProjectSettings.Name = "ProjectSettings"
-        Me.ProjectSettings.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.R), System.Windows.Forms.Keys)
-        Me.ProjectSettings.Size = New System.Drawing.Size(288, 24)
-        Me.ProjectSettings.Text = "Run Time Variables"
+        Me.RunTimeVariablesToolStripMenuItem.Name = "RunTimeVariablesToolStripMenuItem"
+        Me.RunTimeVariablesToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.R), System.Windows.Forms.Keys)
+        Me.RunTimeVariablesToolStripMenuItem.Size = New System.Drawing.Size(288, 24)
+        Me.RunTimeVariablesToolStripMenuItem.Text = "Run Time Variables"
         '
-        'MandatoryProperties
+        'ProjectPropertiesToolStripMenuItem
         '
-        Me.MandatoryProperties.Name = "MandatoryProperties"
-        Me.MandatoryProperties.Size = New System.Drawing.Size(288, 24)
-        Me.MandatoryProperties.Text = "Project Properties"
+        Me.ProjectPropertiesToolStripMenuItem.Name = "ProjectPropertiesToolStripMenuItem"
+        Me.ProjectPropertiesToolStripMenuItem.Size = New System.Drawing.Size(288, 24)
+        Me.ProjectPropertiesToolStripMenuItem.Text = "Project Properties"
         '
         'ImportStepDescription
         '
@@ -833,7 +833,7 @@ Partial Class SpiralParent
         'tabMenu
         '
         Me.tabMenu.Controls.Add(Me.tabPageProjectExplorer)
-        Me.tabMenu.Controls.Add(Me.TabPage2)
+        Me.tabMenu.Controls.Add(Me.tabPageLogExplorer)
         Me.tabMenu.Cursor = System.Windows.Forms.Cursors.Arrow
         Me.tabMenu.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabMenu.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -879,16 +879,16 @@ Partial Class SpiralParent
         Me.tvwProjectExplorer.Size = New System.Drawing.Size(259, 575)
         Me.tvwProjectExplorer.TabIndex = 0
         '
-        'TabPage2
+        'tabPageLogExplorer
         '
-        Me.TabPage2.BackColor = System.Drawing.SystemColors.ControlLight
-        Me.TabPage2.Controls.Add(Me.tvwLogExplorer)
-        Me.TabPage2.Location = New System.Drawing.Point(4, 22)
-        Me.TabPage2.Margin = New System.Windows.Forms.Padding(4)
-        Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Size = New System.Drawing.Size(259, 575)
-        Me.TabPage2.TabIndex = 1
-        Me.TabPage2.Text = "Logs"
+        Me.tabPageLogExplorer.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.tabPageLogExplorer.Controls.Add(Me.tvwLogExplorer)
+        Me.tabPageLogExplorer.Location = New System.Drawing.Point(4, 22)
+        Me.tabPageLogExplorer.Margin = New System.Windows.Forms.Padding(4)
+        Me.tabPageLogExplorer.Name = "tabPageLogExplorer"
+        Me.tabPageLogExplorer.Size = New System.Drawing.Size(259, 575)
+        Me.tabPageLogExplorer.TabIndex = 1
+        Me.tabPageLogExplorer.Text = "Logs"
         '
         'tvwLogExplorer
         '
@@ -1043,7 +1043,7 @@ Partial Class SpiralParent
         Me.SplitContainer2.ResumeLayout(False)
         Me.tabMenu.ResumeLayout(False)
         Me.tabPageProjectExplorer.ResumeLayout(False)
-        Me.TabPage2.ResumeLayout(False)
+        Me.tabPageLogExplorer.ResumeLayout(False)
         Me.SplitContainer1.Panel1.ResumeLayout(False)
         Me.SplitContainer1.Panel2.ResumeLayout(False)
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()

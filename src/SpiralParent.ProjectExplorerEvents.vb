@@ -33,7 +33,7 @@ Partial Public Class SpiralParent
     ''' Only one settings window is allowed. If one is already open it gets focus instead of opening
     ''' a second.
     ''' </summary>
-    Private Sub ProjectSettings_Click(sender As Object, e As EventArgs) Handles ProjectSettings.Click
+    Private Sub RunTimeVariablesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RunTimeVariablesToolStripMenuItem.Click
         Dim frmAlreadyOpen As Boolean = False
         For Each window As Form In Application.OpenForms
             If TypeOf window Is RunTimeVariables Then
@@ -48,7 +48,7 @@ Partial Public Class SpiralParent
         End If
     End Sub
 
-    Private Sub MandatoryProperties_Click(sender As Object, e As EventArgs) Handles MandatoryProperties.Click
+    Private Sub ProjectPropertiesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProjectPropertiesToolStripMenuItem.Click
         Dim frmAlreadyOpen As Boolean = False
         For Each window As Form In Application.OpenForms
             If TypeOf window Is ProjectProperties Then

@@ -272,7 +272,7 @@ Partial Public Class SpiralParent
         SaveAllToolStripMenuItem.Enabled = True
         SaveToolStripMenuItem.Enabled = True
         EditMenu.Enabled = True
-        ProjectSettings.Enabled = True
+        RunTimeVariablesToolStripMenuItem.Enabled = True
         ProjectToolStripMenuItem.Enabled = True
     End Sub
     Public Sub DisableProjectSpecificSettings()

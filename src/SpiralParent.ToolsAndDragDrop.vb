@@ -309,7 +309,7 @@ Partial Public Class SpiralParent
 
 #Region "Encode Password"
 
-    Private Sub PasswordManagementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PasswordManagementToolStripMenuItem.Click
+    Private Sub PasswordEncoderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PasswordEncoderToolStripMenuItem.Click
         PasswordEncoder.Show()
     End Sub
 

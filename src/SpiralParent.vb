@@ -41,8 +41,8 @@ Partial Public Class SpiralParent
     Friend WithEvents RefreshProjectToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ProjectToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
-    Friend WithEvents ProjectSettings As ToolStripMenuItem
-    Friend WithEvents MandatoryProperties As ToolStripMenuItem
+    Friend WithEvents RunTimeVariablesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ProjectPropertiesToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents NewProjectToolStripMenu As ToolStripButton
     Friend WithEvents RefreshToolStripButton As ToolStripButton
     Friend WithEvents RunToolStripButton As ToolStripButton
