@@ -171,11 +171,11 @@ Public Class GlobalFunctions
     ''' that entry is recoloured. Earlier entries keep their colours.
     ''' </summary>
     Public Shared Sub DisplayMessage(ByVal message As String, ByVal messageType As MessageType)
-        Dim intLibraryTextLength As Double
-        intLibraryTextLength = SpiralParent.rtbMessage.Text.Length
+        Dim intMessageTextLength As Double
+        intMessageTextLength = SpiralParent.rtbMessage.Text.Length
 
         SpiralParent.rtbMessage.AppendText(Environment.NewLine & " - " & message)
-        SpiralParent.rtbMessage.SelectionStart = intLibraryTextLength
+        SpiralParent.rtbMessage.SelectionStart = intMessageTextLength
         SpiralParent.rtbMessage.SelectionLength = message.Length + 25
 
         ' Any other message type keeps whatever colour the selection already has.

@@ -6,7 +6,7 @@ Public Class frmOpenProject
     ''' Runs from Load rather than a button. The list is cleared before connecting, so a failed
     ''' connection leaves it empty.
     ''' </summary>
-    Private Sub btnGetProjects_Click()
+    Private Sub GetProjects()
         Dim objUTAFDB = New SpiralDatabase()
         cmbProjects.Items.Clear()
         Dim bConnect As Boolean = objUTAFDB.ConnectDB(txtDatabaseServer.Text.Trim(), "SpiralTest", "", "")
@@ -76,6 +76,6 @@ Public Class frmOpenProject
     End Sub
 
     Private Sub frmOpenProject_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        btnGetProjects_Click()
+        GetProjects()
     End Sub
 End Class
