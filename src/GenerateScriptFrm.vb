@@ -36,7 +36,7 @@ Public Class GenerateScriptFrm
             If Not IO.Directory.Exists(tempFolderPath) Then
                 IO.Directory.CreateDirectory(tempFolderPath)
             End If
-            Dim gs As New SpiralLibrary.GenerateScript
+            Dim objGenerateScript As New SpiralLibrary.GenerateScript
             Dim task As New SpiralLibrary.Task
             Dim taskName As String
             Dim scriptPath As String
@@ -50,7 +50,7 @@ Public Class GenerateScriptFrm
             ' never reached and it runs only through RunTask.
             taskCreationDate = String.Format(CurrentDateFormat, DateTime.Now.AddDays(1).Date)
             taskCreationDate = GlobalFunctions.ConvertDateFormat(taskCreationDate, CurrentDateFormat, CurrentDateSeparator)
-            scriptPath = gs.CreateBatchFileToRun(SpiralLibrary.GlobalVariables.TestingTool, cmbTableType.SelectedItem.ToString(), cmbTableName.SelectedItem.ToString(),
+            scriptPath = objGenerateScript.CreateBatchFileToRun(SpiralLibrary.GlobalVariables.TestingTool, cmbTableType.SelectedItem.ToString(), cmbTableName.SelectedItem.ToString(),
               txtQCUrl.Text, txtQCFolderPath.Text, txtQCUsername.Text, txtQCPassword.Text, txtDomain.Text, txtProject.Text)
             ' Slashes, colons and spaces are replaced so the name carries none of them; other
             ' separators a culture uses are kept.
